@@ -1,0 +1,862 @@
+Partial Public Class FrmMain
+    Inherits System.Windows.Forms.Form
+
+    Private Sub RefreshOutboxList()
+        cboOutbox.Items.Clear()
+
+        ' List entries are added in _pendingJobs order, so a SelectedIndex in cboOutbox can be
+        ' used directly as an index into _pendingJobs. The open and delete handlers rely on this.
+        For i = 0 To AppGlobals._pendingJobs.Count - 1
+            cboOutbox.Items.Add(AppGlobals._pendingJobs.Item(i).ecgFile _
+                                  .Replace(StringLookup.LookupString(-1790715078), StringLookup.LookupString(-1790717142)) _
+                                  .Replace(StringLookup.LookupString(-1790728175), String.Empty) _
+                                  .Replace("^"c, ":"c))
+        Next
+
+        lblmem1.Text = Trim(Str(cboOutbox.Items.Count))
+
+        If cboOutbox.Items.Count > 0 Then
+            cboOutbox.SetSelected(cboOutbox.Items.Count - 1, True)
+        End If
+    End Sub
+
+    Public Sub sendEmailOutbox()
+        If AppGlobals._pendingJobs.Count = 0 Then Return
+
+        ' Refuse to start while FormEmail is still sending an earlier message.
+        If My.Forms.FormEmail.sendingEmail Then
+            MsgBox(StringLookup.LookupString(-1790708199), MsgBoxStyle.Information, StringLookup.LookupString(-1790708231))
+            Return
+        End If
+
+        Dim i As Integer
+        Dim startIndexRemove As New List(Of Integer)
+        Dim count As Integer = AppGlobals._pendingJobs.Count
+        Dim processed As Integer = 0
+
+        ' The outbox list stays disabled while sending because the ProcessMessages calls let other
+        ' UI events run. Opening or deleting an item would call RemoveAt and shift the indices
+        ' held in startIndexRemove.
+        cboOutbox.Enabled = False
+
+        Try
+            ' Each pass sends one e-mail to the recipient of the first pending job, and only a
+            ' successful send removes that group. The first job always matches its own recipient,
+            ' so every pass either removes at least one job or leaves the loop. The processed <
+            ' count cap limits the whole run to the jobs present at the start.
+            Do While AppGlobals._pendingJobs.Count > 0 And processed < count
+                Dim reciever As String = AppGlobals._pendingJobs.Item(0).emailTo
+                Dim part2 As String = StringLookup.LookupString(-1790708271)
+                Dim part1 As String = StringLookup.LookupString(-1790708283) & reciever
+                Dim part3 As String = String.Empty
+
+                startIndexRemove.Clear()
+
+                My.Forms.FormEmail.resetToNewEmail()
+                My.Forms.FormSendingEmail.Show()
+                btnStopSendingEmails.Visible = True
+
+                ' Collect every pending job addressed to the same recipient into one e-mail. Each
+                ' match is added as an attachment and its index is recorded for removal once the
+                ' send succeeds.
+                For i = 0 To AppGlobals._pendingJobs.Count - 1
+                    If processed >= count Then Exit For
+
+                    My.Forms.FormSendingEmail.setMsg(part1)
+
+                    If AppGlobals._pendingJobs.Item(i).emailTo = reciever Then
+                        part1 = part1 & StringLookup.LookupString(-1790708307) & AppGlobals._pendingJobs.Item(i).ecgDataFile.ecgName
+
+                        My.Forms.FormSendingEmail.setMsg(part1)
+
+                        My.Forms.FormEmail.lbAttachments.Items.Add(Trim(Application.StartupPath & StringLookup.LookupString(-1790708179)) & AppGlobals._pendingJobs.Item(i).ecgFile)
+                        part2 = part2 & AppGlobals._pendingJobs.Item(i).ecgDataFile.ecgName & StringLookup.LookupString(-1790717142)
+                        startIndexRemove.Add(i)
+                        processed = processed + 1
+                    End If
+
+                    My.Forms.FormEmail.tbSubject.Text = part2
+                    My.Forms.FormEmail.tbEmailTo.Text = reciever
+                    My.Forms.FormEmail.rtbEmailBody.Text = AppGlobals._pendingJobs.Item(0).sender
+                Next
+
+                part1 = part1 & StringLookup.LookupString(-1790708331) & i & StringLookup.LookupString(-1790708358)
+                My.Forms.FormSendingEmail.setMsg(part1)
+
+                If My.Forms.FormEmail.sendEmail(True) Then
+                    ' Clear the error flag before waiting, so the check below reads the result of
+                    ' this send rather than an earlier one.
+                    My.Forms.FormEmail.sendEmailError = False
+
+                    ' Pump messages until FormEmail reports the send has finished, so the UI stays
+                    ' responsive. This wait happens only when sendEmail accepted the job.
+                    While My.Forms.FormEmail.sendingEmail
+                        SystemHelpers.ProcessMessages()
+                    End While
+                End If
+
+                If Not My.Forms.FormEmail.sendEmailError Then
+                    My.Forms.FormSendingEmail.setMsg(part1 & StringLookup.LookupString(-1790708398))
+
+                    Dim ecgPersist As New CentralService(AppGlobals._appFolderPath)
+                    ' Walk the collected indices from last to first: they were added in ascending
+                    ' order, so removing the highest one first leaves every lower index pointing
+                    ' at the same job.
+                    For I4 = startIndexRemove.Count - 1 To 0 Step -1
+                        If Not AppGlobals.EventHolder.IsDebugMode() Then AppGlobals.GetCurrentSession().writeToLog(Now.ToString & StringLookup.LookupString(-1790730481) & I4.ToString)
+
+                        Dim idx As Integer = startIndexRemove.Item(I4)
+                        Call AppGlobals._scanState.dataRecordOutbox(AppGlobals._pendingJobs.Item(idx).ecgFileName, CStr(AppGlobals._pendingJobs.Item(idx).creator))
+                        ecgPersist.MarkSent(StringLookup.LookupString(-1790732642) & Trim(StringLookup.LookupString(-1790729717)), CStr(AppGlobals._pendingJobs.Item(idx).creator), AppGlobals._pendingJobs.Item(idx).ecgFileName)
+
+                        System.IO.File.Delete(Trim(Application.StartupPath & StringLookup.LookupString(-1790730913)) & AppGlobals._pendingJobs.Item(idx).ecgFileName)
+
+                        ecgPersist.RemoveRecord(StringLookup.LookupString(-1790732642) & Trim(StringLookup.LookupString(-1790729717)), CStr(AppGlobals._pendingJobs.Item(idx).creator))
+
+                        AppGlobals._pendingJobs.RemoveAt(idx)
+                    Next I4
+                    ecgPersist.Close()
+
+                    btnStopSendingEmails.Text = StringLookup.LookupString(-1790708430)
+                    SetSendingState(True)
+                Else
+                    My.Forms.FormSendingEmail.setMsg(part1 & StringLookup.LookupString(-1790708445))
+                    btnStopSendingEmails.Text = StringLookup.LookupString(-1790708476)
+                    SetSendingState(False)
+                    Exit Do
+                End If
+            Loop
+        Catch ex As Exception
+            My.Forms.FormSendingEmail.setMsg(StringLookup.LookupString(-1790708489))
+            btnStopSendingEmails.Text = StringLookup.LookupString(-1790708476)
+            Call SetSendingState(False)
+        End Try
+
+        My.Forms.FormSendingEmail.Hide()
+        Call RefreshOutboxList()
+        cboOutbox.Enabled = True
+    End Sub
+
+    ''' <summary>
+    ''' OnClearOutputClick undoes this: it restores white and black and stops timerOutboxStatus.
+    ''' </summary>
+    Private Sub SetSendingState(ByVal success As Boolean)
+        If success Then
+            cboOutbox.BackColor = Color.FromArgb(192, 255, 192) 'light green
+            btnStopSendingEmails.ForeColor = Color.Blue
+        Else
+            cboOutbox.BackColor = Color.Tomato
+            btnStopSendingEmails.ForeColor = Color.Red
+        End If
+        cboOutbox.Refresh()
+        btnStopSendingEmails.Refresh()
+        Call SystemHelpers.ProcessMessages()
+        timerOutboxStatus.Enabled = True
+    End Sub
+
+    Private Function GetRecordIndex(ByVal recordName As String) As Integer
+        Dim account As CreditAccount = AppGlobals.GetCurrentLicense()
+
+        ' Returns -1 when there is no current license account.
+        GetRecordIndex = -1
+
+        If account Is Nothing = False Then
+            GetRecordIndex = account.FindRecord(recordName)
+        End If
+    End Function
+
+    Private Function TryLogin(ByVal recordName As String) As Boolean
+        Dim account As CreditAccount = AppGlobals.GetCurrentLicense()
+
+        TryLogin = False
+
+        If account Is Nothing = False Then
+            TryLogin = account.Login(recordName)
+
+            ' The credit display is updated only after a successful login.
+            If TryLogin Then
+                Call setCredits(CStr(account.GetCredits()))
+            End If
+        End If
+    End Function
+
+    Private Sub OnSaveReportClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Call SaveReportAs(True)
+    End Sub
+
+    Private Sub SaveReportAs(ByVal prompt As Boolean)
+        ' This temp file is deleted on both the cancel path and after the PDF is written.
+        Dim lastFilter As String = My.Computer.FileSystem.GetTempFileName
+        Dim ecgFileName As String = AppGlobals._currentDocument.getPdfFileName()
+
+        Dim dlgSave As New SaveFileDialog
+        dlgSave.FileName = ecgFileName
+        dlgSave.Filter = StringLookup.LookupString(-1790708536)
+        If dlgSave.ShowDialog = Windows.Forms.DialogResult.OK Then
+            ecgFileName = dlgSave.FileName
+        Else
+            My.Computer.FileSystem.DeleteFile(lastFilter)
+            Return
+        End If
+
+        Call GenerateReportPdf(StringLookup.LookupString(-1790708271) & AppGlobals._currentDocument.ecgFileName, prompt, ecgFileName)
+
+        My.Computer.FileSystem.DeleteFile(lastFilter)
+    End Sub
+
+    Private Function GenerateReportPdf(ByVal fileName As String, ByVal prompt As Boolean, ByVal pdfOutputFile As String) As String
+        Dim fileName2 As String
+
+        ' GetTempFileName creates a new empty file. Retry if the returned name holds more than 5
+        ' bytes, so the screenshot never lands on top of existing content.
+        Do
+            fileName2 = My.Computer.FileSystem.GetTempFileName
+        Loop While My.Computer.FileSystem.GetFileInfo(fileName2).Length > 5
+
+        Dim clinic As String = SystemHelpers.SaveControlScreenshot(My.Forms.FormPrint, My.Forms.FormPrint.GraphSplitContainer.Panel1, prompt, fileName2)
+
+        If prompt Then
+            SystemHelpers.ProcessMessages()
+            Me.BringToFront()
+            Me.Refresh()
+        End If
+
+        Dim pdfName As String
+        ' An empty pdfOutputFile means no target was chosen, so a name in the temp folder is built
+        ' from fileName. The path that was actually used is returned.
+        If pdfOutputFile = String.Empty Then
+            pdfName = System.IO.Path.GetTempPath & StringLookup.LookupString(-1790726158) & fileName & StringLookup.LookupString(-1790728175)
+        Else
+            pdfName = pdfOutputFile
+        End If
+
+        Dim pdf As New ccPDFCreator.PDFGenerator
+        pdf.InitPDF(StringLookup.LookupString(-1790732174), StringLookup.LookupString(-1790708566))
+
+        Dim copyName As String
+        ' The label is printed only when the menuTimestamp option (_isEnabled) is on.
+        copyName = IIf(AppGlobals._isEnabled, AppGlobals._defaultLabel, String.Empty)
+
+        pdf.CreateECGPdf(pdfName, clinic, copyName, _
+                         AppGlobals._currentDocument.ecgFileName, _
+                         My.Forms.FormPrint.printAdmin, _
+                         My.Forms.FormPrint.printClinic, _
+                         My.Forms.FormPrint.printReport, _
+                         AppGlobals.Resources.GetString(StringLookup.LookupString(-1790715697)) & StringLookup.LookupString(-1790715489) & AppGlobals._currentUserRecord.SignName, _
+                         AppGlobals._outputPath, _
+                         fileName, _
+                         AppGlobals._currentUserRecord.SignName, _
+                         AppGlobals.Resources.GetString(StringLookup.LookupString(-1790715726)).ToUpper, _
+                         True, False, False, False)
+
+        ' The screenshot file is removed only after CreateECGPdf has finished with it.
+        My.Computer.FileSystem.DeleteFile(fileName2)
+
+        Return pdfName
+    End Function
+
+    Private Sub OnGainPreset12Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Call SetGain(1.2D)
+    End Sub
+
+    Private Sub OnGainPreset1Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Call SetGain(1D)
+    End Sub
+
+    Private Sub OnGainPreset04Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Call SetGain(0.4D)
+    End Sub
+
+    Private Sub OnGainPreset06Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Call SetGain(0.6D)
+    End Sub
+
+    Private Sub OnGainPreset08Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Call SetGain(0.8D)
+    End Sub
+
+    Private Sub OnGainPreset14Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Call SetGain(1.4D)
+    End Sub
+
+    Private Sub OnGainPreset16Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Call SetGain(1.6D)
+    End Sub
+
+    Private Sub OnCustomGainClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        ' txtSizePrint holds a percentage, so "120" gives a gain of 1.2. Val returns 0 for text
+        ' that is not numeric, which gives a gain of 0.
+        Call SetGain(CDec(Val(txtSizePrint.Text) / 100))
+    End Sub
+
+    Private Sub OnSaveToolClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Call SaveReportAs(True)
+    End Sub
+
+    Private Sub OnShowAccountClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Call ShowAccountDialog()
+    End Sub
+
+    Private Sub ShowAccountDialog()
+        ' Users who cannot edit the account get an error and the dialog is not opened.
+        If Not AppGlobals._currentUserRecord.CanEditAccount() Then
+            MsgBox(StringLookup.LookupString(-1790708581), MsgBoxStyle.Critical, StringLookup.LookupString(-1790708613))
+            Exit Sub
+        End If
+
+        My.Forms.FormAccount.Show(Me)
+    End Sub
+
+    Private Sub OnFormLoad(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Me.Visible = False
+
+        ' The form stays hidden until a session starts. Administrative users who are not
+        ' Administrator get only the support form, and the main window remains hidden.
+        If AppStartup.StartSession() Then
+
+            Call RestoreSavedState()
+            Me.Text = StringLookup.LookupString(-1790708638) & AppGlobals._currentUserRecord.SignName
+
+            Call CleanupTempFiles()
+
+            If AppGlobals._currentUserRecord.Administrative AndAlso Not AppGlobals._currentUserRecord.Administrator Then
+                My.Forms.FormSupport.Show()
+            Else
+                Me.Visible = True
+            End If
+
+            timerMain.Enabled = True
+        Else
+            AppGlobals._loadFailed = True
+            ' Application.Exit does not leave this handler, so the lines after End If still run on
+            ' this path.
+            Application.Exit()
+        End If
+
+        Call LoadDocument(Nothing)
+
+        AddHandler System.Net.NetworkInformation.NetworkChange.NetworkAddressChanged, AddressOf Me.OnNetworkAddressChanged
+
+        AppGlobals._isDemo = True
+    End Sub
+
+    Public Sub setReportAutocomplete()
+        Dim values As New AutoCompleteStringCollection
+        For Each C As String In My.Forms.FormTemplates.translationRecords()
+            values.Add(C)
+        Next
+        txtAutoComplete.AutoCompleteSource = AutoCompleteSource.CustomSource
+        txtAutoComplete.AutoCompleteCustomSource.Clear()
+        txtAutoComplete.AutoCompleteCustomSource = values
+        txtAutoComplete.AutoCompleteMode = AutoCompleteMode.SuggestAppend
+        txtAutoComplete.Font = rtbReport.Font
+    End Sub
+
+    Private Sub UpdateAutocompletePosition()
+        txtAutoComplete.Width = rtbReport.Width - 19
+        txtAutoComplete.Left = rtbReport.Left + 4
+
+        Dim c As Integer = rtbReport.SelectionStart
+        Dim L As Integer = rtbReport.GetLineFromCharIndex(c)
+
+        ' Places the box over the caret's line. This assumes rtbReport lines have the textbox's
+        ' height, which is why setReportAutocomplete gives both the same font.
+        txtAutoComplete.Top = (L * txtAutoComplete.Height) + 2
+
+        txtAutoComplete.BringToFront()
+        txtAutoComplete.Show()
+
+        ' InStrRev returns a 1-based position, and Substring takes it as a 0-based start, so the
+        ' separator itself is skipped. If the separator is found at position 4 of a 7-character
+        ' text, the last 3 characters are taken. When it is not found, InStrRev returns 0 and the
+        ' whole text is taken.
+        Dim pattern As String = rtbReport.Text.Substring(InStrRev(rtbReport.Text, StringLookup.LookupString(-1790733119)))
+
+        If pattern = String.Empty Then pattern = rtbReport.Text.Substring(InStrRev(rtbReport.Text, StringLookup.LookupString(-1790716168)))
+
+        ' The partial word is moved out of rtbReport into txtAutoComplete, which completes it.
+        rtbReport.Text = rtbReport.Text.Substring(0, rtbReport.Text.Length - pattern.Length)
+        txtAutoComplete.Text = Trim(pattern)
+        txtAutoComplete.Focus()
+        txtAutoComplete.SelectionStart = txtAutoComplete.Text.Length
+    End Sub
+
+    Private Sub CleanupTempFiles()
+        Dim sdir As String = Trim(Application.StartupPath & StringLookup.LookupString(-1790730913))
+        If System.IO.Directory.Exists(sdir) Then
+            Dim files() As String = IO.Directory.GetFiles(sdir)
+            For Each f In files
+                ' Files not accessed for 5 or more days are deleted. The loop stops at the first
+                ' newer file, so files listed after it are kept this time even if they are older.
+                Dim days As Long = Math.Abs(DateDiff(DateInterval.Day, (New System.IO.FileInfo(f)).LastAccessTime, Date.Now))
+                If days < 5 Then
+                    Exit For
+                Else
+                    System.IO.File.Delete(f)
+                End If
+            Next
+        Else
+            System.IO.Directory.CreateDirectory(sdir)
+        End If
+
+        ' This is the attachment folder that sendEmailOutbox reads outbox files from, so it must
+        ' exist before sending.
+        sdir = Trim(Application.StartupPath & StringLookup.LookupString(-1790708179))
+        If System.IO.Directory.Exists(sdir) = False Then
+            System.IO.Directory.CreateDirectory(sdir)
+        End If
+    End Sub
+
+    Private Sub OnOpenSettingsClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        My.Forms.FormSettings.Show(Me)
+    End Sub
+
+    Private Sub OnPrintClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Call PrintEcg()
+    End Sub
+
+    Private Sub OnPrintReportClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Call PrintCurrentReport()
+    End Sub
+
+    Private Sub PrintCurrentReport()
+        Dim pdfFile As String = String.Empty
+
+        If AppGlobals._currentDocument Is Nothing = False Then
+            Dim stamp As String = AppGlobals._currentDocument.header.timeStamp
+            ' Needs at least 12 characters in timeStamp, otherwise Substring throws. The
+            ' characters are split into groups of 4+2+2+2+2 with separators between them.
+            stamp = stamp.Substring(0, 4) & StringLookup.LookupString(-1790722624) & _
+                    stamp.Substring(4, 2) & StringLookup.LookupString(-1790722624) & _
+                    stamp.Substring(6, 2) & StringLookup.LookupString(-1790737674) & _
+                    stamp.Substring(8, 2) & StringLookup.LookupString(-1790736967) & _
+                    stamp.Substring(10, 2)
+
+            My.Forms.FormEmail.tbSubject.Text = StringLookup.LookupString(-1790708651) & AppGlobals._currentDocument.ecgName & _
+                    StringLookup.LookupString(-1790717142) & AppGlobals._currentDocument.ecgFileName & _
+                    StringLookup.LookupString(-1790717142) & stamp
+
+            ' Swap ':' for '^' before the stamp becomes part of a file name. RefreshOutboxList
+            ' swaps it back for display.
+            stamp = stamp.Replace(":"c, "^"c)
+
+            pdfFile = Me.GenerateReportPdf(Trim(AppGlobals._currentDocument.ecgName) & StringLookup.LookupString(-1790715078) & _
+                                           Trim(AppGlobals._currentDocument.ecgFileName) & StringLookup.LookupString(-1790715078) & _
+                                           Trim(stamp), True, String.Empty)
+
+            My.Forms.FormEmail.lbAttachments.Items.Clear()
+            My.Forms.FormEmail.lbAttachments.Items.Add(pdfFile)
+        End If
+
+        ' FormEmail opens even with no current document, in which case it has no attachment.
+        My.Forms.FormEmail.Show()
+    End Sub
+
+    Private Sub OnExitClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Close()
+    End Sub
+
+    Private Sub OnConnectClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Call ShowLoginOrConfirm()
+    End Sub
+
+    Private Sub OnReconnectClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Call ShowLoginOrConfirm()
+    End Sub
+
+    Private Sub ShowLoginOrConfirm()
+        ' With no users loaded, the only path offered is the account dialog.
+        If AppGlobals._users Is Nothing Then
+            If MsgBox(StringLookup.LookupString(-1790708676), MsgBoxStyle.YesNo, StringLookup.LookupString(-1790708734)) = MsgBoxResult.Yes Then
+                Call ShowAccountDialog()
+                Return
+            End If
+        Else
+            My.Forms.FormServiceCentral.Show()
+            My.Forms.FormServiceCentral.Refresh()
+            My.Forms.FormServiceCentral.loadServiceCentral(AppGlobals._usesCustomPath)
+            Call loadServiceStatus(pnlStatus)
+        End If
+    End Sub
+
+    Private Sub OnEditRecordClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        If AppGlobals._currentDocument Is Nothing Then Return
+
+        ' Closing the default instance disposes it, and My.Forms creates a new one on the next
+        ' access, so doLoad always runs on a fresh form.
+        My.Forms.FormEditRecord.Close()
+        My.Forms.FormEditRecord.Show()
+        My.Forms.FormEditRecord.doLoad()
+    End Sub
+
+    Private Sub OnSendOutboxClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        ' Disabled for the duration so the message pumping inside sendEmailOutbox cannot start a
+        ' second run.
+        btnSendOutbox.Enabled = False
+
+        Call sendEmailOutbox()
+
+        btnSendOutbox.Enabled = True
+    End Sub
+
+    Private Sub OnOutboxOpenClick(ByVal sender As Object, ByVal e As System.EventArgs)
+        Dim an As Integer = cboOutbox.SelectedIndex
+        ' No selection means no job to open.
+        If an < 0 Then Return
+
+        If AppGlobals._scanState.dataRecordFetch(AppGlobals._pendingJobs.Item(an).ecgFileName, CStr(AppGlobals._pendingJobs.Item(an).creator)) Then
+            AppGlobals._currentDocument = AppGlobals._pendingJobs.Item(an).ecgDataFile
+
+            rtbReport.Text = AppGlobals._pendingJobs.Item(an).reportText
+
+            rtbReport.Enabled = True
+
+            _ecgLoaded = True
+            btnDebt.Enabled = True
+
+            Call loadECGMemory()
+
+            ' Opening a job takes it out of the outbox. It is not put back automatically.
+            AppGlobals._pendingJobs.RemoveAt(an)
+
+            Call RefreshOutboxList()
+
+            Call loadCustomPrintAdmin(pnlStatus)
+        End If
+    End Sub
+
+    Private Sub OnOutboxKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+        ' No selection means there is nothing to delete.
+        Dim an As Integer = cboOutbox.SelectedIndex
+        If an < 0 Then Return
+
+        If Convert.ToInt16(e.KeyChar) = Keys.Back Or Convert.ToInt16(e.KeyChar) = Keys.Delete Then
+            If MsgBox(StringLookup.LookupString(-1790706709) + cboOutbox.Items.Item(an) + StringLookup.LookupString(-1790706736), MsgBoxStyle.YesNo, StringLookup.LookupString(-1790725196)) = MsgBoxResult.Yes Then
+                AppGlobals._pendingJobs.RemoveAt(an)
+                Call RefreshOutboxList()
+            End If
+        End If
+    End Sub
+
+    Private Sub OnOutboxMouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        Dim ti As Integer
+        Dim tp As Point = cboOutbox.PointToClient(MousePosition)
+        ti = cboOutbox.IndexFromPoint(tp)
+        If ti > -1 Then
+            Dim itm As String = cboOutbox.Items.Item(ti).ToString
+            Dim gmd As Graphics = cboOutbox.CreateGraphics
+            ' The tooltip is shown only when the item text is wider than the list, and cleared
+            ' otherwise.
+            If gmd.MeasureString(itm, cboOutbox.Font).Width > cboOutbox.ClientRectangle.Width Then
+                toolTipOutbox.SetToolTip(cboOutbox, itm)
+            Else
+                toolTipOutbox.SetToolTip(cboOutbox, String.Empty)
+            End If
+            gmd.Dispose()
+        End If
+    End Sub
+
+    Private Sub RestoreSavedState()
+        _displayLimit = AppGlobals._maxRecords
+        _amplitudeFactor = AppGlobals._threshold
+        _savedPriceB = AppGlobals._unitValue
+        _currentPage = AppGlobals._minCount
+
+        ' A stored distance of 0 means nothing has been saved, so the designer value is kept. The
+        ' distance is assigned only when it differs from the current one.
+        If AppGlobals._attemptCount <> 0 And AppGlobals._attemptCount <> SplitContainer1.SplitterDistance Then
+            SplitContainer1.SplitterDistance = AppGlobals._attemptCount
+        End If
+        If AppGlobals._errorCount <> 0 And AppGlobals._errorCount <> SplitContainer2.SplitterDistance Then
+            SplitContainer2.SplitterDistance = AppGlobals._errorCount
+        End If
+        If AppGlobals._retryCount <> 0 And AppGlobals._retryCount <> SplitContainer3.SplitterDistance Then
+            SplitContainer3.SplitterDistance = AppGlobals._retryCount
+        End If
+        If AppGlobals._pageCount <> 0 And AppGlobals._pageCount <> SplitContainer4.SplitterDistance Then
+            SplitContainer4.SplitterDistance = AppGlobals._pageCount
+        End If
+
+        If AppGlobals._currentUserRecord Is Nothing = False Then
+            Call UserDatabase.LoadUserSettings(AppGlobals._currentUserRecord.ID)
+
+            RefreshMenuChecks()
+            RefreshTimestampMenu()
+            RefreshFullScreenMenu()
+        End If
+
+        setECGZoomText()
+        setFixRotation()
+        setECGCounters()
+        ZoomTriagePoint()
+
+        AppGlobals._records = ContactEntry.LoadEntries(AppGlobals.GetLogPath())
+        AppGlobals._items = ItemRecord.LoadItems(AppGlobals.GetConfigPath())
+    End Sub
+
+    Private Sub OnViewOneClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Call SetView(1)
+    End Sub
+
+    Private Sub OnViewTwoClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Call SetView(2)
+    End Sub
+
+    Private Sub OnClearOutputClick(ByVal sender As Object, ByVal e As System.EventArgs)
+        cboOutbox.BackColor = Color.White
+        btnStopSendingEmails.Visible = False
+        btnStopSendingEmails.ForeColor = Color.Black
+        btnStopSendingEmails.Text = StringLookup.LookupString(-1790716220)
+        timerOutboxStatus.Enabled = False
+    End Sub
+
+    ''' <summary>
+    ''' Runs on every form resize and writes only SplitContainer2's distance to the config.
+    ''' </summary>
+    Private Sub OnSplitterMouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.Resize
+        AppGlobals._errorCount = SplitContainer2.SplitterDistance
+        Call Refresher.WriteConfig()
+    End Sub
+
+    Private Sub OnLayoutSave(ByVal sender As System.Object, ByVal e As System.EventArgs)
+
+        AppGlobals._attemptCount = SplitContainer1.SplitterDistance
+        AppGlobals._errorCount = SplitContainer2.SplitterDistance
+        AppGlobals._retryCount = SplitContainer3.SplitterDistance
+        AppGlobals._pageCount = SplitContainer4.SplitterDistance
+        Refresher.WriteConfig()
+
+        ' Stays disabled until a mouse event on a panel enables it again.
+        btnSaveLayout.Enabled = False
+
+    End Sub
+
+    Private Sub OnPanelMouseEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        btnSaveLayout.Enabled = True
+    End Sub
+
+    Private Sub OnPanelMouseLeave(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        btnSaveLayout.Enabled = True
+    End Sub
+
+    Private Sub OnPanelMouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        btnSaveLayout.Enabled = True
+    End Sub
+
+    Private Sub OnPanelMouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        btnSaveLayout.Enabled = True
+    End Sub
+
+    Private Sub OnToggleModeClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        ' Mode 0 switches to 3, and any other mode switches back to 0.
+        If AppGlobals._counter = 0 Then
+            Call SetMode(3)
+        Else
+            Call SetMode(0)
+        End If
+    End Sub
+
+    Private Sub ApplyDisplayMode(ByVal value As Integer)
+        ' Only 0–3 are accepted, and other values are ignored without saving. Value 0 leaves all
+        ' three model items unchecked in RefreshMenuChecks.
+        If Not (value < 0 Or value > 3) Then
+            AppGlobals._maxCount = value
+
+            If AppGlobals._counter = 1 Or AppGlobals._counter = 3 Then Call renewTimer()
+
+            Call RefreshMenuChecks()
+
+            Call UserDatabase.SaveUserRecord(AppGlobals._currentUserRecord)
+        End If
+    End Sub
+
+    Private Sub SetMode(ByVal value As Integer)
+        Dim eraseSubReports As Boolean = False
+
+        ' Choosing the current mode, or a value outside 0–3, changes nothing and saves nothing.
+        If AppGlobals._counter = value Then Exit Sub
+
+        If value < 0 Or value > 3 Then
+            Exit Sub
+        End If
+
+        If (AppGlobals._counter = 1 Or AppGlobals._counter = 3) And value = 0 Then
+            eraseSubReports = True
+        End If
+
+        If AppGlobals._counter = 0 And (value = 1 Or value = 3) Then eraseSubReports = True
+
+        AppGlobals._counter = value
+
+        Call renewTimer()
+
+        Call RefreshMenuChecks()
+
+        Call UserDatabase.SaveUserRecord(AppGlobals._currentUserRecord)
+
+    End Sub
+
+    Private Sub RefreshMenuChecks()
+        menuMode5s.Checked = False
+        menuMode5pQRST.Checked = False
+        menuModelRSpR.Checked = False
+        menuModelSTSwing.Checked = False
+        menuModeHand.Checked = False
+
+        ' _counter is read as two flags. 1 or 3 checks menuMode5s, and 2 or 3 checks
+        ' menuMode5pQRST, so 3 means both.
+        If AppGlobals._counter = 1 Or AppGlobals._counter = 3 Then
+            menuMode5s.Checked = True
+            rtbInterpretation.Text = StringLookup.LookupString(-1790706737)
+            rtbInterpretation.ForeColor = Color.Blue
+        Else
+            rtbInterpretation.Text = StringLookup.LookupString(-1790706759)
+            rtbInterpretation.ForeColor = Color.Black
+        End If
+
+        If AppGlobals._counter = 2 Or AppGlobals._counter = 3 Then
+            menuMode5pQRST.Checked = True
+        End If
+
+        If AppGlobals._maxCount = 1 Then
+            menuModelRSpR.Checked = True
+        ElseIf AppGlobals._maxCount = 2 Then
+            menuModelSTSwing.Checked = True
+        ElseIf AppGlobals._maxCount = 3 Then
+            menuModeHand.Checked = True
+        End If
+
+    End Sub
+
+    Private Sub OnModeItemAClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Call ApplyDisplayMode(1)
+    End Sub
+
+    Private Sub OnModeItemBClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Call ApplyDisplayMode(2)
+    End Sub
+
+    Private Sub OnModeItemCClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Call ApplyDisplayMode(3)
+    End Sub
+
+    Private Sub OnToggleModeMenuClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        ' Works the same as OnToggleModeClick: mode 0 switches to 3, and any other mode switches
+        ' back to 0.
+        If AppGlobals._counter = 0 Then
+            Call SetMode(3)
+        Else
+            Call SetMode(0)
+        End If
+    End Sub
+
+    Private Sub OnCycleModeClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        ' Cycles through the modes in the order 0 → 2 → 3 → 1 → 0.
+        If AppGlobals._counter = 0 Then
+            Call SetMode(2)
+        ElseIf AppGlobals._counter = 1 Then
+            Call SetMode(3)
+        ElseIf AppGlobals._counter = 2 Then
+            Call SetMode(0)
+        ElseIf AppGlobals._counter = 3 Then
+            Call SetMode(1)
+        End If
+    End Sub
+
+    Private Sub RefreshTimestampMenu()
+        menuTimestamp.Checked = False
+        If AppGlobals._isEnabled Then
+            menuTimestamp.Checked = True
+        End If
+        Call RefreshLanguageMenu()
+    End Sub
+
+    Private Sub RefreshLanguageMenu()
+        ' Every item is cleared first, so a language with no Case below ends with nothing checked.
+        For Each itm As ToolStripMenuItem In menuLanguage.DropDownItems
+            itm.Checked = False
+        Next
+        Select Case AppGlobals._language
+            Case AppGlobals.ValbenexLanguage.English
+                menuLanguageUS.Checked = True
+            Case AppGlobals.ValbenexLanguage.Portuguese
+                menuLanguagePT.Checked = True
+            Case AppGlobals.ValbenexLanguage.Spanish
+                menuLanguageSP.Checked = True
+        End Select
+    End Sub
+
+    Private Sub OnToggleTimestampClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        AppGlobals._isEnabled = Not AppGlobals._isEnabled
+        RefreshTimestampMenu()
+        Call UserDatabase.SaveUserRecord(AppGlobals._currentUserRecord)
+    End Sub
+
+    Private Sub OnDeviceResetClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        ' Resets only when ActiveIndex is not -1 and a document is loaded.
+        If AppGlobals._scanState.ActiveIndex <> -1 And AppGlobals._currentDocument IsNot Nothing Then
+            AppGlobals._scanState.Reset()
+            Call ReloadDocument()
+        End If
+    End Sub
+
+    Private Sub OnShowInfoClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Dim info As String = ConfigReader.ReadValue(StringLookup.LookupString(-1790706776), String.Empty)
+        MessageBox.Show(info)
+        info = ConfigReader.ReadText(info & StringLookup.LookupString(-1790706785), String.Empty)
+        MessageBox.Show(info)
+    End Sub
+
+    Private Sub RefreshFullScreenMenu()
+        menuFullScreen.Checked = False
+        If AppGlobals._isLocked Then
+            menuFullScreen.Checked = True
+        End If
+    End Sub
+
+    Private Sub OnToggleFullScreenClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        AppGlobals._isLocked = Not AppGlobals._isLocked
+        RefreshFullScreenMenu()
+        Call UserDatabase.SaveUserRecord(AppGlobals._currentUserRecord)
+    End Sub
+
+    Private Overloads Sub OnFormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        ' Closing is cancelled whenever CanClose returns False.
+        If Not CanClose() Then
+            e.Cancel = True
+        End If
+    End Sub
+
+    Private Sub OnOpenFileClick(ByVal sender As Object, ByVal e As System.EventArgs)
+        AppGlobals.CompleteStage()
+
+        OpenFileDialog1.FileName = String.Empty
+        If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            Dim fname As String = OpenFileDialog1.FileName
+
+            ' Files of 50 bytes or less are ignored without any message.
+            If FileLen(fname) > 50 Then
+                loadECGFile(fname)
+            End If
+        End If
+    End Sub
+
+    Private Sub OnSaveSessionClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        SaveSession()
+    End Sub
+
+    Private Sub OnShowSupportClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        My.Forms.FormSupport.Show()
+    End Sub
+
+    Private Sub OnShowAboutClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        ' The About form needs a logged-in user.
+        If AppGlobals._currentUserRecord Is Nothing Then
+            MsgBox(StringLookup.LookupString(-1790714791))
+            Return
+        End If
+
+        My.Forms.FormAbout.Show()
+    End Sub
+
+End Class

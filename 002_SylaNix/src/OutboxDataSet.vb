@@ -1,0 +1,7 @@
+Partial Class OutboxDataSet
+
+    Partial Class CleanTable
+
+    End Class
+
+End Class

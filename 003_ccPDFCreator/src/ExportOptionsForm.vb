@@ -1,0 +1,4 @@
+Partial Friend NotInheritable Class ExportOptionsForm
+    Inherits System.Windows.Forms.Form
+
+End Class
