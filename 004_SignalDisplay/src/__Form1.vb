@@ -207,6 +207,10 @@ Public Class GraphSheet
         SaveBitmap(fileName, ImageFormat.Bmp)
     End Function
 
+    Public Sub SaveBitmap(ByVal fileName As String, ByVal format As ImageFormat)
+        backImage.Save(fileName, format)
+    End Sub
+
     Public Function AddNewCurve() As Boolean
         totalNumberOfCurves = totalNumberOfCurves + 1
         ReDim Preserve curves(totalNumberOfCurves)
