@@ -15,4 +15,12 @@ Friend Module RefusalBox
             action()
         End Using
     End Sub
+
+    ' Touches AppGlobals once, so its refusal box is shown and dismissed before a test needs it.
+    Private _passed As Boolean
+    Friend Sub PassGate()
+        If _passed Then Return
+        Dismiss(Sub() SylaNix.AppGlobals.IsActivated())
+        _passed = True
+    End Sub
 End Module

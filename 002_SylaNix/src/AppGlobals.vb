@@ -7,7 +7,8 @@ Module AppGlobals
     Private _currentSystem As MenuItemInfo
     Private _currentUser As MailAccount
     Private _currentLicense As CreditAccount = Nothing
-    Private _currentSession As SessionInfo = Nothing
+    ' The session log, beside the program.
+    Private _currentSession As SessionInfo = New SessionInfo(Path.Combine(System.Windows.Forms.Application.StartupPath, "Session.log"))
 
     Public Sub LoadResources()
         Resources = LabelResources.GetResourceManager()
@@ -177,6 +178,9 @@ Module AppGlobals
     Public Function GetCurrentLicense() As CreditAccount
         Return AppGlobals._currentLicense
     End Function
+    Public Sub AddBox(ByVal box As CreditAccount)
+        AppGlobals._currentLicense = box
+    End Sub
     Public Function HasValidLicense() As Boolean
         If ((AppGlobals._currentLicense Is Nothing) OrElse (Not AppGlobals._currentLicense.IsValid())) Then
             Return False
@@ -391,8 +395,36 @@ Module AppGlobals
     End Function
 #End Region
 
+    ''' <summary>
+    ''' Demo mode is one flag for the whole program; every holder's Changed fires when it changes.
+    ''' </summary>
     Public NotInheritable Class EventHolder
         Private Shared _handler As System.EventHandler
+        Private Shared _demoMode As Boolean = True
+
+        Public Custom Event Changed As System.EventHandler
+            AddHandler(ByVal value As System.EventHandler)
+                _handler = CType(System.Delegate.Combine(_handler, value), System.EventHandler)
+            End AddHandler
+            RemoveHandler(ByVal value As System.EventHandler)
+                _handler = CType(System.Delegate.Remove(_handler, value), System.EventHandler)
+            End RemoveHandler
+            RaiseEvent(ByVal sender As Object, ByVal e As System.EventArgs)
+                If _handler IsNot Nothing Then _handler(sender, e)
+            End RaiseEvent
+        End Event
+
+        Public Shared Function DemoMode() As Boolean
+            Return _demoMode
+        End Function
+        Public Shared Sub DemoMode(ByVal value As Boolean)
+            If value = _demoMode Then Return
+            _demoMode = value
+            If _handler IsNot Nothing Then _handler(Nothing, System.EventArgs.Empty)
+        End Sub
+        Public Shared Function IsDebugMode() As Boolean
+            Return System.Diagnostics.Debugger.IsAttached
+        End Function
     End Class
 
 End Module

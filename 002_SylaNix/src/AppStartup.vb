@@ -106,7 +106,7 @@ Friend Module AppStartup
     End Sub
     Private Sub CheckLicense()
 
-        AppGlobals.SetCurrentSystem(CreditAccount.Load(AppGlobals.GetExportPath()))
+        AppGlobals.AddBox(CreditAccount.Load(AppGlobals.GetExportPath()))
 
         If AppGlobals.GetCurrentLicense() Is Nothing OrElse (AppGlobals.GetCurrentLicense() IsNot Nothing AndAlso Not AppGlobals.GetCurrentLicense().IsRegistered() AndAlso AppGlobals.GetCurrentLicense().IsTrial()) Then
 

@@ -83,7 +83,7 @@ Public Class FormECommerceCredentials
         MyServices.GetMyForms().License.ShowDialog()
         MyServices.GetMyForms().License.unsetLicenseMode()
 
-        If MyServices.GetMyForms().License.CheckAccept.CheckState = Windows.Forms.CheckState.Unchecked Then
+        If MyServices.GetMyForms().License.CheckBoxLicenceTerms.CheckState = Windows.Forms.CheckState.Unchecked Then
             MsgBox("Se debe aceptar la licencia en la solapa Preferencias - Opciones generales", MsgBoxStyle.Information, "Licencia")
             Me.Close()
             Return False

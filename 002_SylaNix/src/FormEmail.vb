@@ -74,6 +74,10 @@ Public Class FormEmail
         Next
     End Sub
 
+    Private Sub ExitButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitButton.Click
+        Me.Close()
+    End Sub
+
     Private Sub RemoveButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RemoveButton.Click
         If lstAttachment.SelectedIndex > -1 Then _
             lstAttachment.Items.RemoveAt(lstAttachment.SelectedIndex)
@@ -175,10 +179,9 @@ Public Class FormEmail
             Loop
 
             smtp.EnableSsl = AppGlobals._users(index).SmtpServer.EnableSsl
-            ' Credentials must be set after UseDefaultCredentials. Setting UseDefaultCredentials
-            ' to True replaces Credentials with the default network credentials, so swapping these
-            ' lines would drop the typed password.
-            smtp.UseDefaultCredentials = True
+            ' Credentials must be set after UseDefaultCredentials, so that the typed password is
+            ' the one sent. False: Mono refuses default credentials, and the password replaces them.
+            smtp.UseDefaultCredentials = False
             smtp.Credentials = New System.Net.NetworkCredential(AppGlobals._users(index).DefaultEmailAddress, Mypass)
 
             If assync Then

@@ -66,7 +66,7 @@ Public Class FormPrint
         ReportTextBox.Text = String.Empty
         If e IsNot Nothing Then
             ReportTextBox.ReadOnly = False
-            ReportTextBox.Text = My.Forms.FormReport.ReportTextBox.Text
+            ReportTextBox.Text = MyServices.GetMyForms().MainForm.txtContent.Text
             ReportTextBox.AppendText(String.Empty)
             ReportTextBox.ReadOnly = True
         End If
@@ -126,11 +126,11 @@ Public Class FormPrint
     Private Sub setSignStandard()
         DoctorLabel.Text = AppGlobals.Resources.GetString("Médico") + ": " + AppGlobals._currentUserRecord.SignName
         InstitutionLabel.Text = AppGlobals._defaultLabel
-        If Not AppGlobals._currentUserRecord.Signature Is Nothing Then
+        If Not AppGlobals._currentUserRecord.ImageData Is Nothing Then
             ' Signatures of 100 bytes or fewer are ignored and the designer image stays; larger
             ' data that is not a valid image makes FromStream throw.
-            If AppGlobals._currentUserRecord.Signature.Length > 100 Then
-                Dim strmTmp As New IO.MemoryStream(AppGlobals._currentUserRecord.Signature)
+            If AppGlobals._currentUserRecord.ImageData.Length > 100 Then
+                Dim strmTmp As New IO.MemoryStream(AppGlobals._currentUserRecord.ImageData)
                 SignaturePicture.Image = Bitmap.FromStream(strmTmp)
             End If
         End If

@@ -96,6 +96,9 @@ Partial Public Class FrmMain
         Me.LbSex = New System.Windows.Forms.Label
         Me.LbName = New System.Windows.Forms.Label
         Me.LbId = New System.Windows.Forms.Label
+        Me.LbMsg = New System.Windows.Forms.Label
+        Me.Button1 = New System.Windows.Forms.Button
+        Me.pb_zoer = New System.Windows.Forms.PictureBox
         Me.GraphSheet = New SignalDisplay.GraphSheet
         Me.splitEventPanel = New System.Windows.Forms.SplitContainer
         Me.FlowLayoutPanel1 = New System.Windows.Forms.FlowLayoutPanel
@@ -136,6 +139,7 @@ Partial Public Class FrmMain
         Me.SplitContainer1.Panel2.SuspendLayout()
         Me.SplitContainer1.SuspendLayout()
         Me.PanelInfo.SuspendLayout()
+        CType(Me.pb_zoer, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.splitEventPanel.Panel1.SuspendLayout()
         Me.splitEventPanel.Panel2.SuspendLayout()
         Me.splitEventPanel.SuspendLayout()
@@ -696,6 +700,9 @@ Partial Public Class FrmMain
         Me.PanelInfo.Controls.Add(Me.LbSex)
         Me.PanelInfo.Controls.Add(Me.LbName)
         Me.PanelInfo.Controls.Add(Me.LbId)
+        Me.PanelInfo.Controls.Add(Me.LbMsg)
+        Me.PanelInfo.Controls.Add(Me.Button1)
+        Me.PanelInfo.Controls.Add(Me.pb_zoer)
         Me.PanelInfo.Location = New System.Drawing.Point(0, 0)
         Me.PanelInfo.Name = StringLookup.LookupString(-1790714986)
         Me.PanelInfo.Size = New System.Drawing.Size(775, 40)
@@ -802,6 +809,31 @@ Partial Public Class FrmMain
         Me.LbId.Size = New System.Drawing.Size(22, 13)
         Me.LbId.TabIndex = 0
         Me.LbId.Text = StringLookup.LookupString(-1790715375)
+        '
+        'LbMsg
+        '
+        Me.LbMsg.AutoSize = True
+        Me.LbMsg.Location = New System.Drawing.Point(480, 4)
+        Me.LbMsg.Name = "LbMsg"
+        Me.LbMsg.Size = New System.Drawing.Size(0, 13)
+        Me.LbMsg.TabIndex = 10
+        '
+        'Button1
+        '
+        Me.Button1.Enabled = False
+        Me.Button1.Location = New System.Drawing.Point(590, 4)
+        Me.Button1.Name = "Button1"
+        Me.Button1.Size = New System.Drawing.Size(24, 33)
+        Me.Button1.TabIndex = 11
+        Me.Button1.UseVisualStyleBackColor = True
+        '
+        'pb_zoer
+        '
+        Me.pb_zoer.Location = New System.Drawing.Point(735, 4)
+        Me.pb_zoer.Name = "pb_zoer"
+        Me.pb_zoer.Size = New System.Drawing.Size(33, 33)
+        Me.pb_zoer.TabIndex = 12
+        Me.pb_zoer.TabStop = False
         '
         'GraphSheet
         '
@@ -1225,6 +1257,7 @@ Partial Public Class FrmMain
         Me.SplitContainer1.Panel2.ResumeLayout(False)
         Me.SplitContainer1.ResumeLayout(False)
         Me.PanelInfo.ResumeLayout(False)
+        CType(Me.pb_zoer, System.ComponentModel.ISupportInitialize).EndInit()
         Me.PanelInfo.PerformLayout()
         Me.splitEventPanel.Panel1.ResumeLayout(False)
         Me.splitEventPanel.Panel2.ResumeLayout(False)
@@ -1342,6 +1375,7 @@ Partial Public Class FrmMain
     Friend WithEvents lblDestinations As System.Windows.Forms.Label
     Friend WithEvents lblHistory As System.Windows.Forms.Label
     Friend WithEvents lbDestinations As System.Windows.Forms.ListBox
+    Friend WithEvents pb_zoer As System.Windows.Forms.PictureBox
     ''' <summary>
     ''' The form's MainMenuStrip is this small history strip, not MenuMain. Keyboard menu activation
     ''' and menu merging therefore go to this strip.

@@ -3,11 +3,9 @@ Imports System.IO
 Partial Public Class FrmMain
     Inherits Form
 
-    Private WithEvents _demoSource As AppGlobals.EventHolder
-
 #Region "Form Events"
 
-    Private Sub refreshDisplay_Event(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.FormClosing, _demoSource.Changed
+    Private Sub refreshDisplay_Event(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.FormClosing, DemoSource.Changed
         Me.fillSignalDisplay()
     End Sub
 
@@ -23,8 +21,9 @@ Partial Public Class FrmMain
     ''' </summary>
     Private Sub sizeControls()
 
-		' A minimized form reports a tiny size, so no layout is computed from it.
-		If (Me.WindowState = FormWindowState.Minimized) Then
+		' A minimized form reports a tiny size, so no layout is computed from it. Nor before the
+		' window exists: a graph drawn then takes a window of its own, which Mono sizes to zero.
+		If (Me.WindowState = FormWindowState.Minimized) Or Not Me.IsHandleCreated Then
 			Exit Sub
 		End If
 
@@ -36,8 +35,8 @@ Partial Public Class FrmMain
         ' button put the button at 880.
         ButtonReport.Left = PanelInfo.Width - 1.5 * ButtonReport.Width
 
-		label_ecgSN.Left = ButtonReport.Left - label_ecgSN.Width - 10
-		label_ecgSite.Left = label_ecgSN.Left - label_ecgSite.Width - 10
+		btnNextRecording.Left = ButtonReport.Left - btnNextRecording.Width - 10
+		chRecording.Left = btnNextRecording.Left - chRecording.Width - 10
 
 
 		pb_zoer.Left = Me.PanelInfo.Width - Me.pb_zoer.Width - 20
@@ -49,7 +48,7 @@ Partial Public Class FrmMain
         GraphSheet.Width = SplitContainer1.Panel1.Width
         GraphSheet.Height = SplitContainer1.Panel1.Height - GraphSheet.Top - 2
 
-        valcor_signe.Left = Me.grafModif.Width - 90
+        btnMail.Left = Me.txtContent.Width - 90
         Me.setOverLayPosition()
         Me.setOverLayPositionBottom()
         ' Redrawn last because the plot depends on the graph sheet size set above.
@@ -100,8 +99,8 @@ Partial Public Class FrmMain
 
         _ecgLoaded = False
         _isFiltering = False
-        valcor_signe.Visible = False
-        SplitContainer2.Panel2Collapsed = Not AppGlobals.IsStageIdle()
+        btnMail.Visible = False
+        splitEventPanel.Panel2Collapsed = Not AppGlobals.IsStageIdle()
         AppGlobals._currentDocument = reader.EcgRead()
         If AppGlobals._currentDocument Is Nothing Then
             ' On a failed read no document stays loaded, and the flags and overlay reset above
@@ -111,7 +110,7 @@ Partial Public Class FrmMain
         End If
 
         Me.loadECGMemory()
-        Me.setPanelText(tabPanel)
+        Me.setPanelText(txtContent)
     End Sub
 #End Region
 
@@ -121,9 +120,9 @@ Partial Public Class FrmMain
         If (AppGlobals._currentDocument Is Nothing) Then
             Exit Sub
         End If
-        menuVisual_saveEcgToFile.Enabled = True
-        menuVisual_saveCanalToFile.Enabled = True
-        valcor_signe.Visible = _ecgLoaded
+        MenuBar8Item1.Enabled = True
+        btnRun.Enabled = True
+        btnMail.Visible = _ecgLoaded
         If Not AppGlobals._currentDocument.Header Is Nothing Then
             ' The buffer size follows the sample rate of the loaded header.
             AppGlobals._maxBufferSize = AppGlobals._currentDocument.Header.SampleRate
@@ -139,10 +138,10 @@ Partial Public Class FrmMain
         Me.fillSignalDisplay()
 
         If Not (AppGlobals._currentDocument Is Nothing) Then
-            menuAnotacions_patologic.Enabled = True
-            menuVisual_zoomPatologic.Enabled = True
-            menuVisual_saveEcgToFile.Enabled = True
-            menuVisual_saveCanalToFile.Enabled = True
+            MenuBar8Item2.Enabled = True
+            btnWalk.Enabled = True
+            MenuBar8Item1.Enabled = True
+            btnRun.Enabled = True
         End If
     End Sub
 
@@ -184,17 +183,17 @@ Partial Public Class FrmMain
     Private Sub fillLabelSiteEcgPacientData(ByVal cdata As DocumentInfo)
         ' Captions are reset on every call so values appended below do not pile up across records.
         ' Passing Nothing leaves only the captions.
-        LbPatient.Text = AppGlobals.Resources.GetString(StringLookup.LookupString(-1790732407)) + StringLookup.LookupString(-1790715489)
+        LbId.Text = AppGlobals.Resources.GetString(StringLookup.LookupString(-1790732407)) + StringLookup.LookupString(-1790715489)
         LbName.Text = AppGlobals.Resources.GetString(StringLookup.LookupString(-1790715500)) + StringLookup.LookupString(-1790715489)
         LbSex.Text = AppGlobals.Resources.GetString(StringLookup.LookupString(-1790715507)) + StringLookup.LookupString(-1790715489)
         LbAge.Text = AppGlobals.Resources.GetString(StringLookup.LookupString(-1790715522)) + StringLookup.LookupString(-1790715489)
         LbPeso.Text = AppGlobals.Resources.GetString(StringLookup.LookupString(-1790709601)) + StringLookup.LookupString(-1790715489)
         LbAltura.Text = AppGlobals.Resources.GetString(StringLookup.LookupString(-1790709624)) + StringLookup.LookupString(-1790715489)
-        LbDate.Text = AppGlobals.Resources.GetString(StringLookup.LookupString(-1790715532)) + StringLookup.LookupString(-1790715489)
-        label_ecgSite.Text = StringLookup.LookupString(-1790722624)
+        Label7.Text = AppGlobals.Resources.GetString(StringLookup.LookupString(-1790715532)) + StringLookup.LookupString(-1790715489)
+        chRecording.Text = StringLookup.LookupString(-1790722624)
         If Not (cdata Is Nothing) Then
             ' The patient id replaces the caption instead of being appended to it.
-            LbPatient.Text = cdata.PatientId
+            LbId.Text = cdata.PatientId
             Dim fecha As String
             Dim siteData() As String
             LbName.Text = LbName.Text & cdata.PatientName
@@ -206,17 +205,17 @@ Partial Public Class FrmMain
             ' RecordDate needs at least 14 characters. Characters 0–3, 4–5, 6–7, 8–9 and 10–11 are
             ' joined with separators. A shorter value or Nothing leaves only the caption.
             If Not fecha Is Nothing AndAlso fecha.Length >= 14 Then
-                LbDate.Text = LbDate.Text & fecha.Substring(0, 4) & StringLookup.LookupString(-1790722624) & fecha.Substring(4, 2) & StringLookup.LookupString(-1790722624) & fecha.Substring(6, 2) & StringLookup.LookupString(-1790737674) & fecha.Substring(8, 2) & StringLookup.LookupString(-1790736967) & fecha.Substring(10, 2)
+                Label7.Text = Label7.Text & fecha.Substring(0, 4) & StringLookup.LookupString(-1790722624) & fecha.Substring(4, 2) & StringLookup.LookupString(-1790722624) & fecha.Substring(6, 2) & StringLookup.LookupString(-1790737674) & fecha.Substring(8, 2) & StringLookup.LookupString(-1790736967) & fecha.Substring(10, 2)
             End If
             If AppGlobals.IsStageIdle() Then
                 ' The site name is element 1 of the lookup result, so a non-Nothing result must
                 ' have at least two elements.
                 siteData = CentralService.LookupCenter(AppGlobals._serviceName, AppGlobals._currentKey)
                 If Not siteData Is Nothing Then
-                    label_ecgSite.Text = siteData(1)
+                    chRecording.Text = siteData(1)
                 End If
             ElseIf AppGlobals.IsStageBusy() Then
-                label_ecgSite.Text = MyServices.GetMyForms().GetRcboForm().getLocalSiteBox()
+                chRecording.Text = MyServices.GetMyForms().GetRcboForm().getLocalSiteBox()
             End If
         End If
 
@@ -230,16 +229,16 @@ Partial Public Class FrmMain
     ''' </summary>
     Private Sub allEcgOnMemory(ByVal cdata As DocumentInfo)
         If cdata Is Nothing Then
-            Me.menuAnotacions_patologic.Enabled = False
-            Me.valcor_signe.Visible = False
-            Me.grafModif.Clear()
+            Me.MenuBar8Item2.Enabled = False
+            Me.btnMail.Visible = False
+            Me.txtContent.Clear()
             Exit Sub
         End If
         If cdata.Annotations Is Nothing Then
             Exit Sub
         End If
 
-        Me.grafModif.Clear()
+        Me.txtContent.Clear()
 
         Dim modifiedText As String
         Dim total As Long = cdata.Annotations.Count
@@ -261,15 +260,15 @@ Partial Public Class FrmMain
             ' Skips empty idents and translations equal to the looked-up marker. The separator
             ' goes only between entries, never before the first.
             If Not m.Ident = String.Empty And Not modifiedText = StringLookup.LookupString(-1790737674) Then
-                If Not Me.grafModif.Text = String.Empty Then
-                    Me.grafModif.AppendText(StringLookup.LookupString(-1790716168))
+                If Not Me.txtContent.Text = String.Empty Then
+                    Me.txtContent.AppendText(StringLookup.LookupString(-1790716168))
                 End If
-                Me.grafModif.AppendText(modifiedText)
+                Me.txtContent.AppendText(modifiedText)
             End If
         Next
 
-        Me.grafModif.Enabled = True
-        Me.menuAnotacions_patologic.Enabled = True
+        Me.txtContent.Enabled = True
+        Me.MenuBar8Item2.Enabled = True
     End Sub
 
     ''' <summary>
@@ -281,8 +280,8 @@ Partial Public Class FrmMain
         If Not (pt Is Nothing) Then
             str = StringLookup.LookupString(-1790709655) + pt.Header.Frequency.ToString + StringLookup.LookupString(-1790709665) + pt.Header.Gain.ToString + StringLookup.LookupString(-1790733352) + pt.Header.HighPass.ToString + StringLookup.LookupString(-1790733352) + pt.Header.HighPassMax.ToString + StringLookup.LookupString(-1790709704) + pt.Header.LowPass.ToString + StringLookup.LookupString(-1790709707) + pt.Header.Notch.ToString + StringLookup.LookupString(-1790709742) + pt.Header.NotchText.ToString + StringLookup.LookupString(-1790733352) + pt.Header.Threshold.ToString + StringLookup.LookupString(-1790715670)
         End If
-        lineaTemps.Text = str
-        lineaTemps.Left = Me.Width - lineaTemps.Width - 5
+        Label1.Text = str
+        Label1.Left = Me.Width - Label1.Width - 5
     End Sub
 
 #End Region
@@ -294,7 +293,7 @@ Partial Public Class FrmMain
         ' 0.5 gives 1 / 0.5 * 5 = 10. A zero _amplitudeFactor makes Decimal.Divide throw.
         Dim MostrSignal As String = Str(1000 / _displayLimit * 5) & StringLookup.LookupString(-1790715680) & Str(Decimal.Divide(1D, _amplitudeFactor) * 5) & StringLookup.LookupString(-1790715694)
 
-        Me.label_mostrats.Text = MostrSignal
+        Me.Label2.Text = MostrSignal
 
     End Sub
 
@@ -303,7 +302,7 @@ Partial Public Class FrmMain
 
 #Region "Buffer reading functions"
 
-    Private Sub timerPal_tick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub timerPal_tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UpdateTimer.Tick
 
 
     End Sub
@@ -349,7 +348,7 @@ Partial Public Class FrmMain
 
 #Region "Menu Fitxer"
 
-    Private Sub menuFitxer_LlegirServidorRemmotCGT_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub menuFitxer_LlegirServidorRemmotCGT_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenMenu.Click
         Me.showRcboForm()
 
 
@@ -364,7 +363,7 @@ Partial Public Class FrmMain
         MyServices.GetMyForms().GetRcboForm().Show()
     End Sub
 
-    Private Sub menuFitxer_sortir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub menuFitxer_sortir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuExit.Click
         Close()
     End Sub
 
@@ -414,14 +413,14 @@ Partial Public Class FrmMain
 #Region "Parametres - Velocitat"
 
     Private Sub fillChannelDisplayMenu()
-        menuVisual_gainsDisplay.CheckState = CheckState.Unchecked
-        menuVisual_sepratedDisplay.CheckState = CheckState.Unchecked
+        MenuBar2Item1.CheckState = CheckState.Unchecked
+        MenuBar2Item2.CheckState = CheckState.Unchecked
 
         Select Case Me._currentPage
             Case 1
-                menuVisual_gainsDisplay.CheckState = CheckState.Checked
+                MenuBar2Item1.CheckState = CheckState.Checked
             Case 2
-                menuVisual_sepratedDisplay.CheckState = CheckState.Checked
+                MenuBar2Item2.CheckState = CheckState.Checked
         End Select
     End Sub
 
@@ -474,38 +473,38 @@ Partial Public Class FrmMain
     End Sub
 
     Private Sub fillMenuScale()
-        menuVisual_0425pdmicro.CheckState = CheckState.Unchecked
-        menuVisual_0650pdmicro.CheckState = CheckState.Unchecked
-        menuVisual_0800pdmicro.CheckState = CheckState.Unchecked
-        menuVisual_1000pdmicro.CheckState = CheckState.Unchecked
-        menuVisual_1200pdmicro.CheckState = CheckState.Unchecked
-        menuVisual_1400pdmicro.CheckState = CheckState.Unchecked
-        menuVisual_1600pdmicro.CheckState = CheckState.Unchecked
-        menuVisual_valorp0650pdmicro.CheckState = CheckState.Unchecked
+        MenuZoomItem1.CheckState = CheckState.Unchecked
+        MenuZoomItem2.CheckState = CheckState.Unchecked
+        MenuZoomItem3.CheckState = CheckState.Unchecked
+        MenuZoomItem4.CheckState = CheckState.Unchecked
+        MenuZoomItem5.CheckState = CheckState.Unchecked
+        MenuZoomItem6.CheckState = CheckState.Unchecked
+        MenuZoomItem7.CheckState = CheckState.Unchecked
+        MenuZoomItem8.CheckState = CheckState.Unchecked
         Dim s1 As Decimal = _savedPriceB
         Select Case s1
             Case 0.4D
-                menuVisual_0425pdmicro.CheckState = CheckState.Checked
+                MenuZoomItem1.CheckState = CheckState.Checked
             Case 0.6D
-                menuVisual_0650pdmicro.CheckState = CheckState.Checked
+                MenuZoomItem2.CheckState = CheckState.Checked
             Case 0.8D
-                menuVisual_0800pdmicro.CheckState = CheckState.Checked
+                MenuZoomItem3.CheckState = CheckState.Checked
             Case 1D
-                menuVisual_1000pdmicro.CheckState = CheckState.Checked
+                MenuZoomItem4.CheckState = CheckState.Checked
             Case 1.2D
-                menuVisual_1200pdmicro.CheckState = CheckState.Checked
+                MenuZoomItem5.CheckState = CheckState.Checked
             Case 1.4D
-                menuVisual_1400pdmicro.CheckState = CheckState.Checked
+                MenuZoomItem6.CheckState = CheckState.Checked
             Case 1.6D
-                menuVisual_1600pdmicro.CheckState = CheckState.Checked
+                MenuZoomItem7.CheckState = CheckState.Checked
             Case Else
-                menuVisual_valorp0650pdmicro.CheckState = CheckState.Unchecked
+                MenuZoomItem8.CheckState = CheckState.Unchecked
         End Select
         ' Shows the scale in hundredths, truncated by Int. For example, 1.25 shows 125 and 0.655
         ' shows 65.
-        label_escala0.Text = StringLookup.LookupString(-1790708074) + Str(Int(Me._savedPriceB * 100)) + StringLookup.LookupString(-1790728853)
+        MenuZoom.Text = StringLookup.LookupString(-1790708074) + Str(Int(Me._savedPriceB * 100)) + StringLookup.LookupString(-1790728853)
 
-        Me.textBoxValorScale.Text = Trim(Str(Int(Me._savedPriceB * 100)))
+        Me.ZoomComboBox.Text = Trim(Str(Int(Me._savedPriceB * 100)))
     End Sub
 #End Region
 
@@ -542,31 +541,31 @@ Partial Public Class FrmMain
 
 #Region "Menu Visual"
 
-    Private Sub menu_setEcg_seleccionSensibilitat400_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub menu_setEcg_seleccionSensibilitat400_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuTemp400.Click
         Me.setNewSpeed(400)
     End Sub
 
-    Private Sub Menu_setEcg_seleccionSensibilitat200_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Menu_setEcg_seleccionSensibilitat200_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuTemp200.Click
         Me.setNewSpeed(200)
     End Sub
 
-    Private Sub Menu_setEcg_seleccionSensibilitat100_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Menu_setEcg_seleccionSensibilitat100_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuTemp100.Click
         setNewSpeed(100)
     End Sub
 
-    Private Sub Menu_setEcg_seleccionSensibilitat50_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Menu_setEcg_seleccionSensibilitat50_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuTemp50.Click
         setNewSpeed(50)
     End Sub
 
-    Private Sub Menu_setEcg_seleccionSensibilitatMasAltaPg_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Menu_setEcg_seleccionSensibilitatMasAltaPg_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuAmplitude025.Click
         Me.setNewScaleml(0.25D)
     End Sub
 
-    Private Sub Menu_setEcg_seleccionSensibilitatAltaPg_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Menu_setEcg_seleccionSensibilitatAltaPg_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuAmplitude05.Click
         Me.setNewScaleml(0.5D)
     End Sub
 
-    Private Sub menu_setEcg_seleccionSensibilitadMediaPg_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub menu_setEcg_seleccionSensibilitadMediaPg_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuAmplitude1.Click
         Me.setNewScaleml(1D)
     End Sub
 
@@ -579,22 +578,22 @@ Partial Public Class FrmMain
     ''' panel is shown.
     ''' </summary>
     Private Sub setOverLayPosition()
-        lineaTemps.Left = Me.Width - lineaTemps.Width - 5
-        lineaTemps.Top = Me.Height - 80
+        Label1.Left = Me.Width - Label1.Width - 5
+        Label1.Top = Me.Height - 80
         If Not (SplitContainer1.Panel2Collapsed) Then
-            lineaTemps.Top = lineaTemps.Top - tableValues.Height
+            Label1.Top = Label1.Top - splitEventPanel.Height
         End If
     End Sub
 
     Private Sub setOverLayPositionBottom()
-        label_mostrats.Left = 1
-        label_mostrats.Top = Me.Height - 80
+        Label2.Left = 1
+        Label2.Top = Me.Height - 80
         If Not (SplitContainer1.Panel2Collapsed) Then
-            label_mostrats.Top = label_mostrats.Top - tableValues.Height
+            Label2.Top = Label2.Top - splitEventPanel.Height
         End If
     End Sub
 
-    Private Sub Save_Panel(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Save_Panel(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuBar5.Click
         ' Toggles the lower panel, then redoes the graph sheet layout and the overlays for the new
         ' free height.
         SplitContainer1.Panel2Collapsed = Not (SplitContainer1.Panel2Collapsed)
@@ -607,7 +606,7 @@ Partial Public Class FrmMain
         setOverLayPositionBottom()
     End Sub
 
-    Private Sub menuVisual_showEzi_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub menuVisual_showEzi_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuBar8Item3.Click
         MyServices.GetMyForms().GetSyntaxForm().Show()
     End Sub
 
@@ -619,7 +618,7 @@ Partial Public Class FrmMain
 
 #Region "Buttons"
 
-    Private Sub menuVisual_print_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub menuVisual_print_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuFileItem3.Click
         Dim frm As Form = Me
         Dim ctl As Control = Me.SplitContainer1.Panel1
         Dim preview As Boolean = False
@@ -627,7 +626,7 @@ Partial Public Class FrmMain
         SystemHelpers.SaveControlScreenshot(frm, ctl, preview, fileName)
     End Sub
 
-    Private Sub menu_print_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub menu_print_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuFileItem2.Click
         Dim printPreview As FormPrint = MyServices.GetMyForms().GetPrintForm()
         Dim p As New Point(0, 0)
         printPreview.Location = p
@@ -639,7 +638,7 @@ Partial Public Class FrmMain
         End If
     End Sub
 
-    Private Sub menuOptions_afmDisplay_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub menuOptions_afmDisplay_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuBar8Item2.Click, btnWalk.Click
         ' Toggled before the rebuild so the annotations are redrawn in the new mode.
         _isFiltering = Not (_isFiltering)
         If Not AppGlobals._currentDocument Is Nothing Then
@@ -651,7 +650,7 @@ Partial Public Class FrmMain
 
 #Region "Open Files"
 
-    Private Sub menuFitxer_guardaArxivActual_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub menuFitxer_guardaArxivActual_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuBar8Item1.Click, btnRun.Click
         Me.saveAndChangeFile()
     End Sub
 
@@ -659,14 +658,14 @@ Partial Public Class FrmMain
         Try
             ' Saving controls are disabled during the save and re-enabled at the end even if
             ' saving fails.
-            menuAnotacions_patologic.Enabled = False
-            menuVisual_zoomPatologic.Enabled = False
-            menuVisual_saveEcgToFile.Enabled = False
-            menuVisual_saveCanalToFile.Enabled = False
+            MenuBar8Item2.Enabled = False
+            btnWalk.Enabled = False
+            MenuBar8Item1.Enabled = False
+            btnRun.Enabled = False
             ' The marker is removed before saving, so the note stored in the job list lacks it.
-            grafModif.Text = grafModif.Text.Replace(StringLookup.LookupString(-1790708136), String.Empty)
-            SplitContainer2.Panel2.Enabled = False
-            SplitContainer3.Panel2.Enabled = False
+            txtContent.Text = txtContent.Text.Replace(StringLookup.LookupString(-1790708136), String.Empty)
+            splitEventPanel.Panel2.Enabled = False
+            splitCommunicationArea.Panel2.Enabled = False
             ' If the save throws, changeVisibility is skipped and the current record stays on
             ' screen.
             Me.saveCurrentFile()
@@ -676,11 +675,11 @@ Partial Public Class FrmMain
         End Try
         Try
             ' Errors from updating the panel are swallowed.
-            Me.updatePanel(tabPanel)
+            Me.setPanelText(txtContent)
         Catch ex As Exception
         End Try
-        SplitContainer2.Panel2.Enabled = True
-        SplitContainer3.Panel2.Enabled = True
+        splitEventPanel.Panel2.Enabled = True
+        splitCommunicationArea.Panel2.Enabled = True
     End Sub
 
     Private Sub changeVisibility()
@@ -805,12 +804,12 @@ Partial Public Class FrmMain
                 ' An existing job is updated in place. A new job is queued only when the central
                 ' service returns data for the key, using its elements 0 and 1.
                 If (indexInList <> -1) Then
-                    AppGlobals._pendingJobs(indexInList).Note = grafModif.Text
+                    AppGlobals._pendingJobs(indexInList).Note = txtContent.Text
                     AppGlobals._pendingJobs(indexInList).Ecg = AppGlobals._currentDocument
                 Else
                     Dim idList() As String = CentralService.LookupCenter(AppGlobals._serviceName, AppGlobals._currentKey)
                     If Not idList Is Nothing Then
-                        Dim tratFl As New PendingJob(AppGlobals._currentDocument, filenameOrigin, idList(0), idList(1), AppGlobals._currentKey, AppGlobals._scanState.GetFileName(), grafModif.Text)
+                        Dim tratFl As New PendingJob(AppGlobals._currentDocument, filenameOrigin, idList(0), idList(1), AppGlobals._currentKey, AppGlobals._scanState.GetFileName(), txtContent.Text)
                         AppGlobals._pendingJobs.Add(tratFl)
                         Me.RefreshOutboxList()
                     End If

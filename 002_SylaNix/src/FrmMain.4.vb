@@ -2,21 +2,21 @@ Partial Public Class FrmMain
     Inherits System.Windows.Forms.Form
 
     Private Sub RefreshOutboxList()
-        cboOutbox.Items.Clear()
+        lbDestinations.Items.Clear()
 
-        ' List entries are added in _pendingJobs order, so a SelectedIndex in cboOutbox can be
+        ' List entries are added in _pendingJobs order, so a SelectedIndex in lbDestinations can be
         ' used directly as an index into _pendingJobs. The open and delete handlers rely on this.
         For i = 0 To AppGlobals._pendingJobs.Count - 1
-            cboOutbox.Items.Add(AppGlobals._pendingJobs.Item(i).ecgFile _
+            lbDestinations.Items.Add(AppGlobals._pendingJobs.Item(i).ecgFile _
                                   .Replace(StringLookup.LookupString(-1790715078), StringLookup.LookupString(-1790717142)) _
                                   .Replace(StringLookup.LookupString(-1790728175), String.Empty) _
                                   .Replace("^"c, ":"c))
         Next
 
-        lblmem1.Text = Trim(Str(cboOutbox.Items.Count))
+        lblHistory.Text = Trim(Str(lbDestinations.Items.Count))
 
-        If cboOutbox.Items.Count > 0 Then
-            cboOutbox.SetSelected(cboOutbox.Items.Count - 1, True)
+        If lbDestinations.Items.Count > 0 Then
+            lbDestinations.SetSelected(lbDestinations.Items.Count - 1, True)
         End If
     End Sub
 
@@ -37,7 +37,7 @@ Partial Public Class FrmMain
         ' The outbox list stays disabled while sending because the ProcessMessages calls let other
         ' UI events run. Opening or deleting an item would call RemoveAt and shift the indices
         ' held in startIndexRemove.
-        cboOutbox.Enabled = False
+        lbDestinations.Enabled = False
 
         Try
             ' Each pass sends one e-mail to the recipient of the first pending job, and only a
@@ -53,8 +53,8 @@ Partial Public Class FrmMain
                 startIndexRemove.Clear()
 
                 My.Forms.FormEmail.resetToNewEmail()
-                My.Forms.FormSendingEmail.Show()
-                btnStopSendingEmails.Visible = True
+                My.Forms.FormMsg.Show()
+                lblDestinations.Visible = True
 
                 ' Collect every pending job addressed to the same recipient into one e-mail. Each
                 ' match is added as an attachment and its index is recorded for removal once the
@@ -62,26 +62,26 @@ Partial Public Class FrmMain
                 For i = 0 To AppGlobals._pendingJobs.Count - 1
                     If processed >= count Then Exit For
 
-                    My.Forms.FormSendingEmail.setMsg(part1)
+                    My.Forms.FormMsg.setMsg(part1)
 
                     If AppGlobals._pendingJobs.Item(i).emailTo = reciever Then
                         part1 = part1 & StringLookup.LookupString(-1790708307) & AppGlobals._pendingJobs.Item(i).ecgDataFile.ecgName
 
-                        My.Forms.FormSendingEmail.setMsg(part1)
+                        My.Forms.FormMsg.setMsg(part1)
 
-                        My.Forms.FormEmail.lbAttachments.Items.Add(Trim(Application.StartupPath & StringLookup.LookupString(-1790708179)) & AppGlobals._pendingJobs.Item(i).ecgFile)
+                        My.Forms.FormEmail.lstAttachment.Items.Add(Trim(Application.StartupPath & StringLookup.LookupString(-1790708179)) & AppGlobals._pendingJobs.Item(i).ecgFile)
                         part2 = part2 & AppGlobals._pendingJobs.Item(i).ecgDataFile.ecgName & StringLookup.LookupString(-1790717142)
                         startIndexRemove.Add(i)
                         processed = processed + 1
                     End If
 
-                    My.Forms.FormEmail.tbSubject.Text = part2
-                    My.Forms.FormEmail.tbEmailTo.Text = reciever
-                    My.Forms.FormEmail.rtbEmailBody.Text = AppGlobals._pendingJobs.Item(0).sender
+                    My.Forms.FormEmail.SubjectTextBox.Text = part2
+                    My.Forms.FormEmail.ToTextBox.Text = reciever
+                    My.Forms.FormEmail.MessageTextBox.Text = AppGlobals._pendingJobs.Item(0).sender
                 Next
 
                 part1 = part1 & StringLookup.LookupString(-1790708331) & i & StringLookup.LookupString(-1790708358)
-                My.Forms.FormSendingEmail.setMsg(part1)
+                My.Forms.FormMsg.setMsg(part1)
 
                 If My.Forms.FormEmail.sendEmail(True) Then
                     ' Clear the error flag before waiting, so the check below reads the result of
@@ -96,7 +96,7 @@ Partial Public Class FrmMain
                 End If
 
                 If Not My.Forms.FormEmail.sendEmailError Then
-                    My.Forms.FormSendingEmail.setMsg(part1 & StringLookup.LookupString(-1790708398))
+                    My.Forms.FormMsg.setMsg(part1 & StringLookup.LookupString(-1790708398))
 
                     Dim ecgPersist As New CentralService(AppGlobals._appFolderPath)
                     ' Walk the collected indices from last to first: they were added in ascending
@@ -117,41 +117,41 @@ Partial Public Class FrmMain
                     Next I4
                     ecgPersist.Close()
 
-                    btnStopSendingEmails.Text = StringLookup.LookupString(-1790708430)
+                    lblDestinations.Text = StringLookup.LookupString(-1790708430)
                     SetSendingState(True)
                 Else
-                    My.Forms.FormSendingEmail.setMsg(part1 & StringLookup.LookupString(-1790708445))
-                    btnStopSendingEmails.Text = StringLookup.LookupString(-1790708476)
+                    My.Forms.FormMsg.setMsg(part1 & StringLookup.LookupString(-1790708445))
+                    lblDestinations.Text = StringLookup.LookupString(-1790708476)
                     SetSendingState(False)
                     Exit Do
                 End If
             Loop
         Catch ex As Exception
-            My.Forms.FormSendingEmail.setMsg(StringLookup.LookupString(-1790708489))
-            btnStopSendingEmails.Text = StringLookup.LookupString(-1790708476)
+            My.Forms.FormMsg.setMsg(StringLookup.LookupString(-1790708489))
+            lblDestinations.Text = StringLookup.LookupString(-1790708476)
             Call SetSendingState(False)
         End Try
 
-        My.Forms.FormSendingEmail.Hide()
+        My.Forms.FormMsg.Hide()
         Call RefreshOutboxList()
-        cboOutbox.Enabled = True
+        lbDestinations.Enabled = True
     End Sub
 
     ''' <summary>
-    ''' OnClearOutputClick undoes this: it restores white and black and stops timerOutboxStatus.
+    ''' OnClearOutputClick undoes this: it restores white and black and stops ChronoTimer.
     ''' </summary>
     Private Sub SetSendingState(ByVal success As Boolean)
         If success Then
-            cboOutbox.BackColor = Color.FromArgb(192, 255, 192) 'light green
-            btnStopSendingEmails.ForeColor = Color.Blue
+            lbDestinations.BackColor = Color.FromArgb(192, 255, 192) 'light green
+            lblDestinations.ForeColor = Color.Blue
         Else
-            cboOutbox.BackColor = Color.Tomato
-            btnStopSendingEmails.ForeColor = Color.Red
+            lbDestinations.BackColor = Color.Tomato
+            lblDestinations.ForeColor = Color.Red
         End If
-        cboOutbox.Refresh()
-        btnStopSendingEmails.Refresh()
+        lbDestinations.Refresh()
+        lblDestinations.Refresh()
         Call SystemHelpers.ProcessMessages()
-        timerOutboxStatus.Enabled = True
+        ChronoTimer.Enabled = True
     End Sub
 
     Private Function GetRecordIndex(ByVal recordName As String) As Integer
@@ -180,7 +180,7 @@ Partial Public Class FrmMain
         End If
     End Function
 
-    Private Sub OnSaveReportClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnSaveReportClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuFileItem4.Click
         Call SaveReportAs(True)
     End Sub
 
@@ -234,7 +234,7 @@ Partial Public Class FrmMain
         pdf.InitPDF(StringLookup.LookupString(-1790732174), StringLookup.LookupString(-1790708566))
 
         Dim copyName As String
-        ' The label is printed only when the menuTimestamp option (_isEnabled) is on.
+        ' The label is printed only when the MenuBar8Item5Sub1 option (_isEnabled) is on.
         copyName = IIf(AppGlobals._isEnabled, AppGlobals._defaultLabel, String.Empty)
 
         pdf.CreateECGPdf(pdfName, clinic, copyName, _
@@ -255,45 +255,45 @@ Partial Public Class FrmMain
         Return pdfName
     End Function
 
-    Private Sub OnGainPreset12Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Call SetGain(1.2D)
+    Private Sub OnGainPreset12Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuZoomItem5.Click
+        Call setScale(1.2D)
     End Sub
 
-    Private Sub OnGainPreset1Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Call SetGain(1D)
+    Private Sub OnGainPreset1Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuZoomItem4.Click
+        Call setScale(1D)
     End Sub
 
-    Private Sub OnGainPreset04Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Call SetGain(0.4D)
+    Private Sub OnGainPreset04Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuZoomItem1.Click
+        Call setScale(0.4D)
     End Sub
 
-    Private Sub OnGainPreset06Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Call SetGain(0.6D)
+    Private Sub OnGainPreset06Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuZoomItem2.Click
+        Call setScale(0.6D)
     End Sub
 
-    Private Sub OnGainPreset08Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Call SetGain(0.8D)
+    Private Sub OnGainPreset08Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuZoomItem3.Click
+        Call setScale(0.8D)
     End Sub
 
-    Private Sub OnGainPreset14Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Call SetGain(1.4D)
+    Private Sub OnGainPreset14Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuZoomItem6.Click
+        Call setScale(1.4D)
     End Sub
 
-    Private Sub OnGainPreset16Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Call SetGain(1.6D)
+    Private Sub OnGainPreset16Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuZoomItem7.Click
+        Call setScale(1.6D)
     End Sub
 
-    Private Sub OnCustomGainClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        ' txtSizePrint holds a percentage, so "120" gives a gain of 1.2. Val returns 0 for text
+    Private Sub OnCustomGainClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ZoomComboBox.SelectedIndexChanged
+        ' ZoomComboBox holds a percentage, so "120" gives a gain of 1.2. Val returns 0 for text
         ' that is not numeric, which gives a gain of 0.
-        Call SetGain(CDec(Val(txtSizePrint.Text) / 100))
+        Call setScale(CDec(Val(ZoomComboBox.Text) / 100))
     End Sub
 
     Private Sub OnSaveToolClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Call SaveReportAs(True)
     End Sub
 
-    Private Sub OnShowAccountClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnShowAccountClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuBar10Item5.Click
         Call ShowAccountDialog()
     End Sub
 
@@ -325,7 +325,7 @@ Partial Public Class FrmMain
                 Me.Visible = True
             End If
 
-            timerMain.Enabled = True
+            UpdateTimer.Enabled = True
         Else
             AppGlobals._loadFailed = True
             ' Application.Exit does not leave this handler, so the lines after End If still run on
@@ -342,24 +342,24 @@ Partial Public Class FrmMain
 
     Public Sub setReportAutocomplete()
         Dim values As New AutoCompleteStringCollection
-        For Each C As String In My.Forms.FormTemplates.translationRecords()
+        For Each C As String In My.Forms.FormTable.translationRecords()
             values.Add(C)
         Next
         txtAutoComplete.AutoCompleteSource = AutoCompleteSource.CustomSource
         txtAutoComplete.AutoCompleteCustomSource.Clear()
         txtAutoComplete.AutoCompleteCustomSource = values
         txtAutoComplete.AutoCompleteMode = AutoCompleteMode.SuggestAppend
-        txtAutoComplete.Font = rtbReport.Font
+        txtAutoComplete.Font = txtContent.Font
     End Sub
 
     Private Sub UpdateAutocompletePosition()
-        txtAutoComplete.Width = rtbReport.Width - 19
-        txtAutoComplete.Left = rtbReport.Left + 4
+        txtAutoComplete.Width = txtContent.Width - 19
+        txtAutoComplete.Left = txtContent.Left + 4
 
-        Dim c As Integer = rtbReport.SelectionStart
-        Dim L As Integer = rtbReport.GetLineFromCharIndex(c)
+        Dim c As Integer = txtContent.SelectionStart
+        Dim L As Integer = txtContent.GetLineFromCharIndex(c)
 
-        ' Places the box over the caret's line. This assumes rtbReport lines have the textbox's
+        ' Places the box over the caret's line. This assumes txtContent lines have the textbox's
         ' height, which is why setReportAutocomplete gives both the same font.
         txtAutoComplete.Top = (L * txtAutoComplete.Height) + 2
 
@@ -370,12 +370,12 @@ Partial Public Class FrmMain
         ' separator itself is skipped. If the separator is found at position 4 of a 7-character
         ' text, the last 3 characters are taken. When it is not found, InStrRev returns 0 and the
         ' whole text is taken.
-        Dim pattern As String = rtbReport.Text.Substring(InStrRev(rtbReport.Text, StringLookup.LookupString(-1790733119)))
+        Dim pattern As String = txtContent.Text.Substring(InStrRev(txtContent.Text, StringLookup.LookupString(-1790733119)))
 
-        If pattern = String.Empty Then pattern = rtbReport.Text.Substring(InStrRev(rtbReport.Text, StringLookup.LookupString(-1790716168)))
+        If pattern = String.Empty Then pattern = txtContent.Text.Substring(InStrRev(txtContent.Text, StringLookup.LookupString(-1790716168)))
 
-        ' The partial word is moved out of rtbReport into txtAutoComplete, which completes it.
-        rtbReport.Text = rtbReport.Text.Substring(0, rtbReport.Text.Length - pattern.Length)
+        ' The partial word is moved out of txtContent into txtAutoComplete, which completes it.
+        txtContent.Text = txtContent.Text.Substring(0, txtContent.Text.Length - pattern.Length)
         txtAutoComplete.Text = Trim(pattern)
         txtAutoComplete.Focus()
         txtAutoComplete.SelectionStart = txtAutoComplete.Text.Length
@@ -407,15 +407,15 @@ Partial Public Class FrmMain
         End If
     End Sub
 
-    Private Sub OnOpenSettingsClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnOpenSettingsClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuBar10Item3.Click
         My.Forms.FormSettings.Show(Me)
     End Sub
 
-    Private Sub OnPrintClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Call PrintEcg()
+    Private Sub OnPrintClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonReport.Click
+        Call menu_print_Click(sender, e)
     End Sub
 
-    Private Sub OnPrintReportClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnPrintReportClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSittedUp.Click, MenuBar9Item1.Click
         Call PrintCurrentReport()
     End Sub
 
@@ -432,7 +432,7 @@ Partial Public Class FrmMain
                     stamp.Substring(8, 2) & StringLookup.LookupString(-1790736967) & _
                     stamp.Substring(10, 2)
 
-            My.Forms.FormEmail.tbSubject.Text = StringLookup.LookupString(-1790708651) & AppGlobals._currentDocument.ecgName & _
+            My.Forms.FormEmail.SubjectTextBox.Text = StringLookup.LookupString(-1790708651) & AppGlobals._currentDocument.ecgName & _
                     StringLookup.LookupString(-1790717142) & AppGlobals._currentDocument.ecgFileName & _
                     StringLookup.LookupString(-1790717142) & stamp
 
@@ -444,8 +444,8 @@ Partial Public Class FrmMain
                                            Trim(AppGlobals._currentDocument.ecgFileName) & StringLookup.LookupString(-1790715078) & _
                                            Trim(stamp), True, String.Empty)
 
-            My.Forms.FormEmail.lbAttachments.Items.Clear()
-            My.Forms.FormEmail.lbAttachments.Items.Add(pdfFile)
+            My.Forms.FormEmail.lstAttachment.Items.Clear()
+            My.Forms.FormEmail.lstAttachment.Items.Add(pdfFile)
         End If
 
         ' FormEmail opens even with no current document, in which case it has no attachment.
@@ -456,11 +456,11 @@ Partial Public Class FrmMain
         Close()
     End Sub
 
-    Private Sub OnConnectClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnConnectClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuBar10Item2.Click
         Call ShowLoginOrConfirm()
     End Sub
 
-    Private Sub OnReconnectClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnReconnectClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRest.Click
         Call ShowLoginOrConfirm()
     End Sub
 
@@ -475,7 +475,7 @@ Partial Public Class FrmMain
             My.Forms.FormServiceCentral.Show()
             My.Forms.FormServiceCentral.Refresh()
             My.Forms.FormServiceCentral.loadServiceCentral(AppGlobals._usesCustomPath)
-            Call loadServiceStatus(pnlStatus)
+            Call loadServiceStatus(PanelInfo)
         End If
     End Sub
 
@@ -489,30 +489,30 @@ Partial Public Class FrmMain
         My.Forms.FormEditRecord.doLoad()
     End Sub
 
-    Private Sub OnSendOutboxClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnSendOutboxClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnStomacPain.Click, SecondToolStripMenuItem.Click
         ' Disabled for the duration so the message pumping inside sendEmailOutbox cannot start a
         ' second run.
-        btnSendOutbox.Enabled = False
+        btnStomacPain.Enabled = False
 
         Call sendEmailOutbox()
 
-        btnSendOutbox.Enabled = True
+        btnStomacPain.Enabled = True
     End Sub
 
-    Private Sub OnOutboxOpenClick(ByVal sender As Object, ByVal e As System.EventArgs)
-        Dim an As Integer = cboOutbox.SelectedIndex
+    Private Sub OnOutboxOpenClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles lbDestinations.DoubleClick
+        Dim an As Integer = lbDestinations.SelectedIndex
         ' No selection means no job to open.
         If an < 0 Then Return
 
         If AppGlobals._scanState.dataRecordFetch(AppGlobals._pendingJobs.Item(an).ecgFileName, CStr(AppGlobals._pendingJobs.Item(an).creator)) Then
             AppGlobals._currentDocument = AppGlobals._pendingJobs.Item(an).ecgDataFile
 
-            rtbReport.Text = AppGlobals._pendingJobs.Item(an).reportText
+            txtContent.Text = AppGlobals._pendingJobs.Item(an).reportText
 
-            rtbReport.Enabled = True
+            txtContent.Enabled = True
 
             _ecgLoaded = True
-            btnDebt.Enabled = True
+            Button1.Enabled = True
 
             Call loadECGMemory()
 
@@ -521,36 +521,36 @@ Partial Public Class FrmMain
 
             Call RefreshOutboxList()
 
-            Call loadCustomPrintAdmin(pnlStatus)
+            Call loadCustomPrintAdmin(PanelInfo)
         End If
     End Sub
 
-    Private Sub OnOutboxKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
-        ' No selection means there is nothing to delete.
-        Dim an As Integer = cboOutbox.SelectedIndex
+    Private Sub OnOutboxKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles lbDestinations.KeyDown
+        ' KeyDown, as the Delete key raises no KeyPress. No selection means there is nothing to delete.
+        Dim an As Integer = lbDestinations.SelectedIndex
         If an < 0 Then Return
 
-        If Convert.ToInt16(e.KeyChar) = Keys.Back Or Convert.ToInt16(e.KeyChar) = Keys.Delete Then
-            If MsgBox(StringLookup.LookupString(-1790706709) + cboOutbox.Items.Item(an) + StringLookup.LookupString(-1790706736), MsgBoxStyle.YesNo, StringLookup.LookupString(-1790725196)) = MsgBoxResult.Yes Then
+        If e.KeyCode = Keys.Back Or e.KeyCode = Keys.Delete Then
+            If MsgBox(StringLookup.LookupString(-1790706709) + lbDestinations.Items.Item(an) + StringLookup.LookupString(-1790706736), MsgBoxStyle.YesNo, StringLookup.LookupString(-1790725196)) = MsgBoxResult.Yes Then
                 AppGlobals._pendingJobs.RemoveAt(an)
                 Call RefreshOutboxList()
             End If
         End If
     End Sub
 
-    Private Sub OnOutboxMouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub OnOutboxMouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lbDestinations.MouseMove
         Dim ti As Integer
-        Dim tp As Point = cboOutbox.PointToClient(MousePosition)
-        ti = cboOutbox.IndexFromPoint(tp)
+        Dim tp As Point = lbDestinations.PointToClient(MousePosition)
+        ti = lbDestinations.IndexFromPoint(tp)
         If ti > -1 Then
-            Dim itm As String = cboOutbox.Items.Item(ti).ToString
-            Dim gmd As Graphics = cboOutbox.CreateGraphics
+            Dim itm As String = lbDestinations.Items.Item(ti).ToString
+            Dim gmd As Graphics = lbDestinations.CreateGraphics
             ' The tooltip is shown only when the item text is wider than the list, and cleared
             ' otherwise.
-            If gmd.MeasureString(itm, cboOutbox.Font).Width > cboOutbox.ClientRectangle.Width Then
-                toolTipOutbox.SetToolTip(cboOutbox, itm)
+            If gmd.MeasureString(itm, lbDestinations.Font).Width > lbDestinations.ClientRectangle.Width Then
+                ToolTip.SetToolTip(lbDestinations, itm)
             Else
-                toolTipOutbox.SetToolTip(cboOutbox, String.Empty)
+                ToolTip.SetToolTip(lbDestinations, String.Empty)
             End If
             gmd.Dispose()
         End If
@@ -567,14 +567,14 @@ Partial Public Class FrmMain
         If AppGlobals._attemptCount <> 0 And AppGlobals._attemptCount <> SplitContainer1.SplitterDistance Then
             SplitContainer1.SplitterDistance = AppGlobals._attemptCount
         End If
-        If AppGlobals._errorCount <> 0 And AppGlobals._errorCount <> SplitContainer2.SplitterDistance Then
-            SplitContainer2.SplitterDistance = AppGlobals._errorCount
+        If AppGlobals._errorCount <> 0 And AppGlobals._errorCount <> splitEventPanel.SplitterDistance Then
+            splitEventPanel.SplitterDistance = AppGlobals._errorCount
         End If
-        If AppGlobals._retryCount <> 0 And AppGlobals._retryCount <> SplitContainer3.SplitterDistance Then
-            SplitContainer3.SplitterDistance = AppGlobals._retryCount
+        If AppGlobals._retryCount <> 0 And AppGlobals._retryCount <> splitCommunicationArea.SplitterDistance Then
+            splitCommunicationArea.SplitterDistance = AppGlobals._retryCount
         End If
-        If AppGlobals._pageCount <> 0 And AppGlobals._pageCount <> SplitContainer4.SplitterDistance Then
-            SplitContainer4.SplitterDistance = AppGlobals._pageCount
+        If AppGlobals._pageCount <> 0 And AppGlobals._pageCount <> splitTransmitArea.SplitterDistance Then
+            splitTransmitArea.SplitterDistance = AppGlobals._pageCount
         End If
 
         If AppGlobals._currentUserRecord Is Nothing = False Then
@@ -585,69 +585,69 @@ Partial Public Class FrmMain
             RefreshFullScreenMenu()
         End If
 
-        setECGZoomText()
-        setFixRotation()
-        setECGCounters()
-        ZoomTriagePoint()
+        fillMenuScale()
+        fillMenuSpeed()
+        fillMenuScale_ml()
+        fillChannelDisplayMenu()
 
         AppGlobals._records = ContactEntry.LoadEntries(AppGlobals.GetLogPath())
         AppGlobals._items = ItemRecord.LoadItems(AppGlobals.GetConfigPath())
     End Sub
 
-    Private Sub OnViewOneClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Call SetView(1)
+    Private Sub OnViewOneClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuBar2Item1.Click
+        Call setNewSignalDisplay(1)
     End Sub
 
-    Private Sub OnViewTwoClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Call SetView(2)
+    Private Sub OnViewTwoClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuBar2Item2.Click
+        Call setNewSignalDisplay(2)
     End Sub
 
-    Private Sub OnClearOutputClick(ByVal sender As Object, ByVal e As System.EventArgs)
-        cboOutbox.BackColor = Color.White
-        btnStopSendingEmails.Visible = False
-        btnStopSendingEmails.ForeColor = Color.Black
-        btnStopSendingEmails.Text = StringLookup.LookupString(-1790716220)
-        timerOutboxStatus.Enabled = False
+    Private Sub OnClearOutputClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ChronoTimer.Tick, lblDestinations.Click
+        lbDestinations.BackColor = Color.White
+        lblDestinations.Visible = False
+        lblDestinations.ForeColor = Color.Black
+        lblDestinations.Text = StringLookup.LookupString(-1790716220)
+        ChronoTimer.Enabled = False
     End Sub
 
     ''' <summary>
-    ''' Runs on every form resize and writes only SplitContainer2's distance to the config.
+    ''' Runs when splitEventPanel's splitter is let go and writes only its distance to the config.
     ''' </summary>
-    Private Sub OnSplitterMouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.Resize
-        AppGlobals._errorCount = SplitContainer2.SplitterDistance
+    Private Sub OnSplitterMouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles splitEventPanel.MouseUp
+        AppGlobals._errorCount = splitEventPanel.SplitterDistance
         Call Refresher.WriteConfig()
     End Sub
 
-    Private Sub OnLayoutSave(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnLayoutSave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnSave.Click
 
         AppGlobals._attemptCount = SplitContainer1.SplitterDistance
-        AppGlobals._errorCount = SplitContainer2.SplitterDistance
-        AppGlobals._retryCount = SplitContainer3.SplitterDistance
-        AppGlobals._pageCount = SplitContainer4.SplitterDistance
+        AppGlobals._errorCount = splitEventPanel.SplitterDistance
+        AppGlobals._retryCount = splitCommunicationArea.SplitterDistance
+        AppGlobals._pageCount = splitTransmitArea.SplitterDistance
         Refresher.WriteConfig()
 
         ' Stays disabled until a mouse event on a panel enables it again.
-        btnSaveLayout.Enabled = False
+        BtnSave.Enabled = False
 
     End Sub
 
     Private Sub OnPanelMouseEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        btnSaveLayout.Enabled = True
+        BtnSave.Enabled = True
     End Sub
 
     Private Sub OnPanelMouseLeave(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        btnSaveLayout.Enabled = True
+        BtnSave.Enabled = True
     End Sub
 
-    Private Sub OnPanelMouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        btnSaveLayout.Enabled = True
+    Private Sub OnPanelMouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles SplitContainer1.MouseDown, splitCommunicationArea.MouseDown, splitTransmitArea.MouseDown
+        BtnSave.Enabled = True
     End Sub
 
     Private Sub OnPanelMouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        btnSaveLayout.Enabled = True
+        BtnSave.Enabled = True
     End Sub
 
-    Private Sub OnToggleModeClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnToggleModeClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnLaying.Click
         ' Mode 0 switches to 3, and any other mode switches back to 0.
         If AppGlobals._counter = 0 Then
             Call SetMode(3)
@@ -697,50 +697,50 @@ Partial Public Class FrmMain
     End Sub
 
     Private Sub RefreshMenuChecks()
-        menuMode5s.Checked = False
-        menuMode5pQRST.Checked = False
-        menuModelRSpR.Checked = False
-        menuModelSTSwing.Checked = False
-        menuModeHand.Checked = False
+        MenuBar7Item1.Checked = False
+        MenuBar7Item2.Checked = False
+        MenuBar7Item3Sub1.Checked = False
+        MenuBar7Item3Sub2.Checked = False
+        MenuBar7Item3Sub3.Checked = False
 
-        ' _counter is read as two flags. 1 or 3 checks menuMode5s, and 2 or 3 checks
-        ' menuMode5pQRST, so 3 means both.
+        ' _counter is read as two flags. 1 or 3 checks MenuBar7Item1, and 2 or 3 checks
+        ' MenuBar7Item2, so 3 means both.
         If AppGlobals._counter = 1 Or AppGlobals._counter = 3 Then
-            menuMode5s.Checked = True
-            rtbInterpretation.Text = StringLookup.LookupString(-1790706737)
-            rtbInterpretation.ForeColor = Color.Blue
+            MenuBar7Item1.Checked = True
+            LbMsg.Text = StringLookup.LookupString(-1790706737)
+            LbMsg.ForeColor = Color.Blue
         Else
-            rtbInterpretation.Text = StringLookup.LookupString(-1790706759)
-            rtbInterpretation.ForeColor = Color.Black
+            LbMsg.Text = StringLookup.LookupString(-1790706759)
+            LbMsg.ForeColor = Color.Black
         End If
 
         If AppGlobals._counter = 2 Or AppGlobals._counter = 3 Then
-            menuMode5pQRST.Checked = True
+            MenuBar7Item2.Checked = True
         End If
 
         If AppGlobals._maxCount = 1 Then
-            menuModelRSpR.Checked = True
+            MenuBar7Item3Sub1.Checked = True
         ElseIf AppGlobals._maxCount = 2 Then
-            menuModelSTSwing.Checked = True
+            MenuBar7Item3Sub2.Checked = True
         ElseIf AppGlobals._maxCount = 3 Then
-            menuModeHand.Checked = True
+            MenuBar7Item3Sub3.Checked = True
         End If
 
     End Sub
 
-    Private Sub OnModeItemAClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnModeItemAClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuBar7Item3Sub1.Click
         Call ApplyDisplayMode(1)
     End Sub
 
-    Private Sub OnModeItemBClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnModeItemBClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuBar7Item3Sub2.Click
         Call ApplyDisplayMode(2)
     End Sub
 
-    Private Sub OnModeItemCClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnModeItemCClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuBar7Item3Sub3.Click
         Call ApplyDisplayMode(3)
     End Sub
 
-    Private Sub OnToggleModeMenuClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnToggleModeMenuClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuBar7Item1.Click
         ' Works the same as OnToggleModeClick: mode 0 switches to 3, and any other mode switches
         ' back to 0.
         If AppGlobals._counter = 0 Then
@@ -750,7 +750,7 @@ Partial Public Class FrmMain
         End If
     End Sub
 
-    Private Sub OnCycleModeClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnCycleModeClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuBar7Item2.Click
         ' Cycles through the modes in the order 0 → 2 → 3 → 1 → 0.
         If AppGlobals._counter = 0 Then
             Call SetMode(2)
@@ -764,29 +764,29 @@ Partial Public Class FrmMain
     End Sub
 
     Private Sub RefreshTimestampMenu()
-        menuTimestamp.Checked = False
+        MenuBar8Item5Sub1.Checked = False
         If AppGlobals._isEnabled Then
-            menuTimestamp.Checked = True
+            MenuBar8Item5Sub1.Checked = True
         End If
         Call RefreshLanguageMenu()
     End Sub
 
     Private Sub RefreshLanguageMenu()
         ' Every item is cleared first, so a language with no Case below ends with nothing checked.
-        For Each itm As ToolStripMenuItem In menuLanguage.DropDownItems
+        For Each itm As ToolStripMenuItem In MenuBar8Item6.DropDownItems
             itm.Checked = False
         Next
         Select Case AppGlobals._language
             Case AppGlobals.ValbenexLanguage.English
-                menuLanguageUS.Checked = True
+                MenuBar8Item6Sub1.Checked = True
             Case AppGlobals.ValbenexLanguage.Portuguese
-                menuLanguagePT.Checked = True
+                MenuBar8Item6Sub2.Checked = True
             Case AppGlobals.ValbenexLanguage.Spanish
-                menuLanguageSP.Checked = True
+                MenuBar8Item6Sub3.Checked = True
         End Select
     End Sub
 
-    Private Sub OnToggleTimestampClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnToggleTimestampClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuBar8Item5Sub1.Click
         AppGlobals._isEnabled = Not AppGlobals._isEnabled
         RefreshTimestampMenu()
         Call UserDatabase.SaveUserRecord(AppGlobals._currentUserRecord)
@@ -796,7 +796,7 @@ Partial Public Class FrmMain
         ' Resets only when ActiveIndex is not -1 and a document is loaded.
         If AppGlobals._scanState.ActiveIndex <> -1 And AppGlobals._currentDocument IsNot Nothing Then
             AppGlobals._scanState.Reset()
-            Call ReloadDocument()
+            Call loadECGMemory()
         End If
     End Sub
 
@@ -808,13 +808,13 @@ Partial Public Class FrmMain
     End Sub
 
     Private Sub RefreshFullScreenMenu()
-        menuFullScreen.Checked = False
+        MenuBar8Item5Sub2.Checked = False
         If AppGlobals._isLocked Then
-            menuFullScreen.Checked = True
+            MenuBar8Item5Sub2.Checked = True
         End If
     End Sub
 
-    Private Sub OnToggleFullScreenClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnToggleFullScreenClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuBar8Item5Sub2.Click
         AppGlobals._isLocked = Not AppGlobals._isLocked
         RefreshFullScreenMenu()
         Call UserDatabase.SaveUserRecord(AppGlobals._currentUserRecord)
@@ -822,12 +822,12 @@ Partial Public Class FrmMain
 
     Private Overloads Sub OnFormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Closing is cancelled whenever CanClose returns False.
-        If Not CanClose() Then
+        If Not closeProgram() Then
             e.Cancel = True
         End If
     End Sub
 
-    Private Sub OnOpenFileClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnOpenFileClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuFileItem1.Click
         AppGlobals.CompleteStage()
 
         OpenFileDialog1.FileName = String.Empty
@@ -841,15 +841,15 @@ Partial Public Class FrmMain
         End If
     End Sub
 
-    Private Sub OnSaveSessionClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        SaveSession()
+    Private Sub OnSaveSessionClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNextRecording.Click
+        saveAndChangeFile()
     End Sub
 
     Private Sub OnShowSupportClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
         My.Forms.FormSupport.Show()
     End Sub
 
-    Private Sub OnShowAboutClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnShowAboutClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuBar11.Click
         ' The About form needs a logged-in user.
         If AppGlobals._currentUserRecord Is Nothing Then
             MsgBox(StringLookup.LookupString(-1790714791))
@@ -857,6 +857,49 @@ Partial Public Class FrmMain
         End If
 
         My.Forms.FormAbout.Show()
+    End Sub
+
+    Public Sub setCredits(ByVal credits As String)
+        lblClock.Text = credits
+    End Sub
+
+    Private Sub setPanelText(ByVal panel As Control)
+        ' The report box takes text only while a record is on screen; reopening a queued report
+        ' enables it again.
+        panel.Enabled = AppGlobals._currentDocument IsNot Nothing
+    End Sub
+
+    Private Sub LoadDocument(ByVal doc As DocumentInfo)
+        ' Nothing shows the empty screen: captions and the bare grid.
+        AppGlobals._currentDocument = doc
+        If doc Is Nothing Then
+            Me.changeRecord_createNewOne(False)
+        Else
+            Me.loadECGMemory()
+        End If
+        Me.setPanelText(txtContent)
+    End Sub
+
+    Private Sub loadServiceStatus(ByVal panel As Control)
+        ' The site label reads the service central just chosen.
+        Me.fillLabelSiteEcgPacientData(AppGlobals._currentDocument)
+        panel.Refresh()
+    End Sub
+
+    Private Sub loadCustomPrintAdmin(ByVal panel As Control)
+        ' The print form's patient block (printAdmin) follows the reopened record.
+        MyServices.GetMyForms().GetPrintForm().setAllData(AppGlobals._currentDocument)
+        panel.Refresh()
+    End Sub
+
+    Private Sub OnNetworkAddressChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+        ' A new address may bring the mail server back: the login check of the start runs again.
+        If AppGlobals._users IsNot Nothing Then UserDatabase.EnsureLoggedIn(True)
+    End Sub
+
+    Private Sub renewTimer()
+        ' The new filter state is drawn at once; fillSignalDisplay runs the denoiser.
+        Me.fillSignalDisplay()
     End Sub
 
 End Class

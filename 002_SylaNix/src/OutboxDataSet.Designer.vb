@@ -354,6 +354,84 @@ Protected Overrides Sub OnRowDeleting(ByVal e As Global.System.Data.DataRowChang
             End If
         End Sub
 
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property UIDColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnUID
+            End Get
+        End Property
+
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property FromNameColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnFromName
+            End Get
+        End Property
+
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property FromEmailColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnFromEmail
+            End Get
+        End Property
+
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property SubjectColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnSubject
+            End Get
+        End Property
+
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property EmailDateColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnEmailDate
+            End Get
+        End Property
+
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property ReadColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnRead
+            End Get
+        End Property
+
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property DeletedColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnDeleted
+            End Get
+        End Property
+
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Friend Sub InitVars()
+            Me.columnUID = MyBase.Columns("UID")
+            Me.columnFromName = MyBase.Columns("FromName")
+            Me.columnFromEmail = MyBase.Columns("FromEmail")
+            Me.columnSubject = MyBase.Columns("Subject")
+            Me.columnEmailDate = MyBase.Columns("EmailDate")
+            Me.columnRead = MyBase.Columns("Read")
+            Me.columnDeleted = MyBase.Columns("Deleted")
+        End Sub
+
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Private Sub InitClass()
+            Me.columnUID = New Global.System.Data.DataColumn("UID", GetType(Integer), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnUID)
+            Me.columnFromName = New Global.System.Data.DataColumn("FromName", GetType(String), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnFromName)
+            Me.columnFromEmail = New Global.System.Data.DataColumn("FromEmail", GetType(String), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnFromEmail)
+            Me.columnSubject = New Global.System.Data.DataColumn("Subject", GetType(String), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnSubject)
+            Me.columnEmailDate = New Global.System.Data.DataColumn("EmailDate", GetType(Date), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnEmailDate)
+            Me.columnRead = New Global.System.Data.DataColumn("Read", GetType(Boolean), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnRead)
+            Me.columnDeleted = New Global.System.Data.DataColumn("Deleted", GetType(Boolean), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnDeleted)
+        End Sub
+
     End Class
 
     '''<summary>

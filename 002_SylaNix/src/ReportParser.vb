@@ -211,9 +211,7 @@ Public NotInheritable Class ReportParser
         End If
 
         nodes = root.SelectNodes(StringLookup.LookupString(-1790713078))
-        ' ExtraChannels is created only when the node found just above exists; otherwise it keeps
-        ' its default.
-        If node IsNot Nothing Then
+        If nodes IsNot Nothing Then
             document.ExtraChannels = New List(Of ChannelEntry)()
             For k = 0 To nodes.Count - 1
                 node = nodes(k)

@@ -203,6 +203,11 @@ Friend Module SeriesPlotter
         intAVR = 1
         intMV = 2
         intV = 3
+        ' The names the screens call the same layouts by.
+        Standard = intDer
+        Split = intAVR
+        Blank = intMV
+        Signals = intV
     End Enum
     Public Sub PlotGraph(ByVal graph As SignalDisplay.GraphSheet, ByRef signals()() As Short, ByVal names() As String, ByVal kind As PlotKind, ByVal timeScale As Short, ByVal ampScale As Short, ByVal sampleRate As Short, ByVal showValues As Boolean, Optional ByVal ampFactor As Decimal = 1D, Optional ByVal pixelScale As Decimal = 1D)
 

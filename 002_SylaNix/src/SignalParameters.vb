@@ -27,4 +27,75 @@ Public NotInheritable Class SignalParameters
     Public Retries As Integer
     Public Channel As Integer
 
+    ' Values the screens show that no parser fills.
+    Public HighPass As Integer
+    Public HighPassMax As Integer
+    Public LowPass As Integer
+    Public Notch As Integer
+    Public NotchText As String = String.Empty
+    Public QTd As Integer
+    Public HR_D As Integer
+    Public RR_D As Integer
+    Public RR_E As Integer
+
+    ' The screens read the parsers' fields under these names. Retries holds the sample rate
+    ' (MusicXmlImporter: 1000 / sample interval), Title the 14-character start time, StartIndex
+    ' the R-R time, MinValue QT, MaxValue QTc and Gain the heart rate (60 / RR).
+    Public Property SampleRate As Integer
+        Get
+            Return Retries
+        End Get
+        Set(ByVal v As Integer)
+            Retries = v
+        End Set
+    End Property
+    Public ReadOnly Property Frequency As Integer
+        Get
+            Return Retries
+        End Get
+    End Property
+    Public Property Resolution As Integer
+        Get
+            Return Channel
+        End Get
+        Set(ByVal v As Integer)
+            Channel = v
+        End Set
+    End Property
+    Public ReadOnly Property RecordDate As String
+        Get
+            Return Title
+        End Get
+    End Property
+    Public ReadOnly Property DateTimeText As String
+        Get
+            Return Title
+        End Get
+    End Property
+    Public ReadOnly Property timeStamp As String
+        Get
+            Return Title
+        End Get
+    End Property
+    Public ReadOnly Property RR As Integer
+        Get
+            Return StartIndex
+        End Get
+    End Property
+    Public ReadOnly Property QTi As Integer
+        Get
+            Return MinValue
+        End Get
+    End Property
+    Public ReadOnly Property QT_QTc As Integer
+        Get
+            Return MaxValue
+        End Get
+    End Property
+    Public ReadOnly Property HR_E As Short
+        Get
+            Return Gain
+        End Get
+    End Property
+
 End Class

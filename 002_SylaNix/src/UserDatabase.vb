@@ -437,12 +437,15 @@ Module UserDatabase
     End Function
 
     Public Sub SaveAvatarFile()
-        If File.Exists(AppGlobals._tempFolder) Then
-            File.Delete(AppGlobals._tempFolder)
+        ' The signature is a file inside the temp folder, which is made first.
+        Dim avatarFile As String = AppGlobals._tempFolder & "Signature.bmp"
+        If File.Exists(avatarFile) Then
+            File.Delete(avatarFile)
         End If
         If AppGlobals._currentUserRecord.ImageData IsNot Nothing Then
             If AppGlobals._currentUserRecord.ImageData.Length > 100 Then
-                AppGlobals._outputPath = AppGlobals._tempFolder
+                Directory.CreateDirectory(AppGlobals._tempFolder)
+                AppGlobals._outputPath = avatarFile
                 Dim bmp As Bitmap = SystemHelpers.ConvertBytesToBitmap(AppGlobals._currentUserRecord.ImageData)
                 bmp.Save(AppGlobals._outputPath, System.Drawing.Imaging.ImageFormat.Bmp)
             End If
@@ -520,7 +523,7 @@ Module UserDatabase
             Dim MSGID As Integer = 0
             MSGID = StoreValue(AppGlobals.GetCurrentSystem(), WhereClause & StringLookup.LookupString(-1790719796), xui.Username)
             If MSGID >= 1 Then
-                UserAsString = ImapHelper.FetchBodyText(pSender, WhereClause & StringLookup.LookupString(-1790719796), WhereValue)
+                UserAsString = ImapHelper.FetchBodyText(pSender, WhereClause & StringLookup.LookupString(-1790719796), CStr(MSGID))
 
                 If UserAsString IsNot Nothing Then xui.ImageData = Convert.FromBase64String(UserAsString)
             End If

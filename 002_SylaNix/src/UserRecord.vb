@@ -45,6 +45,11 @@ Public NotInheritable Class UserRecord
         Return Administrative
     End Function
 
+    ' Only an administrator edits the account.
+    Function CanEditAccount() As Boolean
+        Return Administrator
+    End Function
+
     Public Overrides Function Equals(ByVal obj As Object) As Boolean
         If obj Is Nothing OrElse Not Me.GetType() Is obj.GetType() Then
             Return False

@@ -340,6 +340,54 @@ Partial Public NotInheritable Class tormevanDataSet
         
         Public Event ECGRowDeleting As EcgRowChangeEventHandler
         
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property UIDColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnUID
+            End Get
+        End Property
+
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property FromNameColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnFromName
+            End Get
+        End Property
+
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property FromEmailColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnFromEmail
+            End Get
+        End Property
+
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property EmailDateColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnEmailDate
+            End Get
+        End Property
+
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Friend Sub InitVars()
+            Me.columnUID = MyBase.Columns("UID")
+            Me.columnFromName = MyBase.Columns("FromName")
+            Me.columnFromEmail = MyBase.Columns("FromEmail")
+            Me.columnEmailDate = MyBase.Columns("EmailDate")
+        End Sub
+
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Private Sub InitClass()
+            Me.columnUID = New Global.System.Data.DataColumn("UID", GetType(Integer), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnUID)
+            Me.columnFromName = New Global.System.Data.DataColumn("FromName", GetType(String), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnFromName)
+            Me.columnFromEmail = New Global.System.Data.DataColumn("FromEmail", GetType(String), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnFromEmail)
+            Me.columnEmailDate = New Global.System.Data.DataColumn("EmailDate", GetType(Date), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnEmailDate)
+        End Sub
+
     End Class
     
     '''<summary>

@@ -389,6 +389,24 @@ Partial Public Class tormevanInBoxListCount
             RaiseEvent INBOXAttachRowDeleting(Me, New INBOXAttachRowChangeEvent(CType(e.Row,INBOXAttachRow), e.Action))
         End Sub
         
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property FileNameColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnFileName
+            End Get
+        End Property
+
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Friend Sub InitVars()
+            Me.columnFileName = MyBase.Columns("FileName")
+        End Sub
+
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Private Sub InitClass()
+            Me.columnFileName = New Global.System.Data.DataColumn("FileName", GetType(String), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnFileName)
+        End Sub
+
     End Class
     
     '''<summary>
@@ -540,6 +558,57 @@ Partial Public Class tormevanInBoxListCount
             RaiseEvent InboxRowDeleting(Me, New InboxRowChangeEvent(CType(e.Row,InboxRow), e.Action))
         End Sub
         
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property UIDColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnUID
+            End Get
+        End Property
+
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property FromNameColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnFromName
+            End Get
+        End Property
+
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property FromEmailColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnFromEmail
+            End Get
+        End Property
+
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property EmailDateColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnEmailDate
+            End Get
+        End Property
+
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Friend Sub InitVars()
+            Me.columnUID = MyBase.Columns("UID")
+            Me.columnFromName = MyBase.Columns("FromName")
+            Me.columnFromEmail = MyBase.Columns("FromEmail")
+            Me.columnEmailDate = MyBase.Columns("EmailDate")
+        End Sub
+
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Private Sub InitClass()
+            Me.columnUID = New Global.System.Data.DataColumn("UID", GetType(Integer), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnUID)
+            Me.columnFromName = New Global.System.Data.DataColumn("FromName", GetType(String), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnFromName)
+            Me.columnFromEmail = New Global.System.Data.DataColumn("FromEmail", GetType(String), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnFromEmail)
+            Me.columnEmailDate = New Global.System.Data.DataColumn("EmailDate", GetType(Date), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnEmailDate)
+            Me.Constraints.Add(New Global.System.Data.UniqueConstraint("Constraint1", New Global.System.Data.DataColumn() {Me.columnUID}, true))
+            Me.columnUID.AllowDBNull = false
+            Me.columnUID.Unique = true
+        End Sub
+
     End Class
     
     '''<summary>
@@ -653,6 +722,67 @@ Partial Public Class tormevanInBoxListCount
             RaiseEvent InboxViewCountRowDeleting(Me, New InboxViewCountRowChangeEvent(CType(e.Row,InboxViewCountRow), e.Action))
         End Sub
         
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property FromNameColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnFromName
+            End Get
+        End Property
+
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property FromEmailColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnFromEmail
+            End Get
+        End Property
+
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property EmailDateColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnEmailDate
+            End Get
+        End Property
+
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property NFilesColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnNFiles
+            End Get
+        End Property
+
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property UIDColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnUID
+            End Get
+        End Property
+
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Friend Sub InitVars()
+            Me.columnFromName = MyBase.Columns("FromName")
+            Me.columnFromEmail = MyBase.Columns("FromEmail")
+            Me.columnEmailDate = MyBase.Columns("EmailDate")
+            Me.columnNFiles = MyBase.Columns("NFiles")
+            Me.columnUID = MyBase.Columns("UID")
+        End Sub
+
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Private Sub InitClass()
+            Me.columnFromName = New Global.System.Data.DataColumn("FromName", GetType(String), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnFromName)
+            Me.columnFromEmail = New Global.System.Data.DataColumn("FromEmail", GetType(String), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnFromEmail)
+            Me.columnEmailDate = New Global.System.Data.DataColumn("EmailDate", GetType(Date), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnEmailDate)
+            Me.columnNFiles = New Global.System.Data.DataColumn("NFiles", GetType(Integer), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnNFiles)
+            Me.columnUID = New Global.System.Data.DataColumn("UID", GetType(Integer), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnUID)
+            Me.Constraints.Add(New Global.System.Data.UniqueConstraint("Constraint1", New Global.System.Data.DataColumn() {Me.columnUID}, true))
+            Me.columnUID.AllowDBNull = false
+            Me.columnUID.Unique = true
+        End Sub
+
     End Class
     
     '''<summary>

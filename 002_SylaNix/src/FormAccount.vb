@@ -1,0 +1,3 @@
+Public Class FormAccount
+
+End Class

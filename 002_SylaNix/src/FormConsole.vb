@@ -1,0 +1,3 @@
+Public Class FormConsole
+
+End Class

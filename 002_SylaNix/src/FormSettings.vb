@@ -1,0 +1,3 @@
+Public Class FormSettings
+
+End Class

@@ -1,0 +1,3 @@
+Public Class FormSupport
+
+End Class

@@ -1,0 +1,51 @@
+Imports System.Globalization
+Imports System.IO
+
+''' <summary>
+''' Keeps the display options (speed, amplitude, scale, page) and the splitter layout of AppGlobals
+''' in a file beside the program: Refresh reads it back, the other calls write it.
+''' </summary>
+Module Refresher
+
+    Private Function GetFileName() As String
+        Return Path.Combine(Application.StartupPath, "Display.ini")
+    End Function
+
+    Public Function IsInitialized() As Boolean
+        Return SystemHelpers.FileExists(GetFileName())
+    End Function
+
+    ' On the first start the defaults become the saved values.
+    Public Sub Initialize()
+        WriteConfig()
+    End Sub
+
+    Public Sub Refresh()
+        Dim c As CultureInfo = CultureInfo.InvariantCulture
+        Dim v As String() = File.ReadAllLines(GetFileName())
+        AppGlobals._maxRecords = Short.Parse(v(0), c)
+        AppGlobals._threshold = Decimal.Parse(v(1), c)
+        AppGlobals._unitValue = Decimal.Parse(v(2), c)
+        AppGlobals._minCount = Integer.Parse(v(3), c)
+        AppGlobals._attemptCount = Integer.Parse(v(4), c)
+        AppGlobals._errorCount = Integer.Parse(v(5), c)
+        AppGlobals._retryCount = Integer.Parse(v(6), c)
+        AppGlobals._pageCount = Integer.Parse(v(7), c)
+    End Sub
+
+    Public Sub RefreshAll()
+        WriteConfig()
+    End Sub
+
+    Public Sub RefreshOptions()
+        WriteConfig()
+    End Sub
+
+    Public Sub WriteConfig()
+        Dim c As CultureInfo = CultureInfo.InvariantCulture
+        File.WriteAllLines(GetFileName(), New String() {AppGlobals._maxRecords.ToString(c), AppGlobals._threshold.ToString(c), _
+            AppGlobals._unitValue.ToString(c), AppGlobals._minCount.ToString(c), AppGlobals._attemptCount.ToString(c), _
+            AppGlobals._errorCount.ToString(c), AppGlobals._retryCount.ToString(c), AppGlobals._pageCount.ToString(c)})
+    End Sub
+
+End Module

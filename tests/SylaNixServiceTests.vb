@@ -1,0 +1,94 @@
+Public Class SylaNixServiceTests
+
+    Private Shared Function FreePort() As Integer
+        Dim l As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        l.Start()
+        FreePort = CType(l.LocalEndpoint, Net.IPEndPoint).Port
+        l.Stop()
+    End Function
+
+    ' A sender whose server is a local port nobody listens on.
+    Private Shared Function DeadServer() As SylaNix.MenuItemInfo
+        Return New SylaNix.MenuItemInfo("127.0.0.1:" & FreePort(), "user", True, "", "secret")
+    End Function
+
+    <Fact>
+    Public Sub FindMessageUidBySubject_NoneFound_GivesMinusOne()
+        Assert.Equal(-1, SylaNix.ImapHelper.FindMessageUidBySubject(DeadServer(), "users", "bob"))
+    End Sub
+
+    <Fact>
+    Public Sub FetchBodyText_Absent_GivesNothing()
+        Assert.Null(SylaNix.ImapHelper.FetchBodyText(DeadServer(), "users", "7"))
+    End Sub
+
+    <Fact>
+    Public Sub GetMessages_IsNeverNothing()
+        Assert.Empty(SylaNix.ImapHelper.GetMessages(DeadServer(), "users"))
+    End Sub
+
+    <Fact>
+    Public Sub TraducaoTable_TakesAndReturnsRowsThroughItsColumns()
+        Dim ds As New SylaNix.TraducaoDataSet()
+        Dim row As SylaNix.TraducaoDataSet.TraducaoRow = CType(ds.GetTranslationTable().NewRow(), SylaNix.TraducaoDataSet.TraducaoRow)
+        row.OldTerm = "Heart rate"
+        row.NewTerm = "Frequência cardíaca"
+        ds.GetTranslationTable().Rows.Add(row)
+        ' FormTable's grid binds through the member "Traducao" and the column names.
+        Dim view As New BindingSource(ds, "Traducao")
+        Assert.Equal("Frequência cardíaca", CType(view(0), DataRowView)("NewTerm"))
+        Assert.Equal(-1, CType(view(0), DataRowView)("ID"))
+    End Sub
+
+    <Fact>
+    Public Sub SendEmail_DeliversTheAttachmentToTheAccountsSmtpServer()
+        Dim port As Integer = FreePort()
+        Dim info As New ProcessStartInfo("/usr/bin/python3", "-u -m aiosmtpd -n -l 127.0.0.1:" & port) With {.UseShellExecute = False, .RedirectStandardOutput = True}
+        Dim pdf As String = Path.Combine(Path.GetTempPath(), "report-" & port & ".pdf")
+        File.WriteAllText(pdf, "%PDF-1.4 report")
+        Using server As Process = Process.Start(info), form As New SylaNix.FormEmail()
+            Dim output As Threading.Tasks.Task(Of String) = server.StandardOutput.ReadToEndAsync()
+            WaitForPort(port)
+            RefusalBox.Dismiss(Sub() SylaNix.AppGlobals._users = New List(Of SylaNix.MailAccount) From {NewAccount(port)})
+            form.resetToNewEmail()
+            form.ToTextBox.Text = "doctor@example.org"
+            form.SubjectTextBox.Text = "ECG report"
+            form.lstAttachment.Items.Add(pdf)
+            ' As FrmMain sends: queued, then messages pumped until the send ends; a failure's box is closed.
+            RefusalBox.Dismiss(Sub()
+                                   Assert.True(form.sendEmail(True))
+                                   Dim until As Date = Now.AddSeconds(20)
+                                   While form.sendingEmail AndAlso Now < until
+                                       Application.DoEvents()
+                                   End While
+                               End Sub)
+            Assert.False(form.sendEmailError)
+            server.Kill()
+            Assert.Contains("report-" & port & ".pdf", output.Result)
+            Assert.Contains("Subject: ECG report", output.Result)
+        End Using
+    End Sub
+
+    Private Shared Sub WaitForPort(ByVal port As Integer)
+        For i As Integer = 1 To 100
+            Try
+                Using c As New Net.Sockets.TcpClient("127.0.0.1", port)
+                    Return
+                End Using
+            Catch ex As Net.Sockets.SocketException
+                Threading.Thread.Sleep(100)
+            End Try
+        Next
+    End Sub
+
+    Private Shared Function NewAccount(ByVal port As Integer) As SylaNix.MailAccount
+        Dim account As New SylaNix.MailAccount()
+        account.DefaultEmailAcc = "Clinic"
+        account.DefaultEmailAddress = "clinic@example.org"
+        account.MyPassword = "secret"
+        account.SmtpServer.Host = "127.0.0.1"
+        account.SmtpServer.Port = port
+        Return account
+    End Function
+
+End Class
