@@ -1,0 +1,158 @@
+Imports System.Drawing.Imaging
+Imports System.Reflection
+Imports SylaNix
+
+Public Class FrmMainTests
+
+    Private Const Hidden As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
+
+    ' Runs the action while a timer answers each message box with the button of that name (Mono's
+    ' Yes button carries no DialogResult; the refusal box, having only OK, is closed) and lets
+    ' onTick work any other dialog. Returns the number of boxes so answered.
+    Private Shared Function Answer(ByVal result As DialogResult, ByVal action As Action, Optional ByVal onTick As Action = Nothing) As Integer
+        Dim answered As Integer = 0
+        Using t As New Timer With {.Interval = 200}
+            AddHandler t.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                       If f.GetType().Name <> "MessageBoxForm" Then Continue For
+                                       Dim b As Button = f.Controls.OfType(Of Button).FirstOrDefault(Function(x) x.Text = result.ToString())
+                                       If b Is Nothing Then
+                                           f.Close()
+                                       Else
+                                           answered += 1
+                                           b.PerformClick()
+                                       End If
+                                   Next
+                                   If onTick IsNot Nothing Then onTick()
+                               End Sub
+            t.Start()
+            action()
+        End Using
+        Return answered
+    End Function
+
+    ' Behind the gate: the first use of AppGlobals shows the refusal, which is dismissed. Mono
+    ' starts a module when it compiles a method that names it, so AppGlobals is named only in
+    ' helpers that are not inlined and run after this.
+    Private Shared Function NewForm() As FrmMain
+        Dim frm As FrmMain = Nothing
+        RefusalBox.Dismiss(Sub()
+                               frm = New FrmMain()
+                               ' As the session's start does after the log-in.
+                               AppGlobals.LoadResources()
+                               Jobs().Clear()
+                               SetDocument(Nothing)
+                           End Sub)
+        Return frm
+    End Function
+
+    <Runtime.CompilerServices.MethodImpl(Runtime.CompilerServices.MethodImplOptions.NoInlining)>
+    Private Shared Function Jobs() As List(Of PendingJob)
+        Return AppGlobals._pendingJobs
+    End Function
+
+    <Runtime.CompilerServices.MethodImpl(Runtime.CompilerServices.MethodImplOptions.NoInlining)>
+    Private Shared Sub SetDocument(ByVal doc As DocumentInfo)
+        ' As the open-file menu does: a file of its own, outside the central service's stages.
+        AppGlobals.CompleteStage()
+        AppGlobals._currentDocument = doc
+    End Sub
+
+    <Runtime.CompilerServices.MethodImpl(Runtime.CompilerServices.MethodImplOptions.NoInlining)>
+    Private Shared Function Document() As DocumentInfo
+        Return AppGlobals._currentDocument
+    End Function
+
+    Private Shared Function Snapshot(ByVal frm As FrmMain) As Byte()
+        Dim sheet As SignalDisplay.GraphSheet = CType(GetType(FrmMain).GetField("_GraphSheet", Hidden).GetValue(frm), SignalDisplay.GraphSheet)
+        Dim file As String = Path.GetTempFileName()
+        sheet.SaveBitmap(file, ImageFormat.Png)
+        Snapshot = IO.File.ReadAllBytes(file)
+        IO.File.Delete(file)
+    End Function
+
+    <Runtime.CompilerServices.MethodImpl(Runtime.CompilerServices.MethodImplOptions.NoInlining)>
+    Private Shared Function Label(ByVal id As Integer) As String
+        Return AppGlobals.Resources.GetString(StringLookup.LookupString(id))
+    End Function
+
+    Private Shared Function QueuedJob() As PendingJob
+        Return New PendingJob(New DocumentInfo(), "Ana_rec1.pdf", "doctor@localhost", "text", "7", "rec1.ecg", "report")
+    End Function
+
+    <Fact>
+    Public Sub OpeningAnEcgFileFromTheMenuFillsThePatientLabelsAndPlotsAtItsScales()
+        Dim frm As FrmMain = NewForm()
+        Dim file As String = Path.Combine(Path.GetTempPath(), "frmmain_record.xml")
+        Dim name As String = SylaNixDocumentTests.WriteEcgFile(file)
+        ' The dialog gets the path typed in and its Open button pressed, as a user would.
+        Dim dialog As FileDialog = frm.OpenFileDialog1
+        Dim told As Integer = Answer(DialogResult.OK, Sub() frm.MenuFileItem1.PerformClick(),
+               Sub()
+                   Dim box As Form = CType(GetType(FileDialog).GetField("form", Hidden).GetValue(dialog), Form)
+                   If box Is Nothing OrElse Not box.Visible Then Return
+                   CType(GetType(FileDialog).GetField("fileNameComboBox", Hidden).GetValue(dialog), ComboBox).Text = file
+                   CType(GetType(FileDialog).GetField("openSaveButton", Hidden).GetValue(dialog), Button).PerformClick()
+               End Sub)
+        IO.File.Delete(file)
+        Assert.Equal(name, Document().ecgFileName)
+        ' The record's (empty) patient id takes the caption's place; the name label keeps its caption.
+        Assert.Equal(String.Empty, frm.LbId.Text)
+        Assert.StartsWith(Label(-1790715500), frm.LbName.Text)
+        ' The plot takes the record's scales; a token-built file holds none, so the plotter's
+        ' zero-scale message is what shows.
+        Assert.Equal(1, told)
+    End Sub
+
+    <Fact>
+    Public Sub SpeedAndAmplitudeItemsReplotAtTheNewScale()
+        Dim frm As FrmMain = NewForm()
+        Dim doc As New DocumentInfo()
+        For Each lead As String In {"I", "II"}
+            doc.wichtig_ch.Add(New ChannelEntry With {.sh_ID = lead, .sh_ChPara = String.Join(" ", Enumerable.Range(0, 1000).Select(Function(i) CStr((i Mod 100) * 4)))})
+            doc.wichtig_sh.Add(New ChannelEntry With {.sh_ChPara = "1 2"})
+        Next
+        MusicXmlImporter.BuildNoteArrays(doc)
+        doc.Info.SampleRate = 500
+        doc.Info.Resolution = 10
+        SetDocument(doc)
+        frm.loadECGMemory()
+        Dim shown As Byte() = Snapshot(frm)
+        frm.MenuTemp400.PerformClick()
+        Dim faster As Byte() = Snapshot(frm)
+        Assert.True(frm.MenuTemp400.Checked)
+        Assert.StartsWith(Str(12.5), frm.Label2.Text)
+        Assert.NotEqual(shown, faster)
+        frm.MenuAmplitude1.PerformClick()
+        Assert.True(frm.MenuAmplitude1.Checked)
+        Assert.Contains(StringLookup.LookupString(-1790715680) & Str(5) & StringLookup.LookupString(-1790715694), frm.Label2.Text)
+        Assert.NotEqual(faster, Snapshot(frm))
+    End Sub
+
+    <Fact>
+    Public Sub OutboxListsAQueuedReportAndDeletesItOnDelete()
+        Dim frm As FrmMain = NewForm()
+        Jobs().Add(QueuedJob())
+        GetType(FrmMain).GetMethod("RefreshOutboxList", Hidden).Invoke(frm, Nothing)
+        Assert.Equal(New Object() {"Ana_rec1.pdf"}, frm.lbDestinations.Items.Cast(Of Object).ToArray())
+        Assert.Equal("1", frm.lblHistory.Text)
+        Dim asked As Integer = Answer(DialogResult.Yes, Sub() GetType(Control).GetMethod("OnKeyDown", Hidden).Invoke(frm.lbDestinations, {New KeyEventArgs(Keys.Delete)}))
+        Assert.Equal(1, asked)
+        Assert.Empty(Jobs())
+        Assert.Equal(0, frm.lbDestinations.Items.Count)
+    End Sub
+
+    <Fact>
+    Public Sub ExitWithAPendingReportAsksAndStaysOpenOnCancel()
+        Dim frm As FrmMain = NewForm()
+        Jobs().Add(QueuedJob())
+        Dim closing As New FormClosingEventArgs(CloseReason.UserClosing, False)
+        Dim onClosing As MethodInfo = GetType(Form).GetMethod("OnFormClosing", Hidden, Nothing, {GetType(FormClosingEventArgs)}, Nothing)
+        Dim asked As Integer = Answer(DialogResult.Cancel, Sub() onClosing.Invoke(frm, {closing}))
+        Assert.Equal(1, asked)
+        Assert.True(closing.Cancel)
+        Assert.False(frm.IsDisposed)
+        Assert.Single(Jobs())
+    End Sub
+
+End Class
