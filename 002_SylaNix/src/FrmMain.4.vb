@@ -328,9 +328,9 @@ Partial Public Class FrmMain
             UpdateTimer.Enabled = True
         Else
             AppGlobals._loadFailed = True
-            ' Application.Exit does not leave this handler, so the lines after End If still run on
-            ' this path.
-            Application.Exit()
+            ' The exit waits for the message loop (Mono disposes a form closed inside its Load), so
+            ' the lines after End If still run on this path.
+            Me.BeginInvoke(New MethodInvoker(AddressOf Application.Exit))
         End If
 
         Call LoadDocument(Nothing)
@@ -870,7 +870,9 @@ Partial Public Class FrmMain
     End Sub
 
     Private Sub LoadDocument(ByVal doc As DocumentInfo)
-        ' Nothing shows the empty screen: captions and the bare grid.
+        ' Nothing shows the empty screen: captions and the bare grid. A session that failed to
+        ' start has no screen to fill.
+        If AppGlobals._loadFailed Then Exit Sub
         AppGlobals._currentDocument = doc
         If doc Is Nothing Then
             Me.changeRecord_createNewOne(False)
