@@ -21,12 +21,17 @@ Public Class CentralService
         Return cmd
     End Function
 
+    ' The database error box UserDatabase shows.
+    Private Shared Sub ShowError(ByVal ex As OleDb.OleDbException)
+        MessageBox.Show(StringLookup.LookupString(-1790770187) & Environment.NewLine & Environment.NewLine & StringLookup.LookupString(-1790733489) & ex.ErrorCode & StringLookup.LookupString(-1790730481) & ex.Message)
+    End Sub
+
     Private Function Execute(ByVal sql As String, ByVal ParamArray values() As Object) As Integer
         Try
             _db.Open()
             Return Command(sql, values).ExecuteNonQuery()
         Catch ex As OleDb.OleDbException
-            MessageBox.Show(StringLookup.LookupString(-1790770187) & Environment.NewLine & Environment.NewLine & StringLookup.LookupString(-1790733489) & ex.ErrorCode & StringLookup.LookupString(-1790730481) & ex.Message)
+            ShowError(ex)
             Return 0
         Finally
             _db.Close()
@@ -38,7 +43,7 @@ Public Class CentralService
         Try
             Call New OleDb.OleDbDataAdapter(Command(sql, values)).Fill(rows)
         Catch ex As OleDb.OleDbException
-            MessageBox.Show(StringLookup.LookupString(-1790770187) & Environment.NewLine & Environment.NewLine & StringLookup.LookupString(-1790733489) & ex.ErrorCode & StringLookup.LookupString(-1790730481) & ex.Message)
+            ShowError(ex)
         End Try
         Return rows
     End Function
