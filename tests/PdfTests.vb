@@ -31,12 +31,23 @@ Public Class PdfTests
         Return all.ToString()
     End Function
 
+    ' cp1252 has these characters in 0x80-0x9F, where PDFDocEncoding has others.
+    Private Shared ReadOnly Title As String = "Relatório ECG – Açaí €", Author As String = "Zoë " & ChrW(&H201C) & "Åström" & ChrW(&H201D)
+
+    Private Shared Function Utf16(ByVal hex As String) As String
+        Dim bytes(hex.Length \ 2 - 1) As Byte
+        For i As Integer = 0 To bytes.Length - 1
+            bytes(i) = Convert.ToByte(hex.Substring(2 * i, 2), 16)
+        Next
+        Return Text.Encoding.BigEndianUnicode.GetString(bytes)
+    End Function
+
     <Fact>
     Public Sub CreateECGPdfWritesOneLandscapePageWithTextsImagesAndInfo()
         Dim pdf As String = NewPdf(), gen As New ccPDFCreator.PDFGenerator
         Assert.Equal(0, gen.InitPDF("", Pass))
         gen.CreateECGPdf(pdf, Bmp(120, 60, Color.Red), "Clinic", "Ana", "Admin", "c1" & vbCrLf & "c2" & vbCrLf & "c3" & vbCrLf & "c4" & vbCrLf & "c5" & vbCrLf & "c6",
-                         "Report", "Dr. Silva", Bmp(40, 20, Color.Blue), "Title", "Author", "ECG", True, False, False, False)
+                         "Report", "Dr. Silva", Bmp(40, 20, Color.Blue), Title, Author, "ECG", True, False, False, False)
         Dim doc As String = Inflated(pdf)
         Assert.Single(Text.RegularExpressions.Regex.Matches(doc, "/Type /Page\b"))
         Assert.Contains("/MediaBox [0 0 841.89 595.28]", doc)
@@ -47,7 +58,10 @@ Public Class PdfTests
         Assert.DoesNotContain("(c6)", doc)
         Assert.Contains("/Width 120 /Height 60 /ColorSpace /DeviceRGB", doc)
         Assert.Contains("/Width 40 /Height 20 /ColorSpace /DeviceGray", doc)
-        Assert.Contains("/Title (Title) /Author (Author)", doc)
+        ' Info strings are UTF-16BE text strings, so they read back as given.
+        Dim info = Text.RegularExpressions.Regex.Match(doc, "/Title <FEFF(\w*)> /Author <FEFF(\w*)>")
+        Assert.Equal(Title, Utf16(info.Groups(1).Value))
+        Assert.Equal(Author, Utf16(info.Groups(2).Value))
         ' Every xref entry points at its object.
         Dim raw As String = Latin1.GetString(IO.File.ReadAllBytes(pdf))
         Dim xref As Integer = CInt(Text.RegularExpressions.Regex.Match(raw, "startxref\n(\d+)").Groups(1).Value)

@@ -486,7 +486,7 @@ Partial Friend NotInheritable Class PdfDocument
         End If
         WriteObj(1, "<< /Type /Catalog /Pages 2 0 R" & s & " >>")
         info = NewObj()
-        WriteObj(info, "<< /Title (" & PdfText(strTitle) & ") /Author (" & PdfText(DocumentTitle) & ") >>")
+        WriteObj(info, "<< /Title " & InfoText(strTitle) & " /Author " & InfoText(DocumentTitle) & " >>")
         lngStartPos = Seek(intFileHandle) - 1
         s = "xref" & vbLf & "0 " & (uObjects.Count + 1) & vbLf & "0000000000 65535 f " & vbLf
         For i = 1 To uObjects.Count
@@ -562,6 +562,11 @@ Partial Friend NotInheritable Class PdfDocument
             t.Append(ChrW(c))
         Next
         Return t.ToString()
+    End Function
+
+    ' An Info string: UTF-16BE with the FE FF mark, as hex, so readers don't take it as PDFDocEncoding.
+    Private Shared Function InfoText(ByVal s As String) As String
+        Return "<FEFF" & BitConverter.ToString(System.Text.Encoding.BigEndianUnicode.GetBytes(If(s, ""))).Replace("-", "") & ">"
     End Function
 
     Private Shared Function F(ByVal v As Double) As String
