@@ -63,6 +63,11 @@ Public Class FrmMainTests
         Return AppGlobals._currentDocument
     End Function
 
+    <Runtime.CompilerServices.MethodImpl(Runtime.CompilerServices.MethodImplOptions.NoInlining)>
+    Private Shared Function Scan() As ScanState
+        Return AppGlobals._scanState
+    End Function
+
     Private Shared Function Snapshot(ByVal frm As FrmMain) As Byte()
         Dim sheet As SignalDisplay.GraphSheet = CType(GetType(FrmMain).GetField("_GraphSheet", Hidden).GetValue(frm), SignalDisplay.GraphSheet)
         Dim file As String = Path.GetTempFileName()
@@ -153,6 +158,49 @@ Public Class FrmMainTests
         Assert.True(closing.Cancel)
         Assert.False(frm.IsDisposed)
         Assert.Single(Jobs())
+    End Sub
+
+    <Fact>
+    Public Sub ViewReportAndToolsItemsEachRunTheirHandler()
+        Dim frm As FrmMain = NewForm()
+        ' Shown as after a log-in: its Load, the gated session start, is left out.
+        GetType(Form).GetEvent("Load").RemoveEventHandler(frm, [Delegate].CreateDelegate(GetType(EventHandler), frm, GetType(FrmMain).GetMethod("OnFormLoad", Hidden)))
+        frm.Show()
+        ' View: the layout is redone.
+        frm.ButtonReport.Left = 0
+        frm.MenuBar8Item4.PerformClick()
+        Assert.Equal(CInt(frm.PanelInfo.Width - 1.5 * frm.ButtonReport.Width), frm.ButtonReport.Left)
+        Dim doc As New DocumentInfo()
+        doc.patientName = "Ana"
+        doc.Info.SampleRate = 500
+        doc.Info.Resolution = 10
+        SetDocument(doc)
+        ' Report: the save dialog offers the record's PDF name; cancelled, it writes nothing.
+        Dim offered As String = Nothing
+        Answer(DialogResult.OK, Sub() frm.MenuBar9Item2.PerformClick(),
+               Sub()
+                   For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.GetType().Name = "DialogForm").ToList()
+                       Dim dialog As FileDialog = CType(f.GetType().GetField("owner", Hidden).GetValue(f), FileDialog)
+                       offered = dialog.FileName
+                       CType(GetType(FileDialog).GetField("cancelButton", Hidden).GetValue(dialog), Button).PerformClick()
+                   Next
+               End Sub)
+        Assert.Equal(doc.getPdfFileName(), offered)
+        ' Tools: edit record opens on the record, device reset lets go of the file in hand, info
+        ' shows its two texts, support opens, exit closes the main window.
+        frm.MenuBar10Item1.PerformClick()
+        Dim edit As FormEditRecord = Application.OpenForms.OfType(Of FormEditRecord)().Single()
+        Assert.Equal("Ana", edit.txtName.Text)
+        Scan().ActiveIndex = 0
+        frm.MenuBar10Item4.PerformClick()
+        Assert.Equal(-1, Scan().ActiveIndex)
+        Assert.Equal(2, Answer(DialogResult.OK, Sub() frm.MenuBar10Item6.PerformClick()))
+        frm.MenuBar10Item7.PerformClick()
+        Dim support As FormSupport = Application.OpenForms.OfType(Of FormSupport)().Single()
+        edit.Close()
+        support.Close()
+        frm.MenuBar10Item8.PerformClick()
+        Assert.True(frm.IsDisposed)
     End Sub
 
 End Class

@@ -107,4 +107,17 @@ Public Class SylaNixAccountTests
         IO.File.Delete(IO.Path.Combine(Application.StartupPath, "Display.ini"))
     End Sub
 
+    <Fact>
+    Public Sub LogInOffersTheLastUserAndCreatesItsKeyOnANewMachine()
+        Dim key As String = SylaNix.StringLookup.LookupString(-1790712153)
+        Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree(key, False)
+        Dim flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static
+        Dim lastUser As Reflection.MethodInfo = GetType(SylaNix.AppStartup).GetMethod("GetLastUser", flags)
+        ' As the log-in loop fills the form: nothing offered yet, and no error.
+        Assert.True(String.IsNullOrEmpty(CStr(lastUser.Invoke(Nothing, Nothing))))
+        GetType(SylaNix.AppStartup).GetMethod("SaveLastUser", flags).Invoke(Nothing, {"bob"})
+        Assert.Equal("bob", lastUser.Invoke(Nothing, Nothing))
+        Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree(key, False)
+    End Sub
+
 End Class

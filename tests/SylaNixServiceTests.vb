@@ -41,17 +41,24 @@ Public Class SylaNixServiceTests
     End Sub
 
     <Fact>
-    Public Sub SendEmail_DeliversTheAttachmentToTheAccountsSmtpServer()
+    Public Sub SendEmail_DeliversTheAttachmentToTheAccountsSmtpServerAndTheCcContact()
         Dim port As Integer = FreePort()
-        Dim info As New ProcessStartInfo("/usr/bin/python3", "-u -m aiosmtpd -n -l 127.0.0.1:" & port) With {.UseShellExecute = False, .RedirectStandardOutput = True}
+        Dim info As New ProcessStartInfo("/usr/bin/python3", "-u -m aiosmtpd -n -d -l 127.0.0.1:" & port) With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True}
         Dim pdf As String = Path.Combine(Path.GetTempPath(), "report-" & port & ".pdf")
         File.WriteAllText(pdf, "%PDF-1.4 report")
         Using server As Process = Process.Start(info), form As New SylaNix.FormEmail()
             Dim output As Threading.Tasks.Task(Of String) = server.StandardOutput.ReadToEndAsync()
+            ' -d logs the SMTP commands, the envelope's recipients among them.
+            Dim commands As Threading.Tasks.Task(Of String) = server.StandardError.ReadToEndAsync()
             WaitForPort(port)
-            RefusalBox.Dismiss(Sub() SylaNix.AppGlobals._users = New List(Of SylaNix.MailAccount) From {NewAccount(port)})
+            RefusalBox.Dismiss(Sub()
+                                   SylaNix.AppGlobals._users = New List(Of SylaNix.MailAccount) From {NewAccount(port)}
+                                   SylaNix.AppGlobals._records = New List(Of SylaNix.ContactEntry) From {
+                                       New SylaNix.ContactEntry With {.DefaultEmailAcc = "Doctor", .DefaultEmailAddress = "doctor@example.org", .IsDefault = True},
+                                       New SylaNix.ContactEntry With {.DefaultEmailAcc = "Nurse", .DefaultEmailAddress = "nurse@example.org"}}
+                               End Sub)
             form.resetToNewEmail()
-            form.ToTextBox.Text = "doctor@example.org"
+            form.CcComboBox.SelectedIndex = 1
             form.SubjectTextBox.Text = "ECG report"
             form.lstAttachment.Items.Add(pdf)
             ' As FrmMain sends: queued, then messages pumped until the send ends; a failure's box is closed.
@@ -66,6 +73,7 @@ Public Class SylaNixServiceTests
             server.Kill()
             Assert.Contains("report-" & port & ".pdf", output.Result)
             Assert.Contains("Subject: ECG report", output.Result)
+            Assert.Contains("TO:<nurse@example.org>", commands.Result)
         End Using
     End Sub
 

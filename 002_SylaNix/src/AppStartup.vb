@@ -152,9 +152,8 @@ Friend Module AppStartup
     Private Sub SaveLastUser(ByVal userName As String)
 
         Dim key As Microsoft.Win32.RegistryKey
-        ' The key must already exist; OpenSubKey returns Nothing otherwise and the next line
-        ' throws.
-        key = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(StringLookup.LookupString(-1790712153), True)
+        ' CreateSubKey opens the key, creating it on a machine that has none yet.
+        key = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(StringLookup.LookupString(-1790712153))
         key.SetValue(StringLookup.LookupString(-1790712179), userName)
         key.Close()
 
@@ -163,7 +162,7 @@ Friend Module AppStartup
 
         Dim key As Microsoft.Win32.RegistryKey
         Dim userName As String = String.Empty
-        key = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(StringLookup.LookupString(-1790712153), True)
+        key = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(StringLookup.LookupString(-1790712153))
         ' A missing value gives Nothing, which leaves the username box empty.
         userName = CStr(key.GetValue(StringLookup.LookupString(-1790712179)))
         key.Close()

@@ -136,6 +136,7 @@ Public Class FormEmail
             msg.From = New MailAddress(AppGlobals._users(index).DefaultEmailAddress, AppGlobals._users(index).DefaultEmailAcc)
             Dim m_MailAddress As New MailAddress(ToTextBox.Text, ToNameTextBox.Text)
             msg.To.Add(m_MailAddress)
+            If CcTextBox.Text <> String.Empty Then msg.CC.Add(CcTextBox.Text)
             msg.Subject = SubjectTextBox.Text
             msg.Body = MessageTextBox.Text
             msg.IsBodyHtml = False

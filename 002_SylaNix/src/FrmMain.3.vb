@@ -610,7 +610,7 @@ Partial Public Class FrmMain
         MyServices.GetMyForms().GetSyntaxForm().Show()
     End Sub
 
-    Private Sub menuVisual_refreshLayout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub menuVisual_refreshLayout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuBar8Item4.Click
         Me.sizeControls()
     End Sub
 

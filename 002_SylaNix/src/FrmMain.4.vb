@@ -289,7 +289,7 @@ Partial Public Class FrmMain
         Call setScale(CDec(Val(ZoomComboBox.Text) / 100))
     End Sub
 
-    Private Sub OnSaveToolClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnSaveToolClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuBar9Item2.Click
         Call SaveReportAs(True)
     End Sub
 
@@ -452,7 +452,7 @@ Partial Public Class FrmMain
         My.Forms.FormEmail.Show()
     End Sub
 
-    Private Sub OnExitClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnExitClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuBar10Item8.Click
         Close()
     End Sub
 
@@ -479,7 +479,7 @@ Partial Public Class FrmMain
         End If
     End Sub
 
-    Private Sub OnEditRecordClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnEditRecordClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuBar10Item1.Click
         If AppGlobals._currentDocument Is Nothing Then Return
 
         ' Closing the default instance disposes it, and My.Forms creates a new one on the next
@@ -792,7 +792,7 @@ Partial Public Class FrmMain
         Call UserDatabase.SaveUserRecord(AppGlobals._currentUserRecord)
     End Sub
 
-    Private Sub OnDeviceResetClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnDeviceResetClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuBar10Item4.Click
         ' Resets only when ActiveIndex is not -1 and a document is loaded.
         If AppGlobals._scanState.ActiveIndex <> -1 And AppGlobals._currentDocument IsNot Nothing Then
             AppGlobals._scanState.Reset()
@@ -800,7 +800,7 @@ Partial Public Class FrmMain
         End If
     End Sub
 
-    Private Sub OnShowInfoClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnShowInfoClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuBar10Item6.Click
         Dim info As String = ConfigReader.ReadValue(StringLookup.LookupString(-1790706776), String.Empty)
         MessageBox.Show(info)
         info = ConfigReader.ReadText(info & StringLookup.LookupString(-1790706785), String.Empty)
@@ -845,7 +845,7 @@ Partial Public Class FrmMain
         saveAndChangeFile()
     End Sub
 
-    Private Sub OnShowSupportClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnShowSupportClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuBar10Item7.Click
         My.Forms.FormSupport.Show()
     End Sub
 

@@ -1,5 +1,5 @@
-' The table adapter of TraducaoDataSet's Traducao table over OleDb, its connection from the
-' settings. It stands outside the root namespace, where FormTable names it.
+' The table adapter of TraducaoDataSet's Traducao table over OleDb, in the program's own
+' database (UserDatabase's connection). It stands outside the root namespace, where FormTable names it.
 Namespace Global
 
     <Global.System.ComponentModel.DesignerCategoryAttribute("code"), Global.System.ComponentModel.ToolboxItem(True)> _
@@ -28,7 +28,7 @@ Namespace Global
         End Property
 
         Private Sub InitAdapter()
-            Dim connection As New Global.System.Data.OleDb.OleDbConnection(Global.SylaNix.My.MySettings.Default.TraducaoConnectionString)
+            Dim connection As Global.System.Data.OleDb.OleDbConnection = Global.SylaNix.UserDatabase.GetConnection()
             Me._adapter = New Global.System.Data.OleDb.OleDbDataAdapter("SELECT ID, OldTerm, NewTerm FROM Traducao", connection)
             Me._adapter.InsertCommand = Command("INSERT INTO Traducao (OldTerm, NewTerm) VALUES (?, ?)", connection, "OldTerm", "NewTerm")
             Me._adapter.UpdateCommand = Command("UPDATE Traducao SET OldTerm = ?, NewTerm = ? WHERE ID = ?", connection, "OldTerm", "NewTerm", "ID")

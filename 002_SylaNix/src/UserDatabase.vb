@@ -11,7 +11,7 @@ Module UserDatabase
         Return _xUsers
     End Function
 
-    Private Function GetConnection() As OleDbConnection
+    Friend Function GetConnection() As OleDbConnection
         Return New OleDbConnection(StringLookup.LookupString(-1790732834) & Application.StartupPath & StringLookup.LookupString(-1790730604) & AppGlobals._productName)
     End Function
 
