@@ -68,6 +68,20 @@ Public Class FrmMainTests
         Return AppGlobals._scanState
     End Function
 
+    ' An administrator signed in on a machine with no mail accounts yet.
+    <Runtime.CompilerServices.MethodImpl(Runtime.CompilerServices.MethodImplOptions.NoInlining)>
+    Private Shared Function SignInWithoutAccounts() As String
+        AppGlobals._currentUserRecord = AppGlobals.CreateDefaultUser()
+        AppGlobals._users = Nothing
+        AppGlobals.SetCurrentUser(Nothing)
+        Return AppGlobals.GetBackupPath()
+    End Function
+
+    <Runtime.CompilerServices.MethodImpl(Runtime.CompilerServices.MethodImplOptions.NoInlining)>
+    Private Shared Function CurrentSystem() As MenuItemInfo
+        Return AppGlobals.GetCurrentSystem()
+    End Function
+
     Private Shared Function Snapshot(ByVal frm As FrmMain) As Byte()
         Dim sheet As SignalDisplay.GraphSheet = CType(GetType(FrmMain).GetField("_GraphSheet", Hidden).GetValue(frm), SignalDisplay.GraphSheet)
         Dim file As String = Path.GetTempFileName()
@@ -201,6 +215,35 @@ Public Class FrmMainTests
         support.Close()
         frm.MenuBar10Item8.PerformClick()
         Assert.True(frm.IsDisposed)
+    End Sub
+
+    <Fact>
+    Public Sub AccountSetUpInItsDialogSendsTheQueuedReport()
+        Dim frm As FrmMain = NewForm()
+        Dim accounts As String = SignInWithoutAccounts()
+        Dim port As Integer = SylaNixServiceTests.FreePort()
+        Using server As Process = SylaNixServiceTests.StartSmtpServer(port)
+            Dim output As Threading.Tasks.Task(Of String) = server.StandardOutput.ReadToEndAsync()
+            frm.MenuBar10Item5.PerformClick()
+            Dim dialog As FormAccount = Application.OpenForms.OfType(Of FormAccount)().Single()
+            dialog.txtName.Text = "Clinic"
+            dialog.txtAddress.Text = "clinic@example.org"
+            dialog.txtPassword.Text = "secret"
+            dialog.txtHost.Text = "127.0.0.1"
+            dialog.numPort.Value = port
+            dialog.OK.PerformClick()
+            Assert.Equal("clinic@example.org", MailAccount.LoadAccounts(accounts).Single().DefaultEmailAddress)
+            ' Its server is also the IMAP store that the user records are read from.
+            Assert.Equal({"127.0.0.1", "clinic@example.org", "secret"}, {CurrentSystem().Code, CurrentSystem().Label, CurrentSystem().Hint})
+            ' The outbox sends through FormEmail, whose From now offers the account.
+            Jobs().Add(QueuedJob())
+            frm.SecondToolStripMenuItem.PerformClick()
+            Assert.Equal(New Object() {"Clinic"}, SylaNix.My.MyProject.Forms.FormEmail.CB_From.Items.Cast(Of Object).ToArray())
+            server.Kill()
+            Assert.Contains("From: ""Clinic"" <clinic@example.org>", output.Result)
+            Assert.Contains("To: ""doctor@localhost"" <doctor@localhost>", output.Result)
+        End Using
+        IO.File.Delete(accounts)
     End Sub
 
 End Class

@@ -1,6 +1,6 @@
 Public Class SylaNixServiceTests
 
-    Private Shared Function FreePort() As Integer
+    Friend Shared Function FreePort() As Integer
         Dim l As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
         l.Start()
         FreePort = CType(l.LocalEndpoint, Net.IPEndPoint).Port
@@ -43,14 +43,11 @@ Public Class SylaNixServiceTests
     <Fact>
     Public Sub SendEmail_DeliversTheAttachmentToTheAccountsSmtpServerAndTheCcContact()
         Dim port As Integer = FreePort()
-        Dim info As New ProcessStartInfo("/usr/bin/python3", "-u -m aiosmtpd -n -d -l 127.0.0.1:" & port) With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True}
         Dim pdf As String = Path.Combine(Path.GetTempPath(), "report-" & port & ".pdf")
         File.WriteAllText(pdf, "%PDF-1.4 report")
-        Using server As Process = Process.Start(info), form As New SylaNix.FormEmail()
+        Using server As Process = StartSmtpServer(port), form As New SylaNix.FormEmail()
             Dim output As Threading.Tasks.Task(Of String) = server.StandardOutput.ReadToEndAsync()
-            ' -d logs the SMTP commands, the envelope's recipients among them.
             Dim commands As Threading.Tasks.Task(Of String) = server.StandardError.ReadToEndAsync()
-            WaitForPort(port)
             RefusalBox.Dismiss(Sub()
                                    SylaNix.AppGlobals._users = New List(Of SylaNix.MailAccount) From {NewAccount(port)}
                                    SylaNix.AppGlobals._records = New List(Of SylaNix.ContactEntry) From {
@@ -76,6 +73,41 @@ Public Class SylaNixServiceTests
             Assert.Contains("TO:<nurse@example.org>", commands.Result)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub UserRecordStoredAtTheImapServerReadsBackEqual()
+        RefusalBox.PassGate()
+        Dim port As Integer = FreePort()
+        Dim dir As String = Path.Combine(Path.GetTempPath(), "imap-" & port)
+        ' A dovecot of the test's own: one user with a plain password, on 127.0.0.1 without TLS; its
+        ' mail user, nobody, writes the maildirs.
+        Directory.CreateDirectory(dir & "/mail")
+        Process.Start("chmod", "777 " & dir & "/mail").WaitForExit()
+        File.WriteAllText(dir & "/users", "sylanix:{PLAIN}secret")
+        File.WriteAllText(dir & "/dovecot.conf", String.Join(vbLf, {
+            "base_dir = " & dir & "/run", "state_dir = " & dir & "/state", "log_path = " & dir & "/log",
+            "protocols = imap", "listen = 127.0.0.1", "ssl = no", "disable_plaintext_auth = no",
+            "mail_location = maildir:" & dir & "/mail/%u",
+            "passdb {", "driver = passwd-file", "args = scheme=PLAIN " & dir & "/users", "}",
+            "userdb {", "driver = static", "args = uid=nobody gid=nogroup home=" & dir & "/mail/%u", "}",
+            "service imap-login {", "inet_listener imap {", "port = " & port, "}", "inet_listener imaps {", "port = 0", "}", "}"}))
+        Using server As Process = Process.Start("/usr/sbin/dovecot", "-F -c " & dir & "/dovecot.conf")
+            WaitForPort(port)
+            Dim store As New SylaNix.MenuItemInfo("127.0.0.1:" & port, "sylanix", True, "", "secret")
+            Dim user As New SylaNix.UserRecord("bob", "pw", New PictureBox(), "Dr. Bob", True, False)
+            Assert.True(SylaNix.UserDatabase.StoreUserRecord(store, "INBOX", user, False))
+            Dim uid As Integer = SylaNix.UserDatabase.StoreValue(store, "INBOX", "bob")
+            Assert.Equal(user, SylaNix.UserDatabase.LoadUserRecordFrom(store, "INBOX", CStr(uid), False))
+            Process.Start("kill", CStr(server.Id)).WaitForExit()
+        End Using
+    End Sub
+
+    ' A local SMTP server that prints each message it takes; -d logs the commands, the envelope's
+    ' recipients among them, to standard error.
+    Friend Shared Function StartSmtpServer(ByVal port As Integer) As Process
+        StartSmtpServer = Process.Start(New ProcessStartInfo("/usr/bin/python3", "-u -m aiosmtpd -n -d -l 127.0.0.1:" & port) With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True})
+        WaitForPort(port)
+    End Function
 
     Private Shared Sub WaitForPort(ByVal port As Integer)
         For i As Integer = 1 To 100

@@ -52,7 +52,7 @@ Module ImapHelper
         message.Body = New MimeKit.TextPart("plain") With {.Text = Convert.ToBase64String(data)}
         Return WithFolder(pSender, WhereClause, MailKit.FolderAccess.ReadWrite,
             Function(f)
-                f.Append(message)
+                MailKit.IMailFolderExtensions.Append(f, message)
                 Return True
             End Function)
     End Function
