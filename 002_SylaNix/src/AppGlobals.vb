@@ -169,6 +169,11 @@ Module AppGlobals
             End If
         End If
     End Sub
+    ' The user's own mail account is a system too: its server holds the IMAP store of the user
+    ' records, which ImapHelper reads through the current system.
+    Public Sub SetCurrentSystem(ByVal account As MailAccount)
+        SetCurrentSystem(New MenuItemInfo(account.SmtpServer.Host, account.DefaultEmailAddress, True, String.Empty, account.MyPassword))
+    End Sub
     Public Function GetCurrentUser() As MailAccount
         Return AppGlobals._currentUser
     End Function

@@ -97,8 +97,7 @@ Friend Module AppStartup
                 If uni.Position = -1 Then
                     AppGlobals.SetLanguage(uni.Language)
                     AppGlobals.SetCurrentUser(uni)
-                    ' Its server is the IMAP store of the user records, which ImapHelper reads from here.
-                    AppGlobals.SetCurrentSystem(New MenuItemInfo(uni.SmtpServer.Host, uni.DefaultEmailAddress, True, String.Empty, uni.MyPassword))
+                    AppGlobals.SetCurrentSystem(uni)
                     AppGlobals._defaultLabel = uni.Label
                     Return
                 End If

@@ -30,7 +30,7 @@ Public Class FormAccount
         MailAccount.SaveAccounts(AppGlobals.GetBackupPath(), accounts)
         AppGlobals._users = accounts
         AppGlobals.SetCurrentUser(account)
-        AppGlobals.SetCurrentSystem(New MenuItemInfo(account.SmtpServer.Host, account.DefaultEmailAddress, True, String.Empty, account.MyPassword))
+        AppGlobals.SetCurrentSystem(account)
         Me.Close()
     End Sub
 
