@@ -47,7 +47,7 @@ Public Class PdfTests
         Dim pdf As String = NewPdf(), gen As New ccPDFCreator.PDFGenerator
         Assert.Equal(0, gen.InitPDF("", Pass))
         gen.CreateECGPdf(pdf, Bmp(120, 60, Color.Red), "Clinic", "Ana", "Admin", "c1" & vbCrLf & "c2" & vbCrLf & "c3" & vbCrLf & "c4" & vbCrLf & "c5" & vbCrLf & "c6",
-                         "Report", "Dr. Silva", Bmp(40, 20, Color.Blue), Title, Author, "ECG", True, False, False, False)
+                         "Report", "Dr. Silva", Bmp(189, 151, Color.Blue), Title, Author, "ECG", True, False, False, False)
         Dim doc As String = Inflated(pdf)
         Assert.Single(Text.RegularExpressions.Regex.Matches(doc, "/Type /Page\b"))
         Assert.Contains("/MediaBox [0 0 841.89 595.28]", doc)
@@ -57,7 +57,10 @@ Public Class PdfTests
         ' ClinicData keeps at most 5 lines.
         Assert.DoesNotContain("(c6)", doc)
         Assert.Contains("/Width 120 /Height 60 /ColorSpace /DeviceRGB", doc)
-        Assert.Contains("/Width 40 /Height 20 /ColorSpace /DeviceGray", doc)
+        Assert.Contains("/Width 189 /Height 151 /ColorSpace /DeviceGray", doc)
+        ' The signature, about 5 x 4 cm, is scaled down to the slot's height of 2.1 cm.
+        Dim sign = Text.RegularExpressions.Regex.Match(doc, "q [\d.]+ 0 0 ([\d.]+) [\d.]+ [\d.]+ cm /Im2 Do Q")
+        Assert.Equal(2.1 * 72 / 2.54, Double.Parse(sign.Groups(1).Value, Globalization.CultureInfo.InvariantCulture), 2)
         ' Info strings are UTF-16BE text strings, so they read back as given.
         Dim info = Text.RegularExpressions.Regex.Match(doc, "/Title <FEFF(\w*)> /Author <FEFF(\w*)>")
         Assert.Equal(Title, Utf16(info.Groups(1).Value))

@@ -115,7 +115,7 @@ Public Class PDFGenerator
             height = tmp / 37.808 : width = tmp2 / 37.808
             ' Same scaling rule as in CreateECGPdf. sf is at least 1, so the divisions below stay
             ' defined when both sizes are 0.
-            Dim sf As Single = (height / 5.6) : sf = IIf(sf > (width / 5.6), sf, width / 2.1) : sf = IIf(sf >= 1, sf, 1)
+            Dim sf As Single = (height / 5.6) : sf = IIf(sf > (width / 2.1), sf, width / 2.1) : sf = IIf(sf >= 1, sf, 1)
             Dim tt As Single = (2.1 - (width / sf)) / 2
             If inFile3 <> "" Then .InsertImageItem(StringResources.GetString(1378963457), x + 18.9, x2 - 16.6 - tt, height / sf, width / sf)
             .InsertTextItem(x + 11.8, x2 - 17.7, answer2, StringResources.GetString(1378966896), 10, PdfDocument.FontStyle.PDF_AlignLeft, 0)
@@ -203,9 +203,9 @@ Public Class PDFGenerator
             ' Fits the signature scale. If the height ratio wins it is kept, otherwise the width
             ' is fitted to 2.1. sf never drops below 1, so small images are not enlarged and the
             ' divisions by sf stay defined even when both sizes are 0. Example: tmp 423 and tmp2
-            ' 159 give height 11.19 and width 4.21, so sf is 1.998 and the image is drawn at about
+            ' 159 give height 11.19 and width 4.21, so sf is 2.003 and the image is drawn at about
             ' 5.6 by 2.1.
-            Dim sf As Single = (height / 5.6) : sf = IIf(sf > (width / 5.6), sf, width / 2.1) : sf = IIf(sf >= 1, sf, 1)
+            Dim sf As Single = (height / 5.6) : sf = IIf(sf > (width / 2.1), sf, width / 2.1) : sf = IIf(sf >= 1, sf, 1)
             ' tt centres the drawn width inside a 2.1 slot and is negative when the scaled width
             ' is wider. Example: a 2 by 1 image keeps sf at 1, so tt = (2.1 - 1) / 2 = 0.55.
             Dim tt As Single = (2.1 - (width / sf)) / 2
