@@ -32,6 +32,12 @@ Public Class SignalDisplayTests
             Next
         Next
         Assert.True(labelInk)
+        ' Cleared and filled again, a curve first given fewer points than later takes the new ones.
+        sheet.clearPointsTable()
+        sheet.AddPoints(New Short() {2, 2})
+        sheet.AddPoints(New Short() {0, 1, 2})
+        sheet.AddNewCurve()
+        Assert.True(sheet.DrawGraph(GraphSheet.PlotType.LineGraph, Color.Red))
     End Sub
 
     <Fact>
@@ -39,7 +45,7 @@ Public Class SignalDisplayTests
         Dim sheet As New GraphSheet With {.Size = New Size(240, 160)}
         Assert.True(sheet.initializeGraphSheet())
         Dim file As String = Path.GetTempFileName()
-        sheet.SaveCurve(file)
+        Assert.True(sheet.SaveCurve(file))
         Using bmp As New Bitmap(file)
             Assert.Equal(ImageFormat.Bmp.Guid, bmp.RawFormat.Guid)
             Assert.Equal(New Size(240, 160), bmp.Size)

@@ -93,9 +93,8 @@ Public Class GraphSheet
         If firstTime = False Then ' check that serie has been generated...
             initializeGraphSheet()
         End If
-        ' An existing array is reused as is and overwritten from index 0, so it must already hold
-        ' at least i points.
-        If IsNothing(curves(totalNumberOfCurves).Points) = True Then
+        ' An existing array of another length is made anew, so no earlier point is left over.
+        If IsNothing(curves(totalNumberOfCurves).Points) = True OrElse curves(totalNumberOfCurves).Points.Length <> i Then
             ReDim curves(totalNumberOfCurves).Points(i - 1)
         End If
         ' adjust each point on the Cartesian graph
@@ -123,6 +122,7 @@ Public Class GraphSheet
     End Sub
     Public Sub clearPointsTable()
         ReDim curves(0)
+        totalNumberOfCurves = 0
     End Sub
 
     Public Function DrawPoint(ByVal x As Decimal, ByVal y As Decimal, ByVal color As Color, Optional ByVal pointSize As Single = 6) As Boolean
@@ -184,13 +184,15 @@ Public Class GraphSheet
                 If bMarkPoints Then
                     Dim point As PointF
                     Dim ptX, ptY As Single
-                    For Each point In curves(i).Points
-                        ptX = point.X
-                        ptY = point.Y
-                        ptX -= 2
-                        ptY -= 2
-                        gr.FillEllipse(New SolidBrush(color), ptX, ptY, 4, 4)
-                    Next
+                    Using markBrush As New SolidBrush(color)
+                        For Each point In curves(i).Points
+                            ptX = point.X
+                            ptY = point.Y
+                            ptX -= 2
+                            ptY -= 2
+                            gr.FillEllipse(markBrush, ptX, ptY, 4, 4)
+                        Next
+                    End Using
                 End If
             Next
             Me.Invalidate()
@@ -205,6 +207,7 @@ Public Class GraphSheet
         ' call would throw.
         backImage.Save(fileName, ImageFormat.Emf)
         SaveBitmap(fileName, ImageFormat.Bmp)
+        Return True
     End Function
 
     Public Sub SaveBitmap(ByVal fileName As String, ByVal format As ImageFormat)
