@@ -9,7 +9,7 @@ Public Class FrmMainTests
     ' Runs the action while a timer answers each message box with the button of that name (Mono's
     ' Yes button carries no DialogResult; the refusal box, having only OK, is closed) and lets
     ' onTick work any other dialog. Returns the number of boxes so answered.
-    Private Shared Function Answer(ByVal result As DialogResult, ByVal action As Action, Optional ByVal onTick As Action = Nothing) As Integer
+    Friend Shared Function Answer(ByVal result As DialogResult, ByVal action As Action, Optional ByVal onTick As Action = Nothing) As Integer
         Dim answered As Integer = 0
         Using t As New Timer With {.Interval = 200}
             AddHandler t.Tick, Sub()
@@ -30,6 +30,14 @@ Public Class FrmMainTests
         End Using
         Return answered
     End Function
+
+    ' The file dialog, once shown, gets the path typed in and its Open button pressed, as a user would.
+    Friend Shared Sub ChooseFile(ByVal dialog As FileDialog, ByVal file As String)
+        Dim box As Form = CType(GetType(FileDialog).GetField("form", Hidden).GetValue(dialog), Form)
+        If box Is Nothing OrElse Not box.Visible Then Return
+        CType(GetType(FileDialog).GetField("fileNameComboBox", Hidden).GetValue(dialog), ComboBox).Text = file
+        CType(GetType(FileDialog).GetField("openSaveButton", Hidden).GetValue(dialog), Button).PerformClick()
+    End Sub
 
     ' Behind the gate: the first use of AppGlobals shows the refusal, which is dismissed. Mono
     ' starts a module when it compiles a method that names it, so AppGlobals is named only in
@@ -56,6 +64,14 @@ Public Class FrmMainTests
         ' As the open-file menu does: a file of its own, outside the central service's stages.
         AppGlobals.CompleteStage()
         AppGlobals._currentDocument = doc
+    End Sub
+
+    ' Signed in, on a record of the idle stage that has no key of the central service.
+    <Runtime.CompilerServices.MethodImpl(Runtime.CompilerServices.MethodImplOptions.NoInlining)>
+    Private Shared Sub IdleWithoutKey()
+        AppGlobals._currentUserRecord = AppGlobals.CreateDefaultUser()
+        AppGlobals.ResetStage()
+        AppGlobals._currentKey = String.Empty
     End Sub
 
     <Runtime.CompilerServices.MethodImpl(Runtime.CompilerServices.MethodImplOptions.NoInlining)>
@@ -104,15 +120,7 @@ Public Class FrmMainTests
         Dim frm As FrmMain = NewForm()
         Dim file As String = Path.Combine(Path.GetTempPath(), "frmmain_record.xml")
         Dim name As String = SylaNixDocumentTests.WriteEcgFile(file)
-        ' The dialog gets the path typed in and its Open button pressed, as a user would.
-        Dim dialog As FileDialog = frm.OpenFileDialog1
-        Dim told As Integer = Answer(DialogResult.OK, Sub() frm.MenuFileItem1.PerformClick(),
-               Sub()
-                   Dim box As Form = CType(GetType(FileDialog).GetField("form", Hidden).GetValue(dialog), Form)
-                   If box Is Nothing OrElse Not box.Visible Then Return
-                   CType(GetType(FileDialog).GetField("fileNameComboBox", Hidden).GetValue(dialog), ComboBox).Text = file
-                   CType(GetType(FileDialog).GetField("openSaveButton", Hidden).GetValue(dialog), Button).PerformClick()
-               End Sub)
+        Dim told As Integer = Answer(DialogResult.OK, Sub() frm.MenuFileItem1.PerformClick(), Sub() ChooseFile(frm.OpenFileDialog1, file))
         IO.File.Delete(file)
         Assert.Equal(name, Document().ecgFileName)
         ' The record's (empty) patient id takes the caption's place; the name label keeps its caption.
@@ -121,6 +129,10 @@ Public Class FrmMainTests
         ' The plot takes the record's scales; a token-built file holds none, so the plotter's
         ' zero-scale message is what shows.
         Assert.Equal(1, told)
+        ' Finished without a key: nothing is stored, and the next load does not wait for the save.
+        IdleWithoutKey()
+        Answer(DialogResult.OK, Sub() frm.MenuBar8Item1.PerformClick())
+        Assert.False(CBool(GetType(FrmMain).GetField("_formReady", Hidden).GetValue(frm)))
     End Sub
 
     <Fact>

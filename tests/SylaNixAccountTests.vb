@@ -81,6 +81,8 @@ Public Class SylaNixAccountTests
         acc.SmtpServer.Host = "localhost"
         acc.SmtpServer.Port = 2525
         Assert.True(SylaNix.MailAccount.SaveAccounts(file, New List(Of SylaNix.MailAccount) From {acc}))
+        ' A file that can't be written is reported as not saved.
+        Assert.False(SylaNix.MailAccount.SaveAccounts(IO.Path.Combine(file & ".missing", "accounts"), New List(Of SylaNix.MailAccount) From {acc}))
         Dim back As SylaNix.MailAccount = SylaNix.MailAccount.LoadAccounts(file)(0)
         IO.File.Delete(file)
         Assert.Equal("clinic@example.org", back.DefaultEmailAddress)

@@ -9,10 +9,10 @@ Public Class SylaNixDocumentTests
         Return StringLookup.LookupString(id).Split("|"c)(0)
     End Function
 
-    Private Shared Function Plot(ByVal doc As DocumentInfo) As Bitmap
+    Private Shared Function Plot(ByVal doc As DocumentInfo, Optional ByVal kind As SeriesPlotter.PlotKind = SeriesPlotter.PlotKind.Split, Optional ByVal sampleRate As Short = 200, Optional ByVal pixelScale As Decimal = 4D) As Bitmap
         Dim sheet As New GraphSheet With {.Size = New Size(400, 300)}
         ' 25 mm/s and 10 mm/mV at 4 units a square; the first touch of AppGlobals shows the refusal.
-        RefusalBox.Dismiss(Sub() SeriesPlotter.PlotGraph(sheet, doc.Signals, doc.LeadNames, SeriesPlotter.PlotKind.Split, 25, 10, 200, False, 1D, 4D))
+        RefusalBox.Dismiss(Sub() SeriesPlotter.PlotGraph(sheet, doc.Signals, doc.LeadNames, kind, 25, 10, sampleRate, False, 1D, pixelScale))
         Dim file As String = Path.GetTempFileName()
         sheet.SaveBitmap(file, ImageFormat.Png)
         Using loaded As New Bitmap(file)
@@ -67,12 +67,13 @@ Public Class SylaNixDocumentTests
 
     <Fact>
     Public Sub ChannelsBecomeTheSignalsAndLeadNamesThePlotterDraws()
-        ' As LoadScore leaves them: one entry per lead with its samples, and the second sequences.
+        ' As LoadScore leaves them: one entry per lead with its samples, and the second sequences,
+        ' here fewer than the leads.
         Dim doc As New DocumentInfo()
         For Each lead As String In {"I", "II"}
             doc.wichtig_ch.Add(New ChannelEntry With {.sh_ID = lead, .sh_ChPara = String.Join(" ", Enumerable.Repeat("5", 1000))})
-            doc.wichtig_sh.Add(New ChannelEntry With {.sh_ChPara = "1 2"})
         Next
+        doc.wichtig_sh.Add(New ChannelEntry With {.sh_ChPara = "1 2"})
         MusicXmlImporter.BuildNoteArrays(doc)
         ' Each row gets one slot more than its samples, left at 0.
         Assert.Equal(1001, doc.Signals(0).Length)
@@ -83,5 +84,14 @@ Public Class SylaNixDocumentTests
         Assert.True(HasInk(bmp, 100, 100, 28, 34, Function(c) c.A = 255 AndAlso c.R < 60 AndAlso c.G < 60 AndAlso c.B < 60))
         Assert.True(HasInk(bmp, 100, 100, 64, 70, Function(c) c.A = 255 AndAlso c.R < 60 AndAlso c.G < 60 AndAlso c.B < 60))
         Assert.True(HasInk(bmp, 8, 40, 37, 50, Function(c) c.B > 100 AndAlso c.R < 100 AndAlso c.G < 100))
+        ' Twelve leads with two rhythm strips below them, at 400 Hz and a unit a square.
+        For Each lead As String In {"III", "aVR", "aVL", "aVF", "V1", "V2", "V3", "V4", "V5", "V6"}
+            doc.wichtig_ch.Add(New ChannelEntry With {.sh_ID = lead, .sh_ChPara = String.Join(" ", Enumerable.Repeat("5", 1000))})
+        Next
+        MusicXmlImporter.BuildNoteArrays(doc)
+        bmp = Plot(doc, SeriesPlotter.PlotKind.Blank, 400, 1D)
+        ' The strips (near y 228 and 261 px) end where the leads do, near x 184 px.
+        Assert.True(HasInk(bmp, 100, 100, 215, 270, Function(c) c.A = 255 AndAlso c.R < 60 AndAlso c.G < 60 AndAlso c.B < 60))
+        Assert.False(HasInk(bmp, 250, 350, 215, 270, Function(c) c.A = 255 AndAlso c.R < 60 AndAlso c.G < 60 AndAlso c.B < 60))
     End Sub
 End Class

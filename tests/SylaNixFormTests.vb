@@ -83,10 +83,13 @@ Public Class SylaNixFormTests
                                print = New FormPrint()
                                print.setAllData(doc)
                            End Sub)
-        Assert.Equal("Ana", print.NameLabel.Text)
+        Assert.Equal("Paciente: Ana", print.NameLabel.Text)
         Assert.EndsWith(": 42", print.IdLabel.Text)
         Assert.EndsWith(": 2024/01/02 - 03:04", print.DateTimeLabel.Text)
         Assert.Contains(print.DateTimeLabel.Text, print.printAdmin)
+        ' 5 mm/mV rounds to no square at the print's scale, and is still plotted.
+        doc.Parameters.Resolution = 5
+        RefusalBox.Dismiss(Sub() print.setAllData(doc))
         Dim file As String = Path.GetTempFileName()
         print.SignalGraph.SaveBitmap(file, ImageFormat.Png)
         Dim ink As Boolean

@@ -45,6 +45,8 @@ Public Class SylaNixServiceTests
         Dim port As Integer = FreePort()
         Dim pdf As String = Path.Combine(Path.GetTempPath(), "report-" & port & ".pdf")
         File.WriteAllText(pdf, "%PDF-1.4 report")
+        Dim own As String = Path.Combine(Path.GetTempPath(), "own-" & port & ".txt")
+        File.WriteAllText(own, "the user's own file")
         Using server As Process = StartSmtpServer(port), form As New SylaNix.FormEmail()
             Dim output As Threading.Tasks.Task(Of String) = server.StandardOutput.ReadToEndAsync()
             Dim commands As Threading.Tasks.Task(Of String) = server.StandardError.ReadToEndAsync()
@@ -54,6 +56,7 @@ Public Class SylaNixServiceTests
                                        New SylaNix.ContactEntry With {.DefaultEmailAcc = "Doctor", .DefaultEmailAddress = "doctor@example.org", .IsDefault = True},
                                        New SylaNix.ContactEntry With {.DefaultEmailAcc = "Nurse", .DefaultEmailAddress = "nurse@example.org"}}
                                End Sub)
+            form.Show()
             form.resetToNewEmail()
             form.CcComboBox.SelectedIndex = 1
             form.SubjectTextBox.Text = "ECG report"
@@ -67,6 +70,24 @@ Public Class SylaNixServiceTests
                                    End While
                                End Sub)
             Assert.False(form.sendEmailError)
+            ' A malformed address is refused with a message, and the form can send again.
+            form.ToTextBox.Text = "doctor at example.org"
+            RefusalBox.Dismiss(Sub() Assert.False(form.sendEmail(True)))
+            Assert.False(form.sendingEmail)
+            ' Sent from its button, the form lets go of the report, which closing then keeps.
+            form.ToTextBox.Text = "doctor@example.org"
+            form.SendButton.PerformClick()
+            While form.sendingEmail
+                Application.DoEvents()
+            End While
+            Assert.Empty(form.lstAttachment.Items)
+            ' A file of the user's own, attached through the dialog, stays when the form closes.
+            FrmMainTests.Answer(DialogResult.OK, Sub() form.AddButton.PerformClick(), Sub() FrmMainTests.ChooseFile(form.AttachmentDialog, own))
+            Assert.Equal(New Object() {own}, form.lstAttachment.Items.Cast(Of Object).ToArray())
+            form.Close()
+            Assert.True(File.Exists(own))
+            Assert.True(File.Exists(pdf))
+            File.Delete(own)
             server.Kill()
             Assert.Contains("report-" & port & ".pdf", output.Result)
             Assert.Contains("Subject: ECG report", output.Result)

@@ -3,16 +3,18 @@ Imports System.Net.Mail
 Public Class FormEmail
     Public sendingEmail As Boolean = False
     Public sendEmailError As Boolean = False
+    ' Files the user attached through the dialog: they are the user's own and stay on disk.
+    Private userFiles As New List(Of String)
     Public Sub New()
         InitializeComponent()
     End Sub
     ''' <summary>
-    ''' Every path still listed at close is deleted from disk. ClearFields empties the list on send,
-    ''' so after a send nothing is deleted here.
+    ''' Every path the program listed and still listed at close is deleted from disk. ClearFields
+    ''' empties the list on send, so after a send nothing is deleted here.
     ''' </summary>
     Private Sub FormEmail_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         For i As Integer = 0 To lstAttachment.Items.Count - 1
-            If SystemHelpers.FileExists(lstAttachment.Items(i)) Then
+            If SystemHelpers.FileExists(lstAttachment.Items(i)) AndAlso Not userFiles.Contains(lstAttachment.Items(i)) Then
                 My.Computer.FileSystem.DeleteFile(lstAttachment.Items(i))
             End If
         Next
@@ -69,6 +71,7 @@ Public Class FormEmail
         AttachmentDialog.CheckFileExists = True
         AttachmentDialog.Title = "Selectaţi fişierul pentru ataşare"
         AttachmentDialog.ShowDialog()
+        userFiles.AddRange(AttachmentDialog.FileNames)
         For i As Integer = 0 To UBound(AttachmentDialog.FileNames)
             lstAttachment.Items.Add(AttachmentDialog.FileNames(i))
         Next
@@ -85,10 +88,15 @@ Public Class FormEmail
 
    
     Private Sub SendButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SendButton.Click
-        SendEmail()
+        ' A message that was not sent (validation failed or the login was cancelled) keeps the form
+        ' as it is.
+        If Not SendEmail() Then Exit Sub
         ' Export recording runs only for the service whose name matches text 395. The export key
         ' is text 395 followed by trimmed text 675.
-        If AppGlobals._serviceName <> m_lang.LangText(395) Then Exit Sub
+        If AppGlobals._serviceName <> m_lang.LangText(395) Then
+            Call ClearFields()
+            Exit Sub
+        End If
         Dim pExport As New CentralService(AppGlobals._appFolderPath)
         pExport.insertIntoPatientExportTable((m_lang.LangText(395) & Trim(m_lang.LangText(675))), AppGlobals._currentKey, AppGlobals._scanState.getUserName())
         If pExport.regeneratePatientExportList((m_lang.LangText(395) & Trim(m_lang.LangText(675))), AppGlobals._currentKey) Then
@@ -107,8 +115,8 @@ Public Class FormEmail
     ''' <summary>
     ''' Returns False when validation fails, because Exit Function leaves the Boolean at its
     ''' default. With assync True, True only means the send was queued; the outcome is reported
-    ''' later in SmtpClient_OnCompleted. Only SmtpException is caught here, so other exceptions
-    ''' reach the caller.
+    ''' later in SmtpClient_OnCompleted. SmtpException and a malformed address's FormatException
+    ''' are caught here; other exceptions reach the caller.
     ''' </summary>
     Public Function sendEmail(Optional ByVal assync As Boolean = True) As Boolean
         If FromTextBox.Text = String.Empty Then
@@ -128,10 +136,10 @@ Public Class FormEmail
             Exit Function
         End If
         Dim index As Integer = CB_From.SelectedIndex
+        Dim msg As New MailMessage
         Try
             sendingEmail = True
             sendEmailError = False
-            Dim msg As New MailMessage
             Dim smtp As New System.Net.Mail.SmtpClient
             msg.From = New MailAddress(AppGlobals._users(index).DefaultEmailAddress, AppGlobals._users(index).DefaultEmailAcc)
             Dim m_MailAddress As New MailAddress(ToTextBox.Text, ToNameTextBox.Text)
@@ -169,6 +177,7 @@ Public Class FormEmail
                 If Mypass <> String.Empty Then Exit Do
                 If FormLogin.Canceled Then
                     msg.Dispose()
+                    sendingEmail = False
                     Return False
                 End If
                 If FormLogin.Pass <> String.Empty Then
@@ -199,8 +208,9 @@ Public Class FormEmail
                 sendingEmail = False
                 Return True
             End If
-        Catch ex As SmtpException
+        Catch ex As Exception When TypeOf ex Is SmtpException OrElse TypeOf ex Is FormatException
             MsgBox(ex.ToString, MsgBoxStyle.Information, "Valbenex")
+            msg.Dispose()
             sendingEmail = False
             Return False
         End Try

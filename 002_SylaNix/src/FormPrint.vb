@@ -36,7 +36,7 @@ Public Class FormPrint
         DateTimeLabel.Text = AppGlobals.Resources.GetString("QH_QTC") + ": "
 
         If e IsNot Nothing Then
-            NameLabel.Text = e.PatientName
+            NameLabel.Text += e.PatientName
             IdLabel.Text += e.ID
             SexLabel.Text += e.Sex
             AgeLabel.Text += e.Age.ToString

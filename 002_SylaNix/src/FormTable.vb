@@ -17,13 +17,13 @@ Public Class FormTable
         Dim table As TraducaoDataSet.TranslationDataTable = A.GetData
         Try
             For Each row As TraducaoDataSet.TraducaoRow In table
-                If Trim(row.OldTerm) = Trim(oldTerm) Then
+                If Not row.IsOldTermNull() AndAlso Trim(row.OldTerm) = Trim(oldTerm) Then
                     Return row.NewTerm
                 End If
             Next
         Catch ex As Data.StrongTypingException
-            ' A null column read through the typed row throws, and "***" is returned even if a
-            ' later row would match.
+            ' Rows without an OldTerm are passed over; a matching row without a NewTerm throws
+            ' through the typed row, and "***" is returned.
             Return "***"
         End Try
         Return ""
@@ -34,9 +34,9 @@ Public Class FormTable
         Dim A As New Global.TraducaoTableAdapter
         Dim table As TraducaoDataSet.TranslationDataTable = A.GetData
         Try
-            ' A null NewTerm stops the list at the rows read before it.
+            ' Rows without a NewTerm are left out.
             For Each row As TraducaoDataSet.TraducaoRow In table
-                result.Add(row.NewTerm)
+                If Not row.IsNewTermNull() Then result.Add(row.NewTerm)
             Next
         Catch ex As Data.StrongTypingException
         End Try

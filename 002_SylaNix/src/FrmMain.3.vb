@@ -498,7 +498,7 @@ Partial Public Class FrmMain
             Case 1.6D
                 MenuZoomItem7.CheckState = CheckState.Checked
             Case Else
-                MenuZoomItem8.CheckState = CheckState.Unchecked
+                MenuZoomItem8.CheckState = CheckState.Checked
         End Select
         ' Shows the scale in hundredths, truncated by Int. For example, 1.25 shows 125 and 0.655
         ' shows 65.
@@ -656,8 +656,8 @@ Partial Public Class FrmMain
 
     Private Sub saveAndChangeFile()
         Try
-            ' Saving controls are disabled during the save and re-enabled at the end even if
-            ' saving fails.
+            ' Saving controls are disabled during the save; if saving fails they are re-enabled,
+            ' as the record stays on screen.
             MenuBar8Item2.Enabled = False
             btnWalk.Enabled = False
             MenuBar8Item1.Enabled = False
@@ -672,6 +672,10 @@ Partial Public Class FrmMain
             Me.changeVisibility()
         Catch ex As Exception
             MessageBox.Show(StringLookup.LookupString(-1790708148) + ex.Message, StringLookup.LookupString(-1790708161), MessageBoxButtons.OK)
+            MenuBar8Item2.Enabled = True
+            btnWalk.Enabled = True
+            MenuBar8Item1.Enabled = True
+            btnRun.Enabled = True
         End Try
         Try
             ' Errors from updating the panel are swallowed.
@@ -744,82 +748,84 @@ Partial Public Class FrmMain
         indexInList = -1
         ' Makes ExitThread in loadECGFile wait while this save runs.
         _formReady = True
-
-        If Not (AppGlobals._currentDocument Is Nothing) Then
-            filenameOrigin = AppGlobals._currentDocument.GenerateFileName()
-            ' The report is generated from the base name; the suffix is added only to the archived
-            ' name.
-            filenameWork = Me.GenerateReportPdf(filenameOrigin, False, String.Empty)
-            filenameOrigin = filenameOrigin + StringLookup.LookupString(-1790728175)
-            Dim FichActual As String
-            If Not AppGlobals.IsStageIdle() Then
-                Dim pathArch As String = String.Empty
-                If AppGlobals.IsStageBusy() Then
-                    ' The index is the numeric sum of three strings, so the server name and the
-                    ' looked-up text must parse as numbers.
-                    pathArch = CStr(AppGlobals.GetPendingValue()(CInt(CDbl(StringLookup.LookupString(-1790726158)) + CDbl(AppGlobals.GetServerName()) + CDbl(StringLookup.LookupString(-1790726158)))))
-                    If Not SystemHelpers.DirectoryExists(pathArch) Then
-                        SystemHelpers.CreateDirectoryIfMissing(pathArch)
+        Try
+            If Not (AppGlobals._currentDocument Is Nothing) Then
+                filenameOrigin = AppGlobals._currentDocument.GenerateFileName()
+                ' The report is generated from the base name; the suffix is added only to the archived
+                ' name.
+                filenameWork = Me.GenerateReportPdf(filenameOrigin, False, String.Empty)
+                filenameOrigin = filenameOrigin + StringLookup.LookupString(-1790728175)
+                Dim FichActual As String
+                If Not AppGlobals.IsStageIdle() Then
+                    Dim pathArch As String = String.Empty
+                    If AppGlobals.IsStageBusy() Then
+                        ' The index is the numeric sum of three strings, so the server name and the
+                        ' looked-up text must parse as numbers.
+                        pathArch = CStr(AppGlobals.GetPendingValue()(CInt(CDbl(StringLookup.LookupString(-1790726158)) + CDbl(AppGlobals.GetServerName()) + CDbl(StringLookup.LookupString(-1790726158)))))
+                        If Not SystemHelpers.DirectoryExists(pathArch) Then
+                            SystemHelpers.CreateDirectoryIfMissing(pathArch)
+                        End If
+                    ElseIf File.Exists(OpenFileDialog1.FileName) Then
+                        pathArch = Path.GetDirectoryName(OpenFileDialog1.FileName)
                     End If
-                ElseIf File.Exists(OpenFileDialog1.FileName) Then
-                    pathArch = Path.GetDirectoryName(OpenFileDialog1.FileName)
-                End If
-                ' If no folder was resolved, the file is not moved and no usage is counted, but
-                ' the record is still cleared below.
-                If Directory.Exists(pathArch) Then
-                    If SystemHelpers.FileExists(pathArch + StringLookup.LookupString(-1790726158) + filenameOrigin) Then
-                        File.Delete(pathArch + StringLookup.LookupString(-1790726158) + filenameOrigin)
+                    ' If no folder was resolved, the file is not moved and no usage is counted, but
+                    ' the record is still cleared below.
+                    If Directory.Exists(pathArch) Then
+                        If SystemHelpers.FileExists(pathArch + StringLookup.LookupString(-1790726158) + filenameOrigin) Then
+                            File.Delete(pathArch + StringLookup.LookupString(-1790726158) + filenameOrigin)
+                        End If
+                        SystemHelpers.MoveFile(filenameWork, Trim(pathArch + StringLookup.LookupString(-1790726158) + filenameOrigin))
+                        Licensing.CountUsage(filenameOrigin)
                     End If
-                    SystemHelpers.MoveFile(filenameWork, Trim(pathArch + StringLookup.LookupString(-1790726158) + filenameOrigin))
-                    Licensing.CountUsage(filenameOrigin)
-                End If
-                Me.changeRecord_createNewOne(True)
-            Else
-                ' In the idle stage a current key is required. Without one nothing is stored or
-                ' queued.
-                If AppGlobals._currentKey Is Nothing Or AppGlobals._currentKey = String.Empty Then Exit Sub
-                Dim i1 As Integer = 0
-                ' Finds a pending job with the same file name and record id, and the last match
-                ' wins. _currentKey must be numeric for CDbl.
-                While i1 <= (AppGlobals._pendingJobs.Count - 1)
-                    If AppGlobals._pendingJobs(i1).FileName = filenameOrigin And AppGlobals._pendingJobs(i1).RecordId = CDbl(AppGlobals._currentKey) Then
-                        indexInList = i1
-                    End If
-                    i1 = i1 + 1
-
-                End While
-                FichActual = Trim(Application.StartupPath + StringLookup.LookupString(-1790708179))
-
-                If Not (New DirectoryInfo(FichActual).Exists) Then
-                    Directory.CreateDirectory(FichActual)
-                End If
-
-                ' An existing copy is deleted first because File.Move throws when the destination
-                ' exists.
-                If SystemHelpers.FileExists(FichActual + StringLookup.LookupString(-1790726158) + filenameOrigin) Then
-                    File.Delete(FichActual + StringLookup.LookupString(-1790726158) + filenameOrigin)
-                End If
-
-                File.Move(filenameWork, FichActual + StringLookup.LookupString(-1790726158) + filenameOrigin)
-                ' An existing job is updated in place. A new job is queued only when the central
-                ' service returns data for the key, using its elements 0 and 1.
-                If (indexInList <> -1) Then
-                    AppGlobals._pendingJobs(indexInList).Note = txtContent.Text
-                    AppGlobals._pendingJobs(indexInList).Ecg = AppGlobals._currentDocument
+                    Me.changeRecord_createNewOne(True)
                 Else
-                    Dim idList() As String = CentralService.LookupCenter(AppGlobals._serviceName, AppGlobals._currentKey)
-                    If Not idList Is Nothing Then
-                        Dim tratFl As New PendingJob(AppGlobals._currentDocument, filenameOrigin, idList(0), idList(1), AppGlobals._currentKey, AppGlobals._scanState.GetFileName(), txtContent.Text)
-                        AppGlobals._pendingJobs.Add(tratFl)
-                        Me.RefreshOutboxList()
+                    ' In the idle stage a current key is required. Without one nothing is stored or
+                    ' queued.
+                    If AppGlobals._currentKey Is Nothing Or AppGlobals._currentKey = String.Empty Then Exit Sub
+                    Dim i1 As Integer = 0
+                    ' Finds a pending job with the same file name and record id, and the last match
+                    ' wins. _currentKey must be numeric for CDbl.
+                    While i1 <= (AppGlobals._pendingJobs.Count - 1)
+                        If AppGlobals._pendingJobs(i1).FileName = filenameOrigin And AppGlobals._pendingJobs(i1).RecordId = CDbl(AppGlobals._currentKey) Then
+                            indexInList = i1
+                        End If
+                        i1 = i1 + 1
+
+                    End While
+                    FichActual = Trim(Application.StartupPath + StringLookup.LookupString(-1790708179))
+
+                    If Not (New DirectoryInfo(FichActual).Exists) Then
+                        Directory.CreateDirectory(FichActual)
+                    End If
+
+                    ' An existing copy is deleted first because File.Move throws when the destination
+                    ' exists.
+                    If SystemHelpers.FileExists(FichActual + StringLookup.LookupString(-1790726158) + filenameOrigin) Then
+                        File.Delete(FichActual + StringLookup.LookupString(-1790726158) + filenameOrigin)
+                    End If
+
+                    File.Move(filenameWork, FichActual + StringLookup.LookupString(-1790726158) + filenameOrigin)
+                    ' An existing job is updated in place. A new job is queued only when the central
+                    ' service returns data for the key, using its elements 0 and 1.
+                    If (indexInList <> -1) Then
+                        AppGlobals._pendingJobs(indexInList).Note = txtContent.Text
+                        AppGlobals._pendingJobs(indexInList).Ecg = AppGlobals._currentDocument
+                    Else
+                        Dim idList() As String = CentralService.LookupCenter(AppGlobals._serviceName, AppGlobals._currentKey)
+                        If Not idList Is Nothing Then
+                            Dim tratFl As New PendingJob(AppGlobals._currentDocument, filenameOrigin, idList(0), idList(1), AppGlobals._currentKey, AppGlobals._scanState.GetFileName(), txtContent.Text)
+                            AppGlobals._pendingJobs.Add(tratFl)
+                            Me.RefreshOutboxList()
+                        End If
                     End If
                 End If
+                MyServices.GetMyForms().GetPrintForm().Hide()
+                Me.BringToFront()
+                SystemHelpers.ProcessMessages()
             End If
-            MyServices.GetMyForms().GetPrintForm().Hide()
-            Me.BringToFront()
-            SystemHelpers.ProcessMessages()
-        End If
-        _formReady = False
+        Finally
+            _formReady = False
+        End Try
     End Sub
 
 #End Region

@@ -30,9 +30,9 @@ Public NotInheritable Class ItemRecord
 
                 Dim item As New ItemRecord
 
-                ' A missing cell is DBNull, which CStr rejects, so the whole load fails.
-                item.Name = CStr(dbx.Tables(StringLookup.LookupString(-1790713282)).Rows.Item(i).Item(StringLookup.LookupString(-1790732407)))
-                item.Value = CStr(dbx.Tables(StringLookup.LookupString(-1790713282)).Rows.Item(i).Item(StringLookup.LookupString(-1790727988)))
+                ' A missing cell is DBNull, which reads as an empty string.
+                item.Name = dbx.Tables(StringLookup.LookupString(-1790713282)).Rows.Item(i).Item(StringLookup.LookupString(-1790732407)).ToString
+                item.Value = dbx.Tables(StringLookup.LookupString(-1790713282)).Rows.Item(i).Item(StringLookup.LookupString(-1790727988)).ToString
 
                 items.Add(item)
             Next

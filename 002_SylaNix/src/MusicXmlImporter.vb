@@ -70,15 +70,14 @@ Public Module MusicXmlImporter
 
                 ' == patientBirth ==rem
                 xmlItem = GetSibling(xmlECG, strStartPath + "patient/birthTime", nsmgr, StringLookup.LookupString(-1790737782))
-                ' If birthTime is missing, xmlItem is Nothing and the exception goes to the empty
-                ' Catch below. All later patient fields are then left unset.
-                If xmlItem.Attributes.Count > 0 Then
+                ' A missing birthTime or gender element leaves only that field unset.
+                If Not xmlItem Is Nothing AndAlso xmlItem.Attributes.Count > 0 Then
                     ecg.patientBirth = xmlItem.Attributes("code").Value
                 End If
 
                 ' == patientSex ==rem
                 xmlItem = GetSibling(xmlECG, strStartPath + "patient/administrativeGenderCode", nsmgr, StringLookup.LookupString(-1790737782))
-                If xmlItem.Attributes.Count > 0 Then
+                If Not xmlItem Is Nothing AndAlso xmlItem.Attributes.Count > 0 Then
                     ecg.patientSex = xmlItem.Attributes(StringLookup.LookupString(-1790737996)).Value
                 End If
 
@@ -92,9 +91,9 @@ Public Module MusicXmlImporter
         xmlItem = GetSibling(xmlECG, StringLookup.LookupString(-1790738012), nsmgr, StringLookup.LookupString(-1790737782))
         If Not xmlItem Is Nothing Then
             If xmlItem.Attributes("value").Value <> String.Empty Then
-                ' The value must have at least 14 characters. Substring throws otherwise, and
-                ' nothing here catches it.
-                ecg.Info.Title = xmlItem.Attributes("value").Value.Substring(0, 14)
+                ' At most the first 14 characters; a shorter value, such as a date alone, is kept
+                ' whole.
+                ecg.Info.Title = Left(xmlItem.Attributes("value").Value, 14)
             End If
         End If
 
@@ -130,12 +129,11 @@ Public Module MusicXmlImporter
                     elem_scale = chDefinition.Attributes("code")
                     If elem_scale.Value.Contains("Sampling_Length=") Then 'Samplingtime
                         If chValues.LastChild.Name = "head" Then
-                            ' The dot becomes a comma before Double.Parse, which reads the text
-                            ' with the current culture. Under a comma-decimal culture, "0.002"
-                            ' gives 1 / 0.002 = 500 before the unit check.
-                            ecg.Info.Channel = CInt(1 / (Double.Parse(chValues.LastChild.Attributes("value").Value.Replace(".", ","))))
-                            If chValues.LastChild.Attributes("unit").Value = "s" Then
-                                ecg.Info.Channel *= 1000
+                            ' The number is read with the invariant culture whatever the machine's:
+                            ' "0.002" s gives 1 / 0.002 = 500 per second, and 2 ms gives 1000 / 2.
+                            ecg.Info.Channel = CInt(1 / (Double.Parse(chValues.LastChild.Attributes("value").Value, Globalization.CultureInfo.InvariantCulture)))
+                            If chValues.LastChild.Attributes("unit").Value = "ms" Then
+                                ecg.Info.Channel = CInt(1000 / Double.Parse(chValues.LastChild.Attributes("value").Value, Globalization.CultureInfo.InvariantCulture))
                             End If
                         End If
                     ElseIf elem_scale.Value.Contains(StringLookup.LookupString(-1790738210)) Then
@@ -143,8 +141,8 @@ Public Module MusicXmlImporter
                         elem_sl.sh_ID = elem_scale.Value.Replace(StringLookup.LookupString(-1790738227), String.Empty).Trim
                         For Each sub_Node As XmlNode In chValues.ChildNodes
                             If sub_Node.Name = "sampleInterval" AndAlso sub_Node.Attributes("value").Value <> String.Empty Then
-                                ' Under the same parsing, an interval of "2" gives 1000 / 2 = 500.
-                                ecg.Info.Retries = CInt(1000 / (Double.Parse(sub_Node.Attributes("value").Value.Replace(".", ","))))
+                                ' Read the same way, an interval of "2" gives 1000 / 2 = 500.
+                                ecg.Info.Retries = CInt(1000 / (Double.Parse(sub_Node.Attributes("value").Value, Globalization.CultureInfo.InvariantCulture)))
                             ElseIf sub_Node.Name = "digits" Then
                                 elem_sl.sh_ChPara = parseSeq(sub_Node.InnerText.Trim)
                                 ' The sample count is the number of space-separated tokens left by
@@ -368,11 +366,11 @@ Public Module MusicXmlImporter
 
     Private Function parseSeq(ByVal inputData As String) As String
         Dim returnData As String = inputData.Trim
-        ' Everything except digits, '.', ',' and '^' is dropped here, spaces and minus signs
-        ' included, so afterwards only commas separate values.
-        returnData = Regex.Replace(returnData, "[^\d^.^,]", String.Empty)
-        ' Commas become single spaces so that callers can count and split samples with Split(" ").
-        returnData = Regex.Replace(returnData, "[,]", " ")
+        ' Everything except digits, '.', ',', '^', minus signs and white space is dropped here.
+        returnData = Regex.Replace(returnData, "[^\d^.^,^\-\s]", String.Empty)
+        ' Each run of commas and white space becomes a single space so that callers can count and
+        ' split samples with Split(" ").
+        returnData = Regex.Replace(returnData, "[,\s]+", " ")
         Return returnData
     End Function
 
@@ -458,9 +456,9 @@ Public Module MusicXmlImporter
             ' Only the first list gets its IDs copied into strWichtigeCh.
             newECG.strWichtigeCh(i) = elem.sh_ID
         Next
-        ' This loop also uses the channel count of wichtig_ch, so wichtig_sh must hold at least
-        ' that many entries.
-        For i = 0 To size_ch - 1
+        ' This loop also uses the channel count of wichtig_ch, but stops early when wichtig_sh holds
+        ' fewer entries.
+        For i = 0 To Math.Min(size_ch, newECG.wichtig_sh.Count) - 1
             Dim elem As ChannelEntry = newECG.wichtig_sh.Item(i)
             Dim samples() As String = elem.sh_ChPara.Split(" ")
             If IsNothing(newECG.wichtigeSh(i)) Then

@@ -260,10 +260,10 @@ Public NotInheritable Class ReportParser
             document.ChannelLabels(CInt(i)) = entry.Label
         Next
 
-        ' ExtraSamples is sized by the Channels count. ExtraChannels must hold at least that many
-        ' entries, or indexing throws.
+        ' ExtraSamples is sized by the Channels count; rows past the ExtraChannels count stay
+        ' Nothing.
         document.ExtraSamples = New Short(CInt(count - 1))() {}
-        For i = 0 To count - 1
+        For i = 0 To Math.Min(count, document.ExtraChannels.Count) - 1
             entry = document.ExtraChannels(CInt(i))
             extraParts = entry.Value.Split(" "c)
             If IsNothing(document.ExtraSamples(CInt(i))) Then

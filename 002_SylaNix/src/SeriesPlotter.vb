@@ -98,7 +98,7 @@ Friend Module SeriesPlotter
             yPos = yPos - spacing
             ' Rhythm strips use signals(1) and signals(6) at full width, so at least 7 signals are
             ' needed.
-            graph.AddPoints(signals(x * 5 + 1), gain, yPos, CInt(desfase), CInt(signals(x * 5 + 1).Length * timeFactor), ampFactor, 1D)
+            graph.AddPoints(signals(x * 5 + 1), gain, yPos, CInt(desfase), CInt(signals(x * 5 + 1).Length * timeFactor), timeFactor, ampFactor)
             graph.AddNewCurve()
         Next
 
@@ -228,6 +228,10 @@ Friend Module SeriesPlotter
         ' a minor square of 4 units.
         calSec = CShort(pixelScale * (timeScale / 25))
         calAmp = CShort(pixelScale * (ampScale / 10))
+        ' A scale that rounds to zero (10 mm/s or 5 mm/mV at pixelScale 1) takes the smallest
+        ' square, 1 unit, as both are divisors below.
+        If calSec = 0 Then calSec = 1
+        If calAmp = 0 Then calAmp = 1
         ' Example: calSec 4 and calAmp 8 halve ampFactor.
         ampFactor = CDec(CDbl(ampFactor) * (calSec / calAmp))
         graph.showBorder = False

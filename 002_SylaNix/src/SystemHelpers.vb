@@ -12,6 +12,9 @@ Module SystemHelpers
     <DllImport("user32", SetLastError:=True, CharSet:=CharSet.Auto)> _
     Public Function GetWindowDC(ByVal hWnd As IntPtr) As IntPtr
     End Function
+    <DllImport("user32", SetLastError:=True)> _
+    Public Function ReleaseDC(ByVal hWnd As IntPtr, ByVal hDC As IntPtr) As Integer
+    End Function
     Public Declare Sub RtlMoveMemory Lib "kernel32" (ByVal destination As Long, _
   ByVal source As Long, ByVal length As Int32)
 
@@ -83,13 +86,14 @@ Module SystemHelpers
             fs.Close()
         Catch ex As Exception
             errorMessage = ex.Message
+            If fs IsNot Nothing Then fs.Close()
         End Try
         Return result
     End Function
 
     Public Function WriteFileBytes(ByVal path As String, ByVal data As Byte(), ByRef errorMessage As String) As Boolean
-        ' Never overwrites: an existing file or Nothing data returns False. An empty array creates
-        ' a zero-length file.
+        ' Never overwrites: an existing file or Nothing data returns False, and so does a failed
+        ' write. An empty array creates a zero-length file.
         If FileExists(path) OrElse data Is Nothing Then Return False
         Dim fs As FileStream
         Try
@@ -101,6 +105,7 @@ Module SystemHelpers
             fs.Close()
         Catch ex As Exception
             errorMessage = ex.Message
+            Return False
         End Try
         Return True
     End Function
@@ -111,9 +116,9 @@ Module SystemHelpers
     Public Function WriteTextFile(ByVal text As String, ByVal path As String, ByVal append As Boolean) As Boolean
         Dim result As Boolean = False
         Try
-            Dim sw As New StreamWriter(path, append)
-            sw.Write(text)
-            sw.Close()
+            Using sw As New StreamWriter(path, append)
+                sw.Write(text)
+            End Using
             result = True
         Catch ex As Exception
             MessageBox.Show(ex.Message, StringLookup.LookupString(-1790769414), MessageBoxButtons.OK)
@@ -137,6 +142,7 @@ Module SystemHelpers
             Else
                 result = String.Empty
             End If
+            sfd.Dispose()
         Else
             result = fileName
         End If
@@ -153,6 +159,7 @@ Module SystemHelpers
             control.DrawToBitmap(b, New Rectangle(0, 0, control.Width, control.Height))
             ' Always saved as BMP whatever the extension.
             b.Save(result, Imaging.ImageFormat.Bmp)
+            b.Dispose()
         End If
         If hideAfterSave Then form.Hide()
         ' The chosen path is returned; the ByRef fileName is not updated.
@@ -173,6 +180,9 @@ Module SystemHelpers
         BitBlt(dc1, 0, 0, container.Width, container.Height, dc2, 0, 0, CType(13369376, Integer))
         ' The HDC must be released before the bitmap or its Graphics is used by GDI+ again.
         memoryGraphics.ReleaseHdc(dc1)
+        ReleaseDC(container.Handle, dc2)
+        memoryGraphics.Dispose()
+        myGraphics.Dispose()
         Return memoryImage
     End Function
     ''' <summary>
@@ -186,6 +196,9 @@ Module SystemHelpers
         Dim dc2 As IntPtr = GetWindowDC(panel.Handle)
         BitBlt(dc1, 0, 0, panel.Width, panel.Height, dc2, 0, 0, CType(13369376, Integer))
         memoryGraphics.ReleaseHdc(dc1)
+        ReleaseDC(panel.Handle, dc2)
+        memoryGraphics.Dispose()
+        myGraphics.Dispose()
         Return memoryImage
     End Function
     ''' <summary>
@@ -216,6 +229,9 @@ Module SystemHelpers
         ' Source and destination rectangles have equal pixel sizes, so the copy is 1:1 regardless
         ' of the image's DPI.
         g.DrawImage(bmptemp, ClonRect, 0, 0, bmpsource.Width, bmpsource.Height, GraphicsUnit.Pixel)
+        g.Dispose()
+        bmptemp.Dispose()
+        ms.Dispose()
         Return bmpsource
     End Function
 

@@ -43,6 +43,7 @@ Module UserDatabase
             lDB.Close()
             Return True
         Catch ex
+            lDB.Close()
             MessageBox.Show(StringLookup.LookupString(-1790770187) & Environment.NewLine & Environment.NewLine & StringLookup.LookupString(-1790733489) & ex.ErrorCode & StringLookup.LookupString(-1790730481) & ex.Message)
             Return False
         End Try
@@ -187,6 +188,7 @@ Module UserDatabase
             If DB Is Nothing Then Return False
             iCMND = New OleDbCommand(StringLookup.LookupString(-1790770530) & TableName, DB)
             Dim iDR As OleDbDataReader = iCMND.ExecuteReader
+            iDR.Close()
             Return True
         Catch ex As OleDbException
             Return False
@@ -254,7 +256,7 @@ Module UserDatabase
     Public Function SaveUserRecord(ByVal xui As UserRecord) As Boolean
         Dim DB As OleDbConnection = GetConnection()
         DB.Open()
-        If Not TableExists(DB, StringLookup.LookupString(-1790770679)) AndAlso Not CreateTable(DB, StringLookup.LookupString(-1790770679)) Then Return False
+        If Not TableExists(DB, StringLookup.LookupString(-1790770679)) AndAlso Not CreateTable(DB, StringLookup.LookupString(-1790770679)) Then DB.Close() : Return False
         DB.Close()
         Dim iFoundBefore As Boolean
         iFoundBefore = SettingsRowExists(StringLookup.LookupString(-1790770679), Str(xui.ID))
@@ -308,6 +310,7 @@ Module UserDatabase
             iDB.Close()
             Return True
         Catch ex
+            iDB.Close()
             MessageBox.Show(StringLookup.LookupString(-1790770187) & Environment.NewLine & Environment.NewLine & StringLookup.LookupString(-1790733489) & ex.ErrorCode & StringLookup.LookupString(-1790730481) & ex.Message)
             Return False
         End Try
@@ -342,7 +345,8 @@ Module UserDatabase
         Dim iDB As OleDbConnection
         iDB = GetConnection()
         iDB.Open()
-        Return UpdateColumn(Table, Column, Value, iDB)
+        UpdateColumn = UpdateColumn(Table, Column, Value, iDB)
+        iDB.Close()
     End Function
 
     Private Function UpdateColumn(ByVal Table As String, ByVal Column As String, ByVal Value As String, ByVal iDB As OleDbConnection) As Boolean
@@ -385,7 +389,10 @@ Module UserDatabase
             MyServices.GetMyForms().WaitForm.Show(MyServices.GetMyForms().MainForm)
             MyServices.GetMyForms().WaitForm.setMessage(StringLookup.LookupString(-1790714864))
             If AppGlobals.GetCurrentSystem() IsNot Nothing Then _xui = LoadUserRecord(Username, True)
-            If _xui IsNot Nothing Then InsertUser(_xui)
+            ' A user already stored here with another password is updated, not inserted again.
+            If _xui IsNot Nothing Then
+                If HasUserRecord(_xui) Then UpdateUser(_xui, True) Else InsertUser(_xui)
+            End If
             MyServices.GetMyForms().WaitForm.Close()
         End If
         If _xui Is Nothing Then
@@ -448,6 +455,7 @@ Module UserDatabase
                 AppGlobals._outputPath = avatarFile
                 Dim bmp As Bitmap = SystemHelpers.ConvertBytesToBitmap(AppGlobals._currentUserRecord.ImageData)
                 bmp.Save(AppGlobals._outputPath, System.Drawing.Imaging.ImageFormat.Bmp)
+                bmp.Dispose()
             End If
         Else
             AppGlobals._outputPath = String.Empty

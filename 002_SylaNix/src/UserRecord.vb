@@ -24,9 +24,10 @@ Public NotInheritable Class UserRecord
             Dim output As Byte()
             Dim strm As System.IO.MemoryStream
             strm = New System.IO.MemoryStream()
-            ' Saves in the image's own RawFormat, so the bytes keep its original encoding.
-            pic.Image.Save(strm, pic.Image.RawFormat)
-            output = strm.GetBuffer
+            ' Saves in the image's own RawFormat, so the bytes keep its original encoding. An image
+            ' made in memory has no encoder for its raw format and is saved as PNG.
+            pic.Image.Save(strm, If(pic.Image.RawFormat.Equals(System.Drawing.Imaging.ImageFormat.MemoryBmp), System.Drawing.Imaging.ImageFormat.Png, pic.Image.RawFormat))
+            output = strm.ToArray
             strm.Close()
             ImageData = output
         End If
