@@ -20,7 +20,7 @@ Public Class GraphSheet
     ''' </summary>
     Dim PointsName(13) As String
     Dim totalNumberOfCurves As Int16     ' the largest integer value is 32767 (15 bit + a sign bit)
-    Private firstTime As Boolean = False
+    Private isInitialized As Boolean = False
     Public showGridLines As Boolean = True
     Public showBorder As Boolean = True
     Dim gr As Graphics
@@ -53,7 +53,7 @@ Public Class GraphSheet
     End Sub
 
     Public Sub AddPoint(ByVal x As Decimal, ByVal y As Decimal)
-        If firstTime = False Then ' check that theserie has been generated...
+        If isInitialized = False Then ' check that theserie has been generated...
             initializeGraphSheet()
         End If
         ' curves must already hold an element at totalNumberOfCurves, created by clearPointsTable
@@ -79,18 +79,14 @@ Public Class GraphSheet
 
         Dim y As Decimal = 0
         Dim i As Integer = 0
-        ' This local shadows the iY field. It holds Yscale_Max, the value that maps to screen row
-        ' 0.
-        Dim iY As Decimal
         Dim k As Integer
-        iY = Yscale_Max
         ' A MaxPoints of 0, or one above the array length, means all samples.
         If MaxPoints = 0 Or MaxPoints > array.Length Then
             i = array.Length
         Else
             i = MaxPoints
         End If
-        If firstTime = False Then ' check that serie has been generated...
+        If isInitialized = False Then ' check that serie has been generated...
             initializeGraphSheet()
         End If
         ' An existing array of another length is made anew, so no earlier point is left over.
@@ -106,7 +102,7 @@ Public Class GraphSheet
             ' Xaxis_scale 55.67, X is 55.67. A timeScaleFactor of 0 throws DivideByZeroException,
             ' and nothing here catches it.
             curves(totalNumberOfCurves).Points(k).X = CSng((k * zoom + 1 + shiftX) / Xscale_units / (timeScaleFactor) * Xaxis_scale + MarginX)
-            curves(totalNumberOfCurves).Points(k).Y = CSng(((iY - y) / Yscale_units) * Yaxis_scale)
+            curves(totalNumberOfCurves).Points(k).Y = CSng(((Yscale_Max - y) / Yscale_units) * Yaxis_scale)
         Next
     End Sub
     Public Sub SetCurveNames(inCurveNames() As String)
@@ -129,7 +125,7 @@ Public Class GraphSheet
         Dim ptX As Single
         Dim ptY As Single
         Try
-            If firstTime = False Then
+            If isInitialized = False Then
                 initializeGraphSheet()
             End If
             ptX = CSng(x / Xscale_units * Xaxis_scale + MarginX)
@@ -150,7 +146,7 @@ Public Class GraphSheet
         Dim i As Integer
 
         Try
-            If firstTime = False Then
+            If isInitialized = False Then
                 initializeGraphSheet()
             End If
 
@@ -183,14 +179,9 @@ Public Class GraphSheet
 
                 If bMarkPoints Then
                     Dim point As PointF
-                    Dim ptX, ptY As Single
                     Using markBrush As New SolidBrush(color)
                         For Each point In curves(i).Points
-                            ptX = point.X
-                            ptY = point.Y
-                            ptX -= 2
-                            ptY -= 2
-                            gr.FillEllipse(markBrush, ptX, ptY, 4, 4)
+                            gr.FillEllipse(markBrush, point.X - 2, point.Y - 2, 4, 4)
                         Next
                     End Using
                 End If
@@ -227,7 +218,7 @@ Public Class GraphSheet
 
             totalNumberOfCurves = 0
             ' A zero width or height makes the Bitmap constructor throw, so the method returns
-            ' False and firstTime stays False.
+            ' False and isInitialized stays False.
             backImage = New Bitmap(Me.Width, Me.Height, System.Drawing.Imaging.PixelFormat.Format32bppArgb)
             gr = Graphics.FromImage(backImage)
             myPen = New Pen(Color.Black)
@@ -368,7 +359,7 @@ Public Class GraphSheet
         End Try
         ' This is set only after every step has succeeded, so a failed initialization is retried
         ' by the next drawing call.
-        firstTime = True
+        isInitialized = True
         Return True
     End Function
     ''' <summary>
