@@ -74,9 +74,9 @@ Public Class PDFGenerator
                                 ByRef answer2 As String, ByRef inFile3 As String, ByRef title2 As String, ByRef autor As String,
                                 zipCompress As Boolean, forceGray As Boolean, demoFlag As Boolean, openApp As Boolean)
         If bGoodFlag = False Then Exit Sub
-        Dim o As PdfDocument = New PdfDocument, inFileName As String, tmp As Integer, tmp2 As Integer, x As Single, x2 As Single
+        Dim o As PdfDocument = New PdfDocument, inFileName As String, pixWidth As Integer, pixHeight As Integer, x As Single, y As Single
         Dim width As Single, height As Single
-        inFileName = inFile : x = 2.35 : x2 = 19.4
+        inFileName = inFile : x = 2.35 : y = 19.4
 
         With o
             .SetTitle(title2)
@@ -93,32 +93,32 @@ Public Class PDFGenerator
                 .InsertFont(StringResources.GetString(1378964115), StringResources.GetString(1378965796), PdfDocument.ImageFormat.PDF_AlignLeft_Hoch)
             End If
 
-            tmp = 0
-            tmp2 = 0
+            pixWidth = 0
+            pixHeight = 0
 
-            .CreatePDF(StringResources.GetString(1378964164), inFile2, IIf(forceGray = True, PdfDocument.ColorMode.pdfGrayScale, PdfDocument.ColorMode.Rgb), tmp, tmp2)
+            .CreatePDF(StringResources.GetString(1378964164), inFile2, IIf(forceGray = True, PdfDocument.ColorMode.pdfGrayScale, PdfDocument.ColorMode.Rgb), pixWidth, pixHeight)
             ' The inFile3 key is only loaded here, so the insert further down keeps the same test.
             If inFile3 <> "" Then
-                tmp = 0
-                tmp2 = 0
-                .CreatePDF(StringResources.GetString(1378963457), inFile3, PdfDocument.ColorMode.pdfGrayScale, tmp, tmp2)
+                pixWidth = 0
+                pixHeight = 0
+                .CreatePDF(StringResources.GetString(1378963457), inFile3, PdfDocument.ColorMode.pdfGrayScale, pixWidth, pixHeight)
             End If
             .InsertEmptyPage()
-            .InsertImageItem(StringResources.GetString(1378964164), x, x2 - 3, 24.52, 13.41)
-            .InsertTextItem(x, x2 - 0.1, title, StringResources.GetString(1378963696), 13, PdfDocument.FontStyle.PDF_AlignLeft, 0)
-            .InsertTextItem(x, x2 - 0.7, ti, StringResources.GetString(1378963696), 12, PdfDocument.FontStyle.PDF_AlignLeft, 0)
-            .InsertTextItem(x, x2 - 1.4, sampleNr, StringResources.GetString(1378966896), 10, PdfDocument.FontStyle.PDF_AlignLeft, 0.5, 0, 4)
-            .InsertTextItem(x + 7.5, x2 - 0.7, speLabel, StringResources.GetString(1378966896), 10, PdfDocument.FontStyle.PDF_AlignLeft, 0.45, 0, 5)
-            .InsertTextItem(x + 13.5, x2 - 0.7, spe, StringResources.GetString(1378966896), 10, PdfDocument.FontStyle.PDF_AlignLeft, 0.45, 52, 8)
+            .InsertImageItem(StringResources.GetString(1378964164), x, y - 3, 24.52, 13.41)
+            .InsertTextItem(x, y - 0.1, title, StringResources.GetString(1378963696), 13, PdfDocument.FontStyle.PDF_AlignLeft, 0)
+            .InsertTextItem(x, y - 0.7, ti, StringResources.GetString(1378963696), 12, PdfDocument.FontStyle.PDF_AlignLeft, 0)
+            .InsertTextItem(x, y - 1.4, sampleNr, StringResources.GetString(1378966896), 10, PdfDocument.FontStyle.PDF_AlignLeft, 0.5, 0, 4)
+            .InsertTextItem(x + 7.5, y - 0.7, speLabel, StringResources.GetString(1378966896), 10, PdfDocument.FontStyle.PDF_AlignLeft, 0.45, 0, 5)
+            .InsertTextItem(x + 13.5, y - 0.7, spe, StringResources.GetString(1378966896), 10, PdfDocument.FontStyle.PDF_AlignLeft, 0.45, 52, 8)
 
-            .InsertTextItem(x + 0.2, x2 - 16.3, StringResources.GetString(1378963471), StringResources.GetString(1378966896), 10, PdfDocument.FontStyle.PDF_AlignLeft, 0)
-            height = tmp / 37.808 : width = tmp2 / 37.808
+            .InsertTextItem(x + 0.2, y - 16.3, StringResources.GetString(1378963471), StringResources.GetString(1378966896), 10, PdfDocument.FontStyle.PDF_AlignLeft, 0)
+            width = pixWidth / 37.808 : height = pixHeight / 37.808
             ' Same scaling rule as in CreateECGPdf. sf is at least 1, so the divisions below stay
             ' defined when both sizes are 0.
-            Dim sf As Single = (height / 5.6) : sf = IIf(sf > (width / 2.1), sf, width / 2.1) : sf = IIf(sf >= 1, sf, 1)
-            Dim tt As Single = (2.1 - (width / sf)) / 2
-            If inFile3 <> "" Then .InsertImageItem(StringResources.GetString(1378963457), x + 18.9, x2 - 16.6 - tt, height / sf, width / sf)
-            .InsertTextItem(x + 11.8, x2 - 17.7, answer2, StringResources.GetString(1378966896), 10, PdfDocument.FontStyle.PDF_AlignLeft, 0)
+            Dim sf As Single = (width / 5.6) : sf = IIf(sf > (height / 2.1), sf, height / 2.1) : sf = IIf(sf >= 1, sf, 1)
+            Dim tt As Single = (2.1 - (height / sf)) / 2
+            If inFile3 <> "" Then .InsertImageItem(StringResources.GetString(1378963457), x + 18.9, y - 16.6 - tt, width / sf, height / sf)
+            .InsertTextItem(x + 11.8, y - 17.7, answer2, StringResources.GetString(1378966896), 10, PdfDocument.FontStyle.PDF_AlignLeft, 0)
             If demoFlag Then
                 .SetOutLineColor(RGB(255, 255, 0))
                 .SetFillColor(RGB(246, 154, 154))
@@ -136,12 +136,12 @@ Public Class PDFGenerator
 
     Public Sub CreateECGPdf(ByRef outFile As String, ByRef ecgFile As String, ByRef Institution As String, ByRef patientName As String, ByRef AdminData As String, ByRef ClinicData As String, ByRef ReportData As String, ByRef Cardiologist As String, ByRef signFile As String, ByRef title As String, ByRef autor As String, ByRef ECGLabel As String, Optional zipCompress As Boolean = False, Optional forceGray As Boolean = False, Optional demoFlag As Boolean = True, Optional openApp As Boolean = False)
         If bGoodFlag = False Then Exit Sub
-        Dim o As PdfDocument = New PdfDocument, tmp As Integer, tmp2 As Integer, outFi As String
-        Dim x As Single, x2 As Single
+        Dim o As PdfDocument = New PdfDocument, pixWidth As Integer, pixHeight As Integer, outFi As String
+        Dim x As Single, y As Single
         Dim width As Single, height As Single
-        ' Every item on the page is placed relative to x and x2, so changing them moves the whole
+        ' Every item on the page is placed relative to x and y, so changing them moves the whole
         ' layout together.
-        x = 2.65 : x2 = 19.4 : outFi = outFile
+        x = 2.65 : y = 19.4 : outFi = outFile
 
         With o
             .SetTitle(title)
@@ -164,58 +164,58 @@ Public Class PDFGenerator
                 .InsertFont(StringResources.GetString(1378964115), StringResources.GetString(1378965796), PdfDocument.ImageFormat.PDF_AlignLeft_Hoch)
             End If
             ' Reset before the call so no earlier values reach the size calculation.
-            tmp = 0 : tmp2 = 0
+            pixWidth = 0 : pixHeight = 0
 
-            .CreatePDF(StringResources.GetString(1378964164), ecgFile, IIf(forceGray = True, PdfDocument.ColorMode.pdfGrayScale, PdfDocument.ColorMode.Rgb), tmp, tmp2)
+            .CreatePDF(StringResources.GetString(1378964164), ecgFile, IIf(forceGray = True, PdfDocument.ColorMode.pdfGrayScale, PdfDocument.ColorMode.Rgb), pixWidth, pixHeight)
 
             ' signatur
             If signFile <> "" Then
                 ' Reset so the signature call starts from 0 and not from the values left by the
                 ' ECG image call.
-                tmp = 0 : tmp2 = 0
+                pixWidth = 0 : pixHeight = 0
                 ' The signature is always loaded in grayscale; forceGray only affects the main
                 ' image.
-                .CreatePDF(StringResources.GetString(1378963457), signFile, PdfDocument.ColorMode.pdfGrayScale, tmp, tmp2)
+                .CreatePDF(StringResources.GetString(1378963457), signFile, PdfDocument.ColorMode.pdfGrayScale, pixWidth, pixHeight)
             End If
             .InsertEmptyPage()
             ' 24.0296 by 13.1418 is 98% of the 24.52 by 13.41 used in CreateDocu, so the aspect
             ' ratio stays the same.
-            .InsertImageItem(StringResources.GetString(1378964164), x, x2 - 3 + 0.7, 24.0296, 13.1418)
-            .InsertTextItem(x, x2 - 0.1, ECGLabel, StringResources.GetString(1378963696), 16, PdfDocument.FontStyle.PDF_AlignLeft, 0)
+            .InsertImageItem(StringResources.GetString(1378964164), x, y - 3 + 0.7, 24.0296, 13.1418)
+            .InsertTextItem(x, y - 0.1, ECGLabel, StringResources.GetString(1378963696), 16, PdfDocument.FontStyle.PDF_AlignLeft, 0)
             'Institution
-            .InsertTextItem(x + 0.2, x2 - 0.9, Institution, StringResources.GetString(1378963495), 14, PdfDocument.FontStyle.PDF_AlignLeft, 0)
+            .InsertTextItem(x + 0.2, y - 0.9, Institution, StringResources.GetString(1378963495), 14, PdfDocument.FontStyle.PDF_AlignLeft, 0)
             'Patienten name
-            .InsertTextItem(x + 0.2, x2 - 1.8, patientName, StringResources.GetString(1378963514), 14, PdfDocument.FontStyle.PDF_AlignLeft, 0)
+            .InsertTextItem(x + 0.2, y - 1.8, patientName, StringResources.GetString(1378963514), 14, PdfDocument.FontStyle.PDF_AlignLeft, 0)
 
             'Block mit den administrativen Daten
-            .InsertTextItem(x + 11, x2 - 0.8, AdminData, StringResources.GetString(1378963533), 10, PdfDocument.FontStyle.PDF_AlignLeft, 0.5, 0, 4)
+            .InsertTextItem(x + 11, y - 0.8, AdminData, StringResources.GetString(1378963533), 10, PdfDocument.FontStyle.PDF_AlignLeft, 0.5, 0, 4)
             'Block mit klinischen Daten
-            .InsertTextItem(x + 19.5, x2 - 0.1, ClinicData, StringResources.GetString(1378963533), 10, PdfDocument.FontStyle.PDF_AlignLeft, 0.45, 0, 5)
+            .InsertTextItem(x + 19.5, y - 0.1, ClinicData, StringResources.GetString(1378963533), 10, PdfDocument.FontStyle.PDF_AlignLeft, 0.45, 0, 5)
 
             'Block mit Report Daten
-            .InsertTextItem(x + 0.2, x2 - 16.05, ReportData, StringResources.GetString(1378963533), 10, PdfDocument.FontStyle.PDF_AlignLeft, 0.45, 95, 8)
+            .InsertTextItem(x + 0.2, y - 16.05, ReportData, StringResources.GetString(1378963533), 10, PdfDocument.FontStyle.PDF_AlignLeft, 0.45, 95, 8)
 
-            .InsertTextItem(x + 0.25, x2 - 16.3 + 0.95, StringResources.GetString(1378963471), StringResources.GetString(1378966896), 10, PdfDocument.FontStyle.PDF_AlignLeft, 0)
-            ' tmp and tmp2 hold whatever the last CreatePDF call left in them. Without a signature
-            ' these are the ECG image values, and the result is then never used because the insert
-            ' below is skipped. Example: 378.08 / 37.808 = 10.
-            height = tmp / 37.808 : width = tmp2 / 37.808
-            ' Fits the signature scale. If the height ratio wins it is kept, otherwise the width
-            ' is fitted to 2.1. sf never drops below 1, so small images are not enlarged and the
-            ' divisions by sf stay defined even when both sizes are 0. Example: tmp 423 and tmp2
-            ' 159 give height 11.19 and width 4.21, so sf is 2.003 and the image is drawn at about
-            ' 5.6 by 2.1.
-            Dim sf As Single = (height / 5.6) : sf = IIf(sf > (width / 2.1), sf, width / 2.1) : sf = IIf(sf >= 1, sf, 1)
-            ' tt centres the drawn width inside a 2.1 slot and is negative when the scaled width
-            ' is wider. Example: a 2 by 1 image keeps sf at 1, so tt = (2.1 - 1) / 2 = 0.55.
-            Dim tt As Single = (2.1 - (width / sf)) / 2
+            .InsertTextItem(x + 0.25, y - 16.3 + 0.95, StringResources.GetString(1378963471), StringResources.GetString(1378966896), 10, PdfDocument.FontStyle.PDF_AlignLeft, 0)
+            ' pixWidth and pixHeight hold whatever the last CreatePDF call left in them. Without a
+            ' signature these are the ECG image values, and the result is then never used because
+            ' the insert below is skipped. Example: 378.08 / 37.808 = 10.
+            width = pixWidth / 37.808 : height = pixHeight / 37.808
+            ' Fits the signature into 5.6 by 2.1: sf is the larger of the two ratios, so the side
+            ' that overflows more is fitted. sf never drops below 1, so small images are not
+            ' enlarged and the divisions by sf stay defined even when both sizes are 0. Example:
+            ' 423 by 159 px give width 11.19 and height 4.21, so sf is 2.003 and the image is drawn
+            ' at about 5.6 by 2.1.
+            Dim sf As Single = (width / 5.6) : sf = IIf(sf > (height / 2.1), sf, height / 2.1) : sf = IIf(sf >= 1, sf, 1)
+            ' tt centres the drawn height inside the 2.1 slot. Example: a 2 by 1 image keeps sf at
+            ' 1, so tt = (2.1 - 1) / 2 = 0.55.
+            Dim tt As Single = (2.1 - (height / sf)) / 2
             ' The signature key is only loaded when signFile is not empty, so this insert must
             ' keep the same condition as the CreatePDF call above. A signFile of Nothing compares
             ' equal to "" in Visual Basic, so it is skipped too.
-            If signFile <> "" Then .InsertImageItem(StringResources.GetString(1378963457), x + 18.7, x2 - 16.4 - tt, height / sf, width / sf)
+            If signFile <> "" Then .InsertImageItem(StringResources.GetString(1378963457), x + 18.7, y - 16.4 - tt, width / sf, height / sf)
 
             'Cardiologist
-            .InsertTextItem(x + 11.8 + 5.8, x2 - 16.1, Cardiologist, StringResources.GetString(1378963533), 10, PdfDocument.FontStyle.PDF_AlignLeft, 0)
+            .InsertTextItem(x + 11.8 + 5.8, y - 16.1, Cardiologist, StringResources.GetString(1378963533), 10, PdfDocument.FontStyle.PDF_AlignLeft, 0)
 
             If demoFlag Then
                 .SetOutLineColor(RGB(255, 255, 0))
