@@ -26,8 +26,7 @@ Public Class PDFGenerator
         ' inFile is the path handed to the document's InitPDF and the one opened at the end.
         ' outFile is passed to CreatePDF under the same image key that InsertImageItem draws
         ' below.
-        Dim o As PdfDocument = New PdfDocument, inFileName As String
-        inFileName = inFile
+        Dim o As PdfDocument = New PdfDocument
 
         With o
             .SetTitle(title)
@@ -37,7 +36,7 @@ Public Class PDFGenerator
             .SetMargins(0)
             .SetVisibility(PdfDocument.ObjectTable.PDF_Visible)
             .SetEmbedFonts(False)
-            .SetZipCompress(zipCompress) : .InitPDF(inFileName)
+            .SetZipCompress(zipCompress) : .InitPDF(inFile)
             ' The watermark font is only set up when demoFlag is set, and the only text that uses
             ' it sits under the same flag below. Keep both conditions in step.
             If demoFlag Then
@@ -62,7 +61,7 @@ Public Class PDFGenerator
         End With
 
         ' This runs only after ClosePDF, so the file is complete before it is opened.
-        If openApp Then Shell(StringResources.GetString(1378964315) & inFileName, AppWinStyle.MaximizedFocus)
+        If openApp Then Shell(StringResources.GetString(1378964315) & inFile, AppWinStyle.MaximizedFocus)
     End Sub
 
     ''' <summary>
@@ -74,9 +73,9 @@ Public Class PDFGenerator
                                 ByRef answer2 As String, ByRef inFile3 As String, ByRef title2 As String, ByRef autor As String,
                                 zipCompress As Boolean, forceGray As Boolean, demoFlag As Boolean, openApp As Boolean)
         If bGoodFlag = False Then Exit Sub
-        Dim o As PdfDocument = New PdfDocument, inFileName As String, pixWidth As Integer, pixHeight As Integer, x As Single, y As Single
+        Dim o As PdfDocument = New PdfDocument, pixWidth As Integer, pixHeight As Integer, x As Single, y As Single
         Dim width As Single, height As Single
-        inFileName = inFile : x = 2.35 : y = 19.4
+        x = 2.35 : y = 19.4
 
         With o
             .SetTitle(title2)
@@ -86,7 +85,7 @@ Public Class PDFGenerator
             .SetMargins(0)
             .SetVisibility(PdfDocument.ObjectTable.PDF_Visible)
             .SetEmbedFonts(False)
-            .SetZipCompress(zipCompress) : .InitPDF(inFileName)
+            .SetZipCompress(zipCompress) : .InitPDF(inFile)
             .InsertFont(StringResources.GetString(1378966896), StringResources.GetString(1378966909), PdfDocument.ImageFormat.PDF_AlignLeft_Top)
             .InsertFont(StringResources.GetString(1378963696), StringResources.GetString(1378966909), PdfDocument.ImageFormat.PDF_AlignRight_Top)
             If demoFlag Then
@@ -131,17 +130,17 @@ Public Class PDFGenerator
             .ClosePDF()
         End With
 
-        If openApp Then Shell(StringResources.GetString(1378964315) & inFileName, AppWinStyle.MaximizedFocus)
+        If openApp Then Shell(StringResources.GetString(1378964315) & inFile, AppWinStyle.MaximizedFocus)
     End Sub
 
     Public Sub CreateECGPdf(ByRef outFile As String, ByRef ecgFile As String, ByRef Institution As String, ByRef patientName As String, ByRef AdminData As String, ByRef ClinicData As String, ByRef ReportData As String, ByRef Cardiologist As String, ByRef signFile As String, ByRef title As String, ByRef autor As String, ByRef ECGLabel As String, Optional zipCompress As Boolean = False, Optional forceGray As Boolean = False, Optional demoFlag As Boolean = True, Optional openApp As Boolean = False)
         If bGoodFlag = False Then Exit Sub
-        Dim o As PdfDocument = New PdfDocument, pixWidth As Integer, pixHeight As Integer, outFi As String
+        Dim o As PdfDocument = New PdfDocument, pixWidth As Integer, pixHeight As Integer
         Dim x As Single, y As Single
         Dim width As Single, height As Single
         ' Every item on the page is placed relative to x and y, so changing them moves the whole
         ' layout together.
-        x = 2.65 : y = 19.4 : outFi = outFile
+        x = 2.65 : y = 19.4
 
         With o
             .SetTitle(title)
@@ -151,7 +150,7 @@ Public Class PDFGenerator
             .SetMargins(0)
             .SetVisibility(PdfDocument.ObjectTable.PDF_Visible)
             .SetEmbedFonts(False)
-            .SetZipCompress(zipCompress) : .InitPDF(outFi)
+            .SetZipCompress(zipCompress) : .InitPDF(outFile)
             ' Text items refer to fonts only by these keys. Changing a key here means changing
             ' every InsertTextItem that uses it.
             .InsertFont(StringResources.GetString(1378966896), StringResources.GetString(1378966909), PdfDocument.ImageFormat.PDF_AlignLeft_Top)
@@ -229,7 +228,7 @@ Public Class PDFGenerator
             .ClosePDF()
         End With
 
-        If openApp Then Shell(StringResources.GetString(1378964315) & outFi, AppWinStyle.MaximizedFocus)
+        If openApp Then Shell(StringResources.GetString(1378964315) & outFile, AppWinStyle.MaximizedFocus)
     End Sub
 
 
