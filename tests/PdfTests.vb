@@ -96,7 +96,7 @@ Public Class PdfTests
     Public Sub MissingImageFileRegistersNothing()
         Dim pdf As String = NewPdf(), doc As New ccPDFCreator.PdfDocument, w As Integer = -1, h As Integer = -1
         doc.InitPDF(pdf)
-        doc.CreatePDF("k", NewPdf() & ".bmp", ccPDFCreator.PdfDocument.ColorMode.Rgb, w, h)
+        doc.LoadImage("k", NewPdf() & ".bmp", ccPDFCreator.PdfDocument.ColorMode.Rgb, w, h)
         doc.InsertEmptyPage()
         doc.InsertImageItem("k", 1, 20, 5, 5)
         doc.EndPage()

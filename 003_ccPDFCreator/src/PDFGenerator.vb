@@ -24,7 +24,7 @@ Public Class PDFGenerator
 
         If bGoodFlag = False Then Exit Sub
         ' inFile is the path handed to the document's InitPDF and the one opened at the end.
-        ' outFile is passed to CreatePDF under the same image key that InsertImageItem draws
+        ' outFile is passed to LoadImage under the same image key that InsertImageItem draws
         ' below.
         Dim o As PdfDocument = New PdfDocument
 
@@ -32,7 +32,7 @@ Public Class PDFGenerator
             .SetTitle(title)
             .DocumentTitle = autor
             .SetTextColorMode(PdfDocument.OutlineTree.CM_Regular)
-            .SetPosition(PdfDocument.PageSettings.PDF_Landscape)
+            .SetOrientation(PdfDocument.PageSettings.PDF_Landscape)
             .SetMargins(0)
             .SetVisibility(PdfDocument.ObjectTable.PDF_Visible)
             .SetEmbedFonts(False)
@@ -42,18 +42,18 @@ Public Class PDFGenerator
             If demoFlag Then
                 .InsertFont(StringResources.GetString(1378964115), StringResources.GetString(1378965796), PdfDocument.ImageFormat.PDF_AlignLeft_Hoch)
             End If
-            .CreatePDF(StringResources.GetString(1378964164), outFile, IIf(forceGray = True, PdfDocument.ColorMode.pdfGrayScale, PdfDocument.ColorMode.Rgb), -1, -1)
+            .LoadImage(StringResources.GetString(1378964164), outFile, IIf(forceGray = True, PdfDocument.ColorMode.pdfGrayScale, PdfDocument.ColorMode.Rgb), -1, -1)
             .InsertEmptyPage()
             .InsertImageItem(StringResources.GetString(1378964164), 1, 20, 28, 18)
 
             If demoFlag Then
-                .SetOutLineColor(RGB(255, 255, 0))
-                .SetFillColor(RGB(246, 154, 154))
-                .SetLineWidth(1) : .SetRotation(130)
+                .SetTextColor(RGB(255, 255, 0))
+                .SetLineColor(RGB(246, 154, 154))
+                .SetTextOutline(1) : .SetHorizontalScaling(130)
                 .InsertTextItem(4, 2, StringResources.GetString(1378963687), StringResources.GetString(1378964115), 200, PdfDocument.FontStyle.PDF_AlignLeft, 30)
-                ' Outline colour goes back to 0 so anything added after the watermark is not drawn
+                ' Text colour goes back to 0 so anything added after the watermark is not drawn
                 ' in its colour.
-                .SetOutLineColor(0)
+                .SetTextColor(0)
             End If
 
             .EndPage()
@@ -81,7 +81,7 @@ Public Class PDFGenerator
             .SetTitle(title2)
             .DocumentTitle = autor
             .SetTextColorMode(PdfDocument.OutlineTree.CM_Regular)
-            .SetPosition(PdfDocument.PageSettings.PDF_Landscape)
+            .SetOrientation(PdfDocument.PageSettings.PDF_Landscape)
             .SetMargins(0)
             .SetVisibility(PdfDocument.ObjectTable.PDF_Visible)
             .SetEmbedFonts(False)
@@ -95,12 +95,12 @@ Public Class PDFGenerator
             pixWidth = 0
             pixHeight = 0
 
-            .CreatePDF(StringResources.GetString(1378964164), inFile2, IIf(forceGray = True, PdfDocument.ColorMode.pdfGrayScale, PdfDocument.ColorMode.Rgb), pixWidth, pixHeight)
+            .LoadImage(StringResources.GetString(1378964164), inFile2, IIf(forceGray = True, PdfDocument.ColorMode.pdfGrayScale, PdfDocument.ColorMode.Rgb), pixWidth, pixHeight)
             ' The inFile3 key is only loaded here, so the insert further down keeps the same test.
             If inFile3 <> "" Then
                 pixWidth = 0
                 pixHeight = 0
-                .CreatePDF(StringResources.GetString(1378963457), inFile3, PdfDocument.ColorMode.pdfGrayScale, pixWidth, pixHeight)
+                .LoadImage(StringResources.GetString(1378963457), inFile3, PdfDocument.ColorMode.pdfGrayScale, pixWidth, pixHeight)
             End If
             .InsertEmptyPage()
             .InsertImageItem(StringResources.GetString(1378964164), x, y - 3, 24.52, 13.41)
@@ -119,11 +119,11 @@ Public Class PDFGenerator
             If inFile3 <> "" Then .InsertImageItem(StringResources.GetString(1378963457), x + 18.9, y - 16.6 - tt, width / sf, height / sf)
             .InsertTextItem(x + 11.8, y - 17.7, answer2, StringResources.GetString(1378966896), 10, PdfDocument.FontStyle.PDF_AlignLeft, 0)
             If demoFlag Then
-                .SetOutLineColor(RGB(255, 255, 0))
-                .SetFillColor(RGB(246, 154, 154))
-                .SetLineWidth(1) : .SetRotation(130)
+                .SetTextColor(RGB(255, 255, 0))
+                .SetLineColor(RGB(246, 154, 154))
+                .SetTextOutline(1) : .SetHorizontalScaling(130)
                 .InsertTextItem(4, 2, StringResources.GetString(1378963687), StringResources.GetString(1378964115), 200, PdfDocument.FontStyle.PDF_AlignLeft, 30)
-                .SetOutLineColor(0)
+                .SetTextColor(0)
             End If
 
             .EndPage()
@@ -146,7 +146,7 @@ Public Class PDFGenerator
             .SetTitle(title)
             .DocumentTitle = autor
             .SetTextColorMode(PdfDocument.OutlineTree.CM_Regular)
-            .SetPosition(PdfDocument.PageSettings.PDF_Landscape)
+            .SetOrientation(PdfDocument.PageSettings.PDF_Landscape)
             .SetMargins(0)
             .SetVisibility(PdfDocument.ObjectTable.PDF_Visible)
             .SetEmbedFonts(False)
@@ -165,7 +165,7 @@ Public Class PDFGenerator
             ' Reset before the call so no earlier values reach the size calculation.
             pixWidth = 0 : pixHeight = 0
 
-            .CreatePDF(StringResources.GetString(1378964164), ecgFile, IIf(forceGray = True, PdfDocument.ColorMode.pdfGrayScale, PdfDocument.ColorMode.Rgb), pixWidth, pixHeight)
+            .LoadImage(StringResources.GetString(1378964164), ecgFile, IIf(forceGray = True, PdfDocument.ColorMode.pdfGrayScale, PdfDocument.ColorMode.Rgb), pixWidth, pixHeight)
 
             ' signatur
             If signFile <> "" Then
@@ -174,7 +174,7 @@ Public Class PDFGenerator
                 pixWidth = 0 : pixHeight = 0
                 ' The signature is always loaded in grayscale; forceGray only affects the main
                 ' image.
-                .CreatePDF(StringResources.GetString(1378963457), signFile, PdfDocument.ColorMode.pdfGrayScale, pixWidth, pixHeight)
+                .LoadImage(StringResources.GetString(1378963457), signFile, PdfDocument.ColorMode.pdfGrayScale, pixWidth, pixHeight)
             End If
             .InsertEmptyPage()
             ' 24.0296 by 13.1418 is 98% of the 24.52 by 13.41 used in CreateDocu, so the aspect
@@ -195,7 +195,7 @@ Public Class PDFGenerator
             .InsertTextItem(x + 0.2, y - 16.05, ReportData, StringResources.GetString(1378963533), 10, PdfDocument.FontStyle.PDF_AlignLeft, 0.45, 95, 8)
 
             .InsertTextItem(x + 0.25, y - 16.3 + 0.95, StringResources.GetString(1378963471), StringResources.GetString(1378966896), 10, PdfDocument.FontStyle.PDF_AlignLeft, 0)
-            ' pixWidth and pixHeight hold whatever the last CreatePDF call left in them. Without a
+            ' pixWidth and pixHeight hold whatever the last LoadImage call left in them. Without a
             ' signature these are the ECG image values, and the result is then never used because
             ' the insert below is skipped. Example: 378.08 / 37.808 = 10.
             width = pixWidth / 37.808 : height = pixHeight / 37.808
@@ -209,7 +209,7 @@ Public Class PDFGenerator
             ' 1, so tt = (2.1 - 1) / 2 = 0.55.
             Dim tt As Single = (2.1 - (height / sf)) / 2
             ' The signature key is only loaded when signFile is not empty, so this insert must
-            ' keep the same condition as the CreatePDF call above. A signFile of Nothing compares
+            ' keep the same condition as the LoadImage call above. A signFile of Nothing compares
             ' equal to "" in Visual Basic, so it is skipped too.
             If signFile <> "" Then .InsertImageItem(StringResources.GetString(1378963457), x + 18.7, y - 16.4 - tt, width / sf, height / sf)
 
@@ -217,11 +217,11 @@ Public Class PDFGenerator
             .InsertTextItem(x + 11.8 + 5.8, y - 16.1, Cardiologist, StringResources.GetString(1378963533), 10, PdfDocument.FontStyle.PDF_AlignLeft, 0)
 
             If demoFlag Then
-                .SetOutLineColor(RGB(255, 255, 0))
-                .SetFillColor(RGB(246, 154, 154))
-                .SetLineWidth(1) : .SetRotation(130)
+                .SetTextColor(RGB(255, 255, 0))
+                .SetLineColor(RGB(246, 154, 154))
+                .SetTextOutline(1) : .SetHorizontalScaling(130)
                 .InsertTextItem(4, 2, StringResources.GetString(1378963687), StringResources.GetString(1378964115), 200, PdfDocument.FontStyle.PDF_AlignLeft, 30)
-                .SetOutLineColor(0)
+                .SetTextColor(0)
             End If
 
             .EndPage()
@@ -243,7 +243,7 @@ Public Class PDFGenerator
         With o
             .SetTitle(StringResources.GetString(1378966873))
             .SetTextColorMode(PdfDocument.OutlineTree.CM_Regular)
-            .SetPosition(PdfDocument.PageSettings.PDF_Portrait)
+            .SetOrientation(PdfDocument.PageSettings.PDF_Portrait)
             .SetMargins(0)
             .SetVisibility(PdfDocument.ObjectTable.PDF_Visible)
             .SetEmbedFonts(False)
@@ -255,92 +255,92 @@ Public Class PDFGenerator
             .InsertFont(StringResources.GetString(1378964124), StringResources.GetString(1378964137), PdfDocument.ImageFormat.PDF_AlignLeft_Top)
             .RegisterFont(StringResources.GetString(1378964155), StringResources.GetString(1378964137), PdfDocument.ImageFormat.PDF_AlignRight_Top)
 
-            .CreatePDF(StringResources.GetString(1378964164), My.Application.Info.DirectoryPath + StringResources.GetString(1378964177), PdfDocument.ColorMode.Rgb, -1, -1)
-            .CreatePDF(StringResources.GetString(1378964201), My.Application.Info.DirectoryPath + StringResources.GetString(1378964210), PdfDocument.ColorMode.Rgb, -1, -1)
+            .LoadImage(StringResources.GetString(1378964164), My.Application.Info.DirectoryPath + StringResources.GetString(1378964177), PdfDocument.ColorMode.Rgb, -1, -1)
+            .LoadImage(StringResources.GetString(1378964201), My.Application.Info.DirectoryPath + StringResources.GetString(1378964210), PdfDocument.ColorMode.Rgb, -1, -1)
 
-            .SetPageImage(StringResources.GetString(1378963980), PdfDocument.ImageInfo.PDF_Background)
-            .SetOutLineColor(-240)
-            .SetRotation(120)
+            .BeginTemplate(StringResources.GetString(1378963980), PdfDocument.ImageInfo.PDF_Background)
+            .SetTextColor(-240)
+            .SetHorizontalScaling(120)
             .InsertTextItem(6, 4, StringResources.GetString(1378963992), StringResources.GetString(1378964115), 200, PdfDocument.FontStyle.PDF_AlignLeft, 60)
-            ' Outline colour back to 0 after the rotated background text.
-            .SetOutLineColor(0)
-            .FinishPage()
+            ' Text colour back to 0 after the rotated background text.
+            .SetTextColor(0)
+            .EndTemplate()
             .InsertEmptyPage()
-            .InsertTextItem(19, 1.5, StringResources.GetString(1378964004) & Trim(.InsertPageCount), StringResources.GetString(1378966896), 12, PdfDocument.FontStyle.PDF_AlignRight, 0)
+            .InsertTextItem(19, 1.5, StringResources.GetString(1378964004) & Trim(.PageCount), StringResources.GetString(1378966896), 12, PdfDocument.FontStyle.PDF_AlignRight, 0)
             .AddBookmark(StringResources.GetString(1378964016))
             .InsertTextItem(10.5, 27, StringResources.GetString(1378964030), StringResources.GetString(1378966896), 48, PdfDocument.FontStyle.PDF_AlignCenter, 0)
-            .SetRotation(70)
+            .SetHorizontalScaling(70)
             .InsertTextItem(20, 25, StringResources.GetString(1378964042), StringResources.GetString(1378964115), 24, PdfDocument.FontStyle.PDF_AlignRight, 0)
             .InsertTextItem(1, 25, StringResources.GetString(1378964069), StringResources.GetString(1378964115), 24, PdfDocument.FontStyle.PDF_AlignLeft, 0)
             .InsertTextItem(10.5, 25, StringResources.GetString(1378964094), StringResources.GetString(1378964115), 24, PdfDocument.FontStyle.PDF_AlignCenter, 0)
-            .SetRotation(100)
+            .SetHorizontalScaling(100)
 
 
             ' yPos runs 0, 20, ... 340, which is 18 items, and never reaches 359. The colour moves
             ' from (0, 255, 128) to about (242, 13, 128), which stays inside the CByte range.
             For yPos = 0 To 359 Step 20
-                .SetOutLineColor(RGB(CByte(255 * yPos / 359), CByte(255 * (359 - yPos) / 359), 128))
+                .SetTextColor(RGB(CByte(255 * yPos / 359), CByte(255 * (359 - yPos) / 359), 128))
                 .InsertTextItem(7, 17, StringResources.GetString(1378964376) & yPos & StringResources.GetString(1378964399), StringResources.GetString(1378964115), 20, PdfDocument.FontStyle.PDF_AlignLeft, yPos)
             Next
 
-            .SetOutLineColor(RGB(255, 255, 0))
-            .SetFillColor(RGB(255, 0, 255))
-            .SetLineWidth(1)
-            .SetRotation(50)
+            .SetTextColor(RGB(255, 255, 0))
+            .SetLineColor(RGB(255, 0, 255))
+            .SetTextOutline(1)
+            .SetHorizontalScaling(50)
             .InsertTextItem(20, 19, StringResources.GetString(1378964407), StringResources.GetString(1378964124), 200, PdfDocument.FontStyle.PDF_AlignRight, 0)
 
-            .SetLineWidth(0) : .SetRotation(100)
-            .SetOutLineColor(0)
-            .SetFillColor(0)
-            .SetRotation(50)
+            .SetTextOutline(0) : .SetHorizontalScaling(100)
+            .SetTextColor(0)
+            .SetLineColor(0)
+            .SetHorizontalScaling(50)
             .InsertTextItem(20, 10, StringResources.GetString(1378964420), StringResources.GetString(1378964115), 24, PdfDocument.FontStyle.PDF_AlignRight, 0)
-            .SetRotation(150)
+            .SetHorizontalScaling(150)
             .InsertTextItem(1, 10, StringResources.GetString(1378964446), StringResources.GetString(1378964155), 24, PdfDocument.FontStyle.PDF_AlignLeft, 0)
             .SetCharSpacing(5)
             .InsertTextItem(1, 8, StringResources.GetString(1378964473), StringResources.GetString(1378964124), 16, PdfDocument.FontStyle.PDF_AlignLeft, 0)
-            .SetCharSpacing(0) : .SetTextIndent(10) : .InsertTextItem(20, 7, StringResources.GetString(1378964244), StringResources.GetString(1378964124), 16, PdfDocument.FontStyle.PDF_AlignRight, 0)
+            .SetCharSpacing(0) : .SetWordSpacing(10) : .InsertTextItem(20, 7, StringResources.GetString(1378964244), StringResources.GetString(1378964124), 16, PdfDocument.FontStyle.PDF_AlignRight, 0)
             .EndPage()
             .InsertEmptyPage()
-            .InsertTextItem(19, 1.5, StringResources.GetString(1378964004) & Trim(.InsertPageCount), StringResources.GetString(1378966896), 12, PdfDocument.FontStyle.PDF_AlignRight, 0)
+            .InsertTextItem(19, 1.5, StringResources.GetString(1378964004) & Trim(.PageCount), StringResources.GetString(1378966896), 12, PdfDocument.FontStyle.PDF_AlignRight, 0)
             .AddBookmark(StringResources.GetString(1378964016))
             .InsertTextItem(10.5, 27, StringResources.GetString(1378964278), StringResources.GetString(1378966896), 48, PdfDocument.FontStyle.PDF_AlignCenter, 0)
             .DrawRect(1, 2, 19, 24.5, PdfDocument.ShapeKind.PDF_Draw, 0)
             .InsertImageItem(StringResources.GetString(1378964201), 8, 17, 4, 4)
             .InsertImageItem(StringResources.GetString(1378964164), 14, 24, 3, 3)
-            .BrickPattern(0.5, 0.3)
-            .SetPoint(9, 2) : .SetLine(9, 10, PdfDocument.ShapeKind.PDF_DrawStroke) : .SetLine(1, 10, PdfDocument.ShapeKind.PDF_Draw)
-            ' Pattern set back to 0, 0 so the rectangles below are drawn without it.
-            .BrickPattern(0, 0)
+            .SetDash(0.5, 0.3)
+            .MoveTo(9, 2) : .LineTo(9, 10, PdfDocument.ShapeKind.PDF_DrawStroke) : .LineTo(1, 10, PdfDocument.ShapeKind.PDF_Draw)
+            ' Dash set back to 0, 0 so the rectangles below are drawn without it.
+            .SetDash(0, 0)
             .DrawRect(5, 5, 2.5, 3, PdfDocument.ShapeKind.PDF_Draw, 0.5)
-            .SetOutLineColor(RGB(123, 45, 56))
+            .SetTextColor(RGB(123, 45, 56))
             .DrawRect(2, 3, 2.5, 3, PdfDocument.ShapeKind.PDF_Fill, 0.5)
-            .SetOutLineColor(0)
-            .SetZoom(0.05)
-            .SetFillColor(RGB(255, 0, 0)) : .DrawCircle(13, 7, 2, PdfDocument.ShapeKind.PDF_Draw)
-            .SetFillColor(RGB(0, 255, 0)) : .DrawCircle(15, 7, 2, PdfDocument.ShapeKind.PDF_Draw)
-            .SetFillColor(RGB(0, 0, 255)) : .DrawCircle(15, 5, 2, PdfDocument.ShapeKind.PDF_Draw)
-            .SetFillColor(0) : .DrawCircle(13, 5, 2, PdfDocument.ShapeKind.PDF_Draw)
+            .SetTextColor(0)
+            .SetLineWidth(0.05)
+            .SetLineColor(RGB(255, 0, 0)) : .DrawCircle(13, 7, 2, PdfDocument.ShapeKind.PDF_Draw)
+            .SetLineColor(RGB(0, 255, 0)) : .DrawCircle(15, 7, 2, PdfDocument.ShapeKind.PDF_Draw)
+            .SetLineColor(RGB(0, 0, 255)) : .DrawCircle(15, 5, 2, PdfDocument.ShapeKind.PDF_Draw)
+            .SetLineColor(0) : .DrawCircle(13, 5, 2, PdfDocument.ShapeKind.PDF_Draw)
 
-            ' Ten arcs, with yPos from 0 to 90. At 90 the fill is RGB(165, 90, 165), so every
+            ' Ten arcs, with yPos from 0 to 90. At 90 the line colour is RGB(165, 90, 165), so every
             ' component stays inside 0 to 255.
             For yPos = 0 To 90 Step 10
-                .SetFillColor(RGB(255 - yPos, yPos, 255 - yPos))
+                .SetLineColor(RGB(255 - yPos, yPos, 255 - yPos))
                 .DrawArc(10, 15, 5, 0, 360, 0.5, False, yPos, 1, PdfDocument.ShapeKind.PDF_Draw)
             Next
-            .SetCell(0) : .SetZoom(0.8)
+            .SetLineCap(0) : .SetLineWidth(0.8)
 
-            .SetFillColor(RGB(255, 0, 0)) : .SetPoint(4, 20) : .SetLine(4, 25, PdfDocument.ShapeKind.PDF_Draw)
-            .SetFillColor(RGB(255, 255, 0)) : .SetPoint(5, 20) : .SetLine(5, 22, PdfDocument.ShapeKind.PDF_Draw)
-            .SetFillColor(RGB(0, 255, 255)) : .SetCell(1) : .SetPoint(6, 20) : .SetLine(6, 24, PdfDocument.ShapeKind.PDF_Draw)
-            .SetFillColor(RGB(130, 127, 80)) : .SetCell(2) : .SetPoint(7, 20) : .SetLine(7, 21, PdfDocument.ShapeKind.PDF_Draw)
-            ' Zoom and cell are set back to 0 here, so the shapes after this do not inherit the
+            .SetLineColor(RGB(255, 0, 0)) : .MoveTo(4, 20) : .LineTo(4, 25, PdfDocument.ShapeKind.PDF_Draw)
+            .SetLineColor(RGB(255, 255, 0)) : .MoveTo(5, 20) : .LineTo(5, 22, PdfDocument.ShapeKind.PDF_Draw)
+            .SetLineColor(RGB(0, 255, 255)) : .SetLineCap(1) : .MoveTo(6, 20) : .LineTo(6, 24, PdfDocument.ShapeKind.PDF_Draw)
+            .SetLineColor(RGB(130, 127, 80)) : .SetLineCap(2) : .MoveTo(7, 20) : .LineTo(7, 21, PdfDocument.ShapeKind.PDF_Draw)
+            ' Line width and cap are set back to 0 here, so the shapes after this do not inherit the
             ' values set above.
-            .SetFillColor(0) : .SetZoom(0) : .SetCell(0) : .BrickPattern(0.2, 0.2) : .SetPoint(7, 21) : .SetRect(6, 24, 5, 22, 4, 25, PdfDocument.ShapeKind.PDF_Draw)
-            .BrickPattern(0, 0) : .SetPoint(8, 20) : .SetLine(3, 20, PdfDocument.ShapeKind.PDF_DrawStroke) : .SetLine(3, 25.5, PdfDocument.ShapeKind.PDF_Draw)
+            .SetLineColor(0) : .SetLineWidth(0) : .SetLineCap(0) : .SetDash(0.2, 0.2) : .MoveTo(7, 21) : .CurveTo(6, 24, 5, 22, 4, 25, PdfDocument.ShapeKind.PDF_Draw)
+            .SetDash(0, 0) : .MoveTo(8, 20) : .LineTo(3, 20, PdfDocument.ShapeKind.PDF_DrawStroke) : .LineTo(3, 25.5, PdfDocument.ShapeKind.PDF_Draw)
             .EndPage()
-            .SetPageImage(StringResources.GetString(1378964016), PdfDocument.ImageInfo.PDF_Background)
-            .InsertTextItem(20, 1.5, StringResources.GetString(1378964292) & Trim(.InsertPageCount), StringResources.GetString(1378966896), 12, PdfDocument.FontStyle.PDF_AlignRight, 0)
-            .FinishPage() : .ClosePDF()
+            .BeginTemplate(StringResources.GetString(1378964016), PdfDocument.ImageInfo.PDF_Background)
+            .InsertTextItem(20, 1.5, StringResources.GetString(1378964292) & Trim(.PageCount), StringResources.GetString(1378966896), 12, PdfDocument.FontStyle.PDF_AlignRight, 0)
+            .EndTemplate() : .ClosePDF()
         End With
         Shell(StringResources.GetString(1378964315) & outFile, AppWinStyle.MaximizedFocus)
     End Sub

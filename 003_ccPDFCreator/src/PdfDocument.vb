@@ -174,7 +174,7 @@ Partial Friend NotInheritable Class PdfDocument
 
     Private Sub Class_Initialize_Renamed()
         sngScaleFactor = 72 / 2.54
-        SetPosition(PageSettings.PDF_Portrait)
+        SetOrientation(PageSettings.PDF_Portrait)
         sngHScale = 100
         strDash = "[] 0 d"
     End Sub
@@ -188,7 +188,7 @@ Partial Friend NotInheritable Class PdfDocument
     End Sub
 
     ' A4 in points; landscape swaps the MediaBox sides.
-    Public Sub SetPosition(ByVal orientation As Short)
+    Public Sub SetOrientation(ByVal orientation As Short)
         uPageSettings.Orientation = orientation
         sngPageWidth = If(orientation = PageSettings.PDF_Landscape, 841.89F, 595.28F)
         sngPageHeight = If(orientation = PageSettings.PDF_Landscape, 595.28F, 841.89F)
@@ -250,7 +250,7 @@ Partial Friend NotInheritable Class PdfDocument
 
     ' Loads the image under key and returns its pixel width and height. A missing or unreadable
     ' file registers nothing and returns 0, 0.
-    Public Sub CreatePDF(ByVal key As String, ByVal file As String, ByVal mode As ColorMode, ByRef pixWidth As Integer, ByRef pixHeight As Integer)
+    Public Sub LoadImage(ByVal key As String, ByVal file As String, ByVal mode As ColorMode, ByRef pixWidth As Integer, ByRef pixHeight As Integer)
         Dim bmp As Bitmap, entry As ImageEntry, i As Integer, c As Integer, a As Integer
         pixWidth = 0 : pixHeight = 0
         Try
@@ -302,16 +302,16 @@ Partial Friend NotInheritable Class PdfDocument
     End Sub
 
     ' A template is painted under every page, also under the pages made before it.
-    Public Sub SetPageImage(ByVal name As String, ByVal kind As Short)
+    Public Sub BeginTemplate(ByVal name As String, ByVal kind As Short)
         BeginStream()
     End Sub
 
-    Public Sub FinishPage()
+    Public Sub EndTemplate()
         lngTemplates.Add(WriteStream(" /Type /XObject /Subtype /Form /BBox [0 0 " & F(sngPageWidth) & " " & F(sngPageHeight) & "] /Resources 3 0 R", Latin1(strStream)))
         blnPageOpen = False
     End Sub
 
-    Public Function InsertPageCount() As Short
+    Public Function PageCount() As Short
         Return intPageCount
     End Function
 
@@ -365,24 +365,24 @@ Partial Friend NotInheritable Class PdfDocument
         Next
     End Sub
 
-    ' VB RGB values; OutLine is the non-stroking colour (text, fills), Fill the stroking one.
-    Public Sub SetOutLineColor(ByVal color As Integer)
+    ' VB RGB values; the text colour is the non-stroking one (text, fills), the line colour the stroking one.
+    Public Sub SetTextColor(ByVal color As Integer)
         lngTextColor = color And &HFFFFFF
         Emit(ColorOp(lngTextColor) & " rg")
     End Sub
 
-    Public Sub SetFillColor(ByVal color As Integer)
+    Public Sub SetLineColor(ByVal color As Integer)
         lngLineColor = color And &HFFFFFF
         Emit(ColorOp(lngLineColor) & " RG")
     End Sub
 
     ' Text outline width in pt; 0 fills the text only.
-    Public Sub SetLineWidth(ByVal width As Single)
+    Public Sub SetTextOutline(ByVal width As Single)
         sngTextOutline = width
     End Sub
 
     ' Horizontal text scaling in percent.
-    Public Sub SetRotation(ByVal percent As Single)
+    Public Sub SetHorizontalScaling(ByVal percent As Single)
         sngHScale = percent
     End Sub
 
@@ -390,39 +390,39 @@ Partial Friend NotInheritable Class PdfDocument
         sngCharSpace = spacing
     End Sub
 
-    Public Sub SetTextIndent(ByVal spacing As Single)
+    Public Sub SetWordSpacing(ByVal spacing As Single)
         sngWordSpace = spacing
     End Sub
 
     ' Line width of shapes in cm.
-    Public Sub SetZoom(ByVal width As Single)
+    Public Sub SetLineWidth(ByVal width As Single)
         sngLineWidth = width * sngScaleFactor
         Emit(F(sngLineWidth) & " w")
     End Sub
 
-    Public Sub SetCell(ByVal cap As Short)
+    Public Sub SetLineCap(ByVal cap As Short)
         intLineCap = cap
         Emit(intLineCap & " J")
     End Sub
 
     ' Dash and gap in cm; 0, 0 is a solid line.
-    Public Sub BrickPattern(ByVal dash As Single, ByVal gap As Single)
+    Public Sub SetDash(ByVal dash As Single, ByVal gap As Single)
         strDash = If(dash = 0 And gap = 0, "[] 0 d", "[" & F(dash * sngScaleFactor) & " " & F(gap * sngScaleFactor) & "] 0 d")
         Emit(strDash)
     End Sub
 
-    Public Sub SetPoint(ByVal x As Single, ByVal y As Single)
+    Public Sub MoveTo(ByVal x As Single, ByVal y As Single)
         sngCurrentX = x : sngCurrentY = y
         Emit(P(x, y) & " m")
     End Sub
 
-    Public Sub SetLine(ByVal x As Single, ByVal y As Single, ByVal kind As ShapeKind)
+    Public Sub LineTo(ByVal x As Single, ByVal y As Single, ByVal kind As ShapeKind)
         sngCurrentX = x : sngCurrentY = y
         Emit(P(x, y) & " l" & Paint(kind))
     End Sub
 
     ' A Bezier curve from the current point.
-    Public Sub SetRect(ByVal x1 As Single, ByVal y1 As Single, ByVal x2 As Single, ByVal y2 As Single, ByVal x3 As Single, ByVal y3 As Single, ByVal kind As ShapeKind)
+    Public Sub CurveTo(ByVal x1 As Single, ByVal y1 As Single, ByVal x2 As Single, ByVal y2 As Single, ByVal x3 As Single, ByVal y3 As Single, ByVal kind As ShapeKind)
         sngCurrentX = x3 : sngCurrentY = y3
         Emit(P(x1, y1) & " " & P(x2, y2) & " " & P(x3, y3) & " c" & Paint(kind))
     End Sub
