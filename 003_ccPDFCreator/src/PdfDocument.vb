@@ -48,7 +48,7 @@ Partial Friend NotInheritable Class PdfDocument
     Private sngScaleFactor As Single
     Private strFontNames() As String
     Private uImages() As ImageEntry
-    Private uPages() As PageEntry
+    Private uFonts() As PageEntry
 
     ''**************************************************************
     ''********************* I N I T I A L I Z E ********************
@@ -60,10 +60,10 @@ Partial Friend NotInheritable Class PdfDocument
     End Sub
 
     Private Structure PageEntry
-        Public _pageLabel As String
+        Public _baseFont As String
         Public _flags As Byte
         Public _revision As Byte
-        Public _contents As String
+        Public _family As String
         ''' <summary>
         ''' Bounds 0 to 255 give one width per single-byte character code. The attribute does not
         ''' allocate the array.
@@ -230,11 +230,11 @@ Partial Friend NotInheritable Class PdfDocument
         Dim widths() As String = Split(If(bold, HelveticaBoldWidths, HelveticaWidths), ",")
         Dim i As Integer
         ReDim Preserve strFontNames(intFontCount)
-        ReDim Preserve uPages(intFontCount)
+        ReDim Preserve uFonts(intFontCount)
         strFontNames(intFontCount) = key
-        With uPages(intFontCount)
-            ._pageLabel = If(courier, "Courier", "Helvetica") & If(bold Or italic, "-", "") & If(bold, "Bold", "") & If(italic, "Oblique", "")
-            ._contents = family
+        With uFonts(intFontCount)
+            ._baseFont = If(courier, "Courier", "Helvetica") & If(bold Or italic, "-", "") & If(bold, "Bold", "") & If(italic, "Oblique", "")
+            ._family = family
             ._flags = style
             .AllocateGlyphWidths()
             For i = 32 To 255
@@ -343,7 +343,7 @@ Partial Friend NotInheritable Class PdfDocument
         sngFontSize = size
         Dim w As Single, c As Byte, r As Double = angle * Math.PI / 180
         For Each c In System.Text.Encoding.GetEncoding(1252).GetBytes(txt)
-            w = w + uPages(intCurrentFont)._glyphWidths(c) * size / 1000 + sngCharSpace + If(c = 32, sngWordSpace, 0)
+            w = w + uFonts(intCurrentFont)._glyphWidths(c) * size / 1000 + sngCharSpace + If(c = 32, sngWordSpace, 0)
         Next
         w = w * sngHScale / 100
         w = If(align = FontStyle.PDF_AlignRight, w, If(align = FontStyle.PDF_AlignCenter, w / 2, 0))
@@ -452,9 +452,9 @@ Partial Friend NotInheritable Class PdfDocument
         ' One resource dictionary serves every page and template.
         strResource = "<< /ProcSet [/PDF /Text /ImageB /ImageC] /Font <<"
         For i = 0 To intFontCount - 1
-            uPages(i)._objectNumber = NewObj()
-            WriteObj(uPages(i)._objectNumber, "<< /Type /Font /Subtype /Type1 /BaseFont /" & uPages(i)._pageLabel & " /Encoding /WinAnsiEncoding >>")
-            strResource = strResource & " /F" & (i + 1) & " " & uPages(i)._objectNumber & " 0 R"
+            uFonts(i)._objectNumber = NewObj()
+            WriteObj(uFonts(i)._objectNumber, "<< /Type /Font /Subtype /Type1 /BaseFont /" & uFonts(i)._baseFont & " /Encoding /WinAnsiEncoding >>")
+            strResource = strResource & " /F" & (i + 1) & " " & uFonts(i)._objectNumber & " 0 R"
         Next
         strResource = strResource & " >> /XObject <<"
         For i = 0 To intImageCount - 1
