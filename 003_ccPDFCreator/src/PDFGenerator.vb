@@ -65,12 +65,11 @@ Public Class PDFGenerator
     End Sub
 
     ''' <summary>
-    ''' Builds a one-page landscape report like CreateECGPdf. inFile is the path opened at the end,
-    ''' inFile2 the main image, and inFile3 an optional grayscale image scaled by the same rule as
-    ''' the signature there.
+    ''' Builds a one-page landscape report like CreateECGPdf, with signFile an optional grayscale
+    ''' image scaled by the same rule as the signature there.
     ''' </summary>
-    Private Sub CreateDocu(ByRef inFile As String, ByRef inFile2 As String, ByRef title As String, ByRef ti As String, ByRef sampleNr As String, ByRef speLabel As String, ByRef spe As String,
-                                ByRef answer2 As String, ByRef inFile3 As String, ByRef title2 As String, ByRef autor As String,
+    Private Sub CreateDocu(ByRef outFile As String, ByRef ecgFile As String, ByRef title As String, ByRef ti As String, ByRef sampleNr As String, ByRef speLabel As String, ByRef spe As String,
+                                ByRef answer2 As String, ByRef signFile As String, ByRef docTitle As String, ByRef autor As String,
                                 zipCompress As Boolean, forceGray As Boolean, demoFlag As Boolean, openApp As Boolean)
         If bGoodFlag = False Then Exit Sub
         Dim o As PdfDocument = New PdfDocument, pixWidth As Integer, pixHeight As Integer, x As Single, y As Single
@@ -78,14 +77,14 @@ Public Class PDFGenerator
         x = 2.35 : y = 19.4
 
         With o
-            .SetTitle(title2)
+            .SetTitle(docTitle)
             .DocumentTitle = autor
             .SetTextColorMode(PdfDocument.OutlineTree.CM_Regular)
             .SetOrientation(PdfDocument.PageSettings.PDF_Landscape)
             .SetMargins(0)
             .SetVisibility(PdfDocument.ObjectTable.PDF_Visible)
             .SetEmbedFonts(False)
-            .SetZipCompress(zipCompress) : .InitPDF(inFile)
+            .SetZipCompress(zipCompress) : .InitPDF(outFile)
             .InsertFont(StringResources.GetString(1378966896), StringResources.GetString(1378966909), PdfDocument.ImageFormat.PDF_AlignLeft_Top)
             .InsertFont(StringResources.GetString(1378963696), StringResources.GetString(1378966909), PdfDocument.ImageFormat.PDF_AlignRight_Top)
             If demoFlag Then
@@ -95,12 +94,12 @@ Public Class PDFGenerator
             pixWidth = 0
             pixHeight = 0
 
-            .LoadImage(StringResources.GetString(1378964164), inFile2, IIf(forceGray = True, PdfDocument.ColorMode.pdfGrayScale, PdfDocument.ColorMode.Rgb), pixWidth, pixHeight)
-            ' The inFile3 key is only loaded here, so the insert further down keeps the same test.
-            If inFile3 <> "" Then
+            .LoadImage(StringResources.GetString(1378964164), ecgFile, IIf(forceGray = True, PdfDocument.ColorMode.pdfGrayScale, PdfDocument.ColorMode.Rgb), pixWidth, pixHeight)
+            ' The signature key is only loaded here, so the insert further down keeps the same test.
+            If signFile <> "" Then
                 pixWidth = 0
                 pixHeight = 0
-                .LoadImage(StringResources.GetString(1378963457), inFile3, PdfDocument.ColorMode.pdfGrayScale, pixWidth, pixHeight)
+                .LoadImage(StringResources.GetString(1378963457), signFile, PdfDocument.ColorMode.pdfGrayScale, pixWidth, pixHeight)
             End If
             .InsertEmptyPage()
             .InsertImageItem(StringResources.GetString(1378964164), x, y - 3, 24.52, 13.41)
@@ -116,7 +115,7 @@ Public Class PDFGenerator
             ' defined when both sizes are 0.
             Dim sf As Single = (width / 5.6) : sf = IIf(sf > (height / 2.1), sf, height / 2.1) : sf = IIf(sf >= 1, sf, 1)
             Dim tt As Single = (2.1 - (height / sf)) / 2
-            If inFile3 <> "" Then .InsertImageItem(StringResources.GetString(1378963457), x + 18.9, y - 16.6 - tt, width / sf, height / sf)
+            If signFile <> "" Then .InsertImageItem(StringResources.GetString(1378963457), x + 18.9, y - 16.6 - tt, width / sf, height / sf)
             .InsertTextItem(x + 11.8, y - 17.7, answer2, StringResources.GetString(1378966896), 10, PdfDocument.FontStyle.PDF_AlignLeft, 0)
             If demoFlag Then
                 .SetTextColor(RGB(255, 255, 0))
@@ -130,7 +129,7 @@ Public Class PDFGenerator
             .ClosePDF()
         End With
 
-        If openApp Then Shell(StringResources.GetString(1378964315) & inFile, AppWinStyle.MaximizedFocus)
+        If openApp Then Shell(StringResources.GetString(1378964315) & outFile, AppWinStyle.MaximizedFocus)
     End Sub
 
     Public Sub CreateECGPdf(ByRef outFile As String, ByRef ecgFile As String, ByRef Institution As String, ByRef patientName As String, ByRef AdminData As String, ByRef ClinicData As String, ByRef ReportData As String, ByRef Cardiologist As String, ByRef signFile As String, ByRef title As String, ByRef autor As String, ByRef ECGLabel As String, Optional zipCompress As Boolean = False, Optional forceGray As Boolean = False, Optional demoFlag As Boolean = True, Optional openApp As Boolean = False)

@@ -2,7 +2,7 @@ Public Module TextUtils
     Public Function SplitText(ByVal txt_in As String, ByVal line_length As Integer) As String()
         Dim line As String
         Dim total As Integer
-        Dim tmp2() As String
+        Dim lines() As String
         Dim text_data() As String
         Dim i As Integer
 
@@ -28,8 +28,8 @@ Public Module TextUtils
                 ' go on separate lines. A field longer than the limit is never split.
                 If (Len(line) + Len(text_data(i))) >= line_length Then
                     total = total + 1
-                    ReDim Preserve tmp2(0 To (total - 1))
-                    tmp2(total - 1) = line
+                    ReDim Preserve lines(0 To (total - 1))
+                    lines(total - 1) = line
                     line = text_data(i)
                 Else
                     line = line & StringResources.GetString(1378961410) & text_data(i)
@@ -38,11 +38,11 @@ Public Module TextUtils
 
             If line.Length > 0 Then
                 total = total + 1
-                ReDim Preserve tmp2(0 To (total - 1))
-                tmp2(total - 1) = line
+                ReDim Preserve lines(0 To (total - 1))
+                lines(total - 1) = line
             End If
 
-            SplitText = tmp2
+            SplitText = lines
         End If
     End Function
 End Module
