@@ -11,12 +11,12 @@ Public Class SylaNixFormTests
     ' One pass of AppStartup.StartSession's log-in loop, as far as the program joins it: the form
     ' shown, the user's typing and OK, the wait while it is visible, then TryLogin.
     Private Shared Function LogInOnce(ByVal user As String, ByVal pass As String) As Boolean
-        Dim login As FormLogin = MyServices.GetMyForms().GetLoginForm()
+        Dim login As FormLogin = SylaNix.My.Forms.FormLogin
         login.GetUsernameTextBox().Text = user
         login.Show()
         login.GetPasswordTextBox().Text = pass
         Click(login.OK)
-        Do While MyServices.GetMyForms().GetLoginForm().Visible()
+        Do While SylaNix.My.Forms.FormLogin.Visible()
             Application.DoEvents()
         Loop
         Assert.False(FormLogin.Canceled)
@@ -31,7 +31,7 @@ Public Class SylaNixFormTests
 
     <Fact>
     Public Sub LoginFormReturnsWhatWasTypedAndCancelSetsCanceled()
-        Dim login As FormLogin = MyServices.GetMyForms().GetLoginForm()
+        Dim login As FormLogin = SylaNix.My.Forms.FormLogin
         login.Show()
         login.GetUsernameTextBox().Text = "ana"
         login.GetPasswordTextBox().Text = "pw"

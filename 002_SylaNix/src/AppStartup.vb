@@ -30,12 +30,12 @@ Friend Module AppStartup
         Do
             tries += 1
             ' The login form is not modal. The message pump keeps it responsive until it hides.
-            MyServices.GetMyForms().GetLoginForm().GetUsernameTextBox().Text = GetLastUser()
-            MyServices.GetMyForms().GetLoginForm().Show()
+            My.Forms.FormLogin.GetUsernameTextBox().Text = GetLastUser()
+            My.Forms.FormLogin.Show()
 
-            MyServices.GetMyForms().GetLoginForm().GetPasswordTextBox().Focus()
+            My.Forms.FormLogin.GetPasswordTextBox().Focus()
 
-            Do While MyServices.GetMyForms().GetLoginForm().Visible()
+            Do While My.Forms.FormLogin.Visible()
                 SystemHelpers.SleepMilliseconds(100)
                 SystemHelpers.ProcessMessages()
             Loop

@@ -17,11 +17,11 @@ Public NotInheritable Class FormAbout
         Else
             Text = "About"
         End If
-        LabelProductName.Text = MyServices.GetU().Info.ProductName
-        LabelVersion.Text = String.Format("Version {0}", MyServices.GetU().Info.Version.ToString)
-        LabelCopyright.Text = MyServices.GetU().Info.Copyright
-        LabelCompanyName.Text = MyServices.GetU().Info.CompanyName
-        TextBoxDescription.Text = MyServices.GetU().Info.Description
+        LabelProductName.Text = My.Application.Info.ProductName
+        LabelVersion.Text = String.Format("Version {0}", My.Application.Info.Version.ToString)
+        LabelCopyright.Text = My.Application.Info.Copyright
+        LabelCompanyName.Text = My.Application.Info.CompanyName
+        TextBoxDescription.Text = My.Application.Info.Description
         ' Clearing first keeps a second Load from appending the terms twice.
         TextBoxLicenseTerms.Clear()
         TextBoxLicenseTerms.AppendText(LICENSE)

@@ -26,7 +26,7 @@ Partial Public Class FormMsg
     Private Sub LbHide_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LbHide.LinkClicked
         ' Hidden, not closed, so the form instance stays usable.
         Me.Visible = False
-        MyServices.GetMyForms().MainForm.LbMsg.Text = "The commands will be saved in text file"
-        MyServices.GetMyForms().MainForm.LbMsg.Visible = True
+        My.Forms.FrmMain.LbMsg.Text = "The commands will be saved in text file"
+        My.Forms.FrmMain.LbMsg.Visible = True
     End Sub
 End Class

@@ -66,7 +66,7 @@ Public Class FormPrint
         ReportTextBox.Text = String.Empty
         If e IsNot Nothing Then
             ReportTextBox.ReadOnly = False
-            ReportTextBox.Text = MyServices.GetMyForms().MainForm.txtContent.Text
+            ReportTextBox.Text = My.Forms.FrmMain.txtContent.Text
             ReportTextBox.AppendText(String.Empty)
             ReportTextBox.ReadOnly = True
         End If

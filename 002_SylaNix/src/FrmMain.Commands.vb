@@ -890,7 +890,7 @@ Partial Public Class FrmMain
 
     Private Sub loadCustomPrintAdmin(ByVal panel As Control)
         ' The print form's patient block (printAdmin) follows the reopened record.
-        MyServices.GetMyForms().GetPrintForm().setAllData(AppGlobals._currentDocument)
+        My.Forms.FormPrint.setAllData(AppGlobals._currentDocument)
         panel.Refresh()
     End Sub
 

@@ -215,7 +215,7 @@ Partial Public Class FrmMain
                     chRecording.Text = siteData(1)
                 End If
             ElseIf AppGlobals.IsStageBusy() Then
-                chRecording.Text = MyServices.GetMyForms().GetRcboForm().getLocalSiteBox()
+                chRecording.Text = My.Forms.RcboForm.getLocalSiteBox()
             End If
         End If
 
@@ -252,7 +252,7 @@ Partial Public Class FrmMain
             ' In filtering mode each ident is translated through the syntax form. An empty
             ' translation falls back to the raw ident.
             If _isFiltering Then
-                modifiedText = MyServices.GetMyForms().GetSyntaxForm().findRecord(m.Ident)
+                modifiedText = My.Forms.FormTable.findRecord(m.Ident)
             End If
             If modifiedText = String.Empty Then
                 modifiedText = m.Ident
@@ -360,7 +360,7 @@ Partial Public Class FrmMain
             MsgBox(StringLookup.LookupString(-1790707871) & CStr(AppGlobals.GetTimeoutSeconds()) & StringLookup.LookupString(-1790707913), MsgBoxStyle.Information, StringLookup.LookupString(-1790707979))
             Exit Sub
         End If
-        MyServices.GetMyForms().GetRcboForm().Show()
+        My.Forms.RcboForm.Show()
     End Sub
 
     Private Sub menuFitxer_sortir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuExit.Click
@@ -382,7 +382,7 @@ Partial Public Class FrmMain
         End If
         Try
             Me.CleanupTempFiles()
-            MyServices.GetMyForms().GetSyntaxForm().Close()
+            My.Forms.FormTable.Close()
             ' Set only after cleanup and closing the syntax form succeed. Any exception there
             ' exits the application instead.
             AppGlobals._loadFailed = True
@@ -607,7 +607,7 @@ Partial Public Class FrmMain
     End Sub
 
     Private Sub menuVisual_showEzi_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuBar8Item3.Click
-        MyServices.GetMyForms().GetSyntaxForm().Show()
+        My.Forms.FormTable.Show()
     End Sub
 
     Private Sub menuVisual_refreshLayout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuBar8Item4.Click
@@ -627,12 +627,12 @@ Partial Public Class FrmMain
     End Sub
 
     Private Sub menu_print_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuFileItem2.Click
-        Dim printPreview As FormPrint = MyServices.GetMyForms().GetPrintForm()
+        Dim printPreview As FormPrint = My.Forms.FormPrint
         Dim p As New Point(0, 0)
         printPreview.Location = p
         If Not AppGlobals._currentDocument Is Nothing Then
-            MyServices.GetMyForms().GetPrintForm().setAllData(AppGlobals._currentDocument)
-            MyServices.GetMyForms().GetPrintForm().Show()
+            My.Forms.FormPrint.setAllData(AppGlobals._currentDocument)
+            My.Forms.FormPrint.Show()
         Else
             MsgBox(StringLookup.LookupString(-1790708094), MsgBoxStyle.Information, StringLookup.LookupString(-1790708108))
         End If
@@ -711,10 +711,10 @@ Partial Public Class FrmMain
 
     Private Sub setVisiblyRCBO()
         ' The processed item is moved before asking for the next one.
-        MyServices.GetMyForms().GetRcboForm().moveProcessedECG()
+        My.Forms.RcboForm.moveProcessedECG()
 
-        If MyServices.GetMyForms().GetRcboForm().hasNextItem() Then
-            MyServices.GetMyForms().GetRcboForm().displayNextItem()
+        If My.Forms.RcboForm.hasNextItem() Then
+            My.Forms.RcboForm.displayNextItem()
         Else
             changeRecord_createNewOne(True)
         End If
@@ -732,7 +732,7 @@ Partial Public Class FrmMain
         setECGData(Nothing)
 
         Me.fillSignalDisplay()
-        MyServices.GetMyForms().GetPrintForm().setAllData(Nothing)
+        My.Forms.FormPrint.setAllData(Nothing)
         Me.sizeControls()
     End Sub
 
@@ -819,7 +819,7 @@ Partial Public Class FrmMain
                         End If
                     End If
                 End If
-                MyServices.GetMyForms().GetPrintForm().Hide()
+                My.Forms.FormPrint.Hide()
                 Me.BringToFront()
                 SystemHelpers.ProcessMessages()
             End If

@@ -22,6 +22,6 @@ Public Class RcboForm
     End Function
 
     Public Sub displayNextItem()
-        MyServices.GetMyForms().MainForm.loadECGFile(CStr(lstItems.Items(0)))
+        My.Forms.FrmMain.loadECGFile(CStr(lstItems.Items(0)))
     End Sub
 End Class

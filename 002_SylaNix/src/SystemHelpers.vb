@@ -130,8 +130,8 @@ Module SystemHelpers
         ' The form's top-left corner is placed at the primary screen's lower-right corner, outside
         ' the primary screen area.
         form.Location = New Point(Screen.PrimaryScreen.Bounds.Width, Screen.PrimaryScreen.Bounds.Height)
-        MyServices.GetMyForms().vf.BringToFront()
-        MyServices.GetMyForms().vf.Refresh()
+        My.Forms.FormImage.BringToFront()
+        My.Forms.FormImage.Refresh()
         form.Show()
         Dim result As String
         If fileName = String.Empty Then
@@ -323,7 +323,7 @@ Module SystemHelpers
         Dim sTest As String = path
         Dim sAddr As String = String.Empty
         If sTest.StartsWith(StringLookup.LookupString(-1790769466)) = False Then Return False
-        If Not MyServices.GetAa.Network.IsAvailable Then
+        If Not My.Computer.Network.IsAvailable Then
             MsgBox(StringLookup.LookupString(-1790769473), MsgBoxStyle.Information, StringLookup.LookupString(-1790769508))
             Return False
         End If
@@ -331,7 +331,7 @@ Module SystemHelpers
         ' The path must contain the separator after its first two characters, or Substring throws
         ' before any network check runs.
         sAddr = sTest.Substring(0, sTest.IndexOf(StringLookup.LookupString(-1790726158)))
-        If Not MyServices.GetAa.Network.Ping(sAddr) Then
+        If Not My.Computer.Network.Ping(sAddr) Then
             MsgBox(StringLookup.LookupString(-1790769529), MsgBoxStyle.Information, StringLookup.LookupString(-1790769508))
             Return False
         End If

@@ -386,14 +386,14 @@ Module UserDatabase
         _xui = Nothing
         _xui = FindUser(PropertyName, Username)
         If _xui Is Nothing OrElse _xui.Passwd <> Password Then
-            MyServices.GetMyForms().WaitForm.Show(MyServices.GetMyForms().MainForm)
-            MyServices.GetMyForms().WaitForm.setMessage(StringLookup.LookupString(-1790714864))
+            My.Forms.WaitForm.Show(My.Forms.FrmMain)
+            My.Forms.WaitForm.setMessage(StringLookup.LookupString(-1790714864))
             If AppGlobals.GetCurrentSystem() IsNot Nothing Then _xui = LoadUserRecord(Username, True)
             ' A user already stored here with another password is updated, not inserted again.
             If _xui IsNot Nothing Then
                 If HasUserRecord(_xui) Then UpdateUser(_xui, True) Else InsertUser(_xui)
             End If
-            MyServices.GetMyForms().WaitForm.Close()
+            My.Forms.WaitForm.Close()
         End If
         If _xui Is Nothing Then
             MsgBox(StringLookup.LookupString(-1790769277), MsgBoxStyle.Information, StringLookup.LookupString(-1790714510))
