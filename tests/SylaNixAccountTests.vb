@@ -94,18 +94,18 @@ Public Class SylaNixAccountTests
 
     <Fact>
     Public Sub RefresherKeepsOptionsAcrossRestart()
-        SylaNix.AppGlobals._maxRecords = 400
-        SylaNix.AppGlobals._threshold = 0.25D
-        SylaNix.AppGlobals._errorCount = 321
+        SylaNix.AppGlobals._savedSpeed = 400
+        SylaNix.AppGlobals._savedAmplitude = 0.25D
+        SylaNix.AppGlobals._eventSplitterDistance = 321
         SylaNix.Refresher.RefreshOptions()
-        SylaNix.AppGlobals._maxRecords = 200
-        SylaNix.AppGlobals._threshold = 0.5D
-        SylaNix.AppGlobals._errorCount = 0
+        SylaNix.AppGlobals._savedSpeed = 200
+        SylaNix.AppGlobals._savedAmplitude = 0.5D
+        SylaNix.AppGlobals._eventSplitterDistance = 0
         Assert.True(SylaNix.Refresher.IsInitialized())
         SylaNix.Refresher.Refresh()
-        Assert.Equal(400S, SylaNix.AppGlobals._maxRecords)
-        Assert.Equal(0.25D, SylaNix.AppGlobals._threshold)
-        Assert.Equal(321, SylaNix.AppGlobals._errorCount)
+        Assert.Equal(400S, SylaNix.AppGlobals._savedSpeed)
+        Assert.Equal(0.25D, SylaNix.AppGlobals._savedAmplitude)
+        Assert.Equal(321, SylaNix.AppGlobals._eventSplitterDistance)
         IO.File.Delete(IO.Path.Combine(Application.StartupPath, "Display.ini"))
     End Sub
 

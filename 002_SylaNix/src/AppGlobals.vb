@@ -70,20 +70,20 @@ Module AppGlobals
         Return System.Windows.Forms.Application.StartupPath + StringLookup.LookupString(-1790731072)
     End Function
 
-    Public _maxRecords As Short = 200
-    Public _threshold As Decimal = 0.5D
-    Public _unitValue As Decimal = 1
+    Public _savedSpeed As Short = 200
+    Public _savedAmplitude As Decimal = 0.5D
+    Public _savedScale As Decimal = 1
 
-    Public _minCount As Integer = 2
-    Public _maxCount As Integer = 2
-    Public _counter As Integer = 0
+    Public _savedPage As Integer = 2
+    Public _denoiseModel As Integer = 2
+    Public _filterMode As Integer = 0
     Public _isEnabled As Boolean = True
     Public _isLocked As Boolean = False
 
-    Public _attemptCount As Integer = 0
-    Public _errorCount As Integer = 0
-    Public _retryCount As Integer = 0
-    Public _pageCount As Integer = 0
+    Public _mainSplitterDistance As Integer = 0
+    Public _eventSplitterDistance As Integer = 0
+    Public _communicationSplitterDistance As Integer = 0
+    Public _transmitSplitterDistance As Integer = 0
     Public _batchCount As Integer = 0
 
     Public _currentUserRecord As SylaNix.UserRecord = Nothing

@@ -164,11 +164,11 @@ Public Class FormPrint
         Dim checkFilters As Boolean = False
         Dim data2DArray()() As Short
 
-        ' Denoising only runs for counter values 2 or 3 with a nonzero _maxCount, and it works on
+        ' Denoising only runs for filter modes 2 or 3 with a nonzero _denoiseModel, and it works on
         ' the array from CloneJaggedArray rather than on the document's Data.
-        If (AppGlobals._counter = 2 Or AppGlobals._counter = 3) And AppGlobals._maxCount <> 0 And Not IsNothing(AppGlobals._currentDocument) Then
+        If (AppGlobals._filterMode = 2 Or AppGlobals._filterMode = 3) And AppGlobals._denoiseModel <> 0 And Not IsNothing(AppGlobals._currentDocument) Then
             data2DArray = SystemHelpers.CloneJaggedArray(AppGlobals._currentDocument.Data)
-            EcgNative.DenoiseWithDefault(data2DArray, AppGlobals._maxCount)
+            EcgNative.DenoiseWithDefault(data2DArray, AppGlobals._denoiseModel)
             checkFilters = True
         Else
             data2DArray = AppGlobals._currentDocument.Data

@@ -557,24 +557,24 @@ Partial Public Class FrmMain
     End Sub
 
     Private Sub RestoreSavedState()
-        _displayLimit = AppGlobals._maxRecords
-        _amplitudeFactor = AppGlobals._threshold
-        _savedPriceB = AppGlobals._unitValue
-        _currentPage = AppGlobals._minCount
+        _speed = AppGlobals._savedSpeed
+        _amplitudeFactor = AppGlobals._savedAmplitude
+        _scale = AppGlobals._savedScale
+        _currentPage = AppGlobals._savedPage
 
         ' A stored distance of 0 means nothing has been saved, so the designer value is kept. The
         ' distance is assigned only when it differs from the current one.
-        If AppGlobals._attemptCount <> 0 And AppGlobals._attemptCount <> SplitContainer1.SplitterDistance Then
-            SplitContainer1.SplitterDistance = AppGlobals._attemptCount
+        If AppGlobals._mainSplitterDistance <> 0 And AppGlobals._mainSplitterDistance <> SplitContainer1.SplitterDistance Then
+            SplitContainer1.SplitterDistance = AppGlobals._mainSplitterDistance
         End If
-        If AppGlobals._errorCount <> 0 And AppGlobals._errorCount <> splitEventPanel.SplitterDistance Then
-            splitEventPanel.SplitterDistance = AppGlobals._errorCount
+        If AppGlobals._eventSplitterDistance <> 0 And AppGlobals._eventSplitterDistance <> splitEventPanel.SplitterDistance Then
+            splitEventPanel.SplitterDistance = AppGlobals._eventSplitterDistance
         End If
-        If AppGlobals._retryCount <> 0 And AppGlobals._retryCount <> splitCommunicationArea.SplitterDistance Then
-            splitCommunicationArea.SplitterDistance = AppGlobals._retryCount
+        If AppGlobals._communicationSplitterDistance <> 0 And AppGlobals._communicationSplitterDistance <> splitCommunicationArea.SplitterDistance Then
+            splitCommunicationArea.SplitterDistance = AppGlobals._communicationSplitterDistance
         End If
-        If AppGlobals._pageCount <> 0 And AppGlobals._pageCount <> splitTransmitArea.SplitterDistance Then
-            splitTransmitArea.SplitterDistance = AppGlobals._pageCount
+        If AppGlobals._transmitSplitterDistance <> 0 And AppGlobals._transmitSplitterDistance <> splitTransmitArea.SplitterDistance Then
+            splitTransmitArea.SplitterDistance = AppGlobals._transmitSplitterDistance
         End If
 
         If AppGlobals._currentUserRecord Is Nothing = False Then
@@ -614,16 +614,16 @@ Partial Public Class FrmMain
     ''' Runs when splitEventPanel's splitter is let go and writes only its distance to the config.
     ''' </summary>
     Private Sub OnSplitterMouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles splitEventPanel.MouseUp
-        AppGlobals._errorCount = splitEventPanel.SplitterDistance
+        AppGlobals._eventSplitterDistance = splitEventPanel.SplitterDistance
         Call Refresher.WriteConfig()
     End Sub
 
     Private Sub OnLayoutSave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnSave.Click
 
-        AppGlobals._attemptCount = SplitContainer1.SplitterDistance
-        AppGlobals._errorCount = splitEventPanel.SplitterDistance
-        AppGlobals._retryCount = splitCommunicationArea.SplitterDistance
-        AppGlobals._pageCount = splitTransmitArea.SplitterDistance
+        AppGlobals._mainSplitterDistance = SplitContainer1.SplitterDistance
+        AppGlobals._eventSplitterDistance = splitEventPanel.SplitterDistance
+        AppGlobals._communicationSplitterDistance = splitCommunicationArea.SplitterDistance
+        AppGlobals._transmitSplitterDistance = splitTransmitArea.SplitterDistance
         Refresher.WriteConfig()
 
         ' Stays disabled until a mouse event on a panel enables it again.
@@ -649,7 +649,7 @@ Partial Public Class FrmMain
 
     Private Sub OnToggleModeClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnLaying.Click
         ' Mode 0 switches to 3, and any other mode switches back to 0.
-        If AppGlobals._counter = 0 Then
+        If AppGlobals._filterMode = 0 Then
             Call SetMode(3)
         Else
             Call SetMode(0)
@@ -660,9 +660,9 @@ Partial Public Class FrmMain
         ' Only 0–3 are accepted, and other values are ignored without saving. Value 0 leaves all
         ' three model items unchecked in RefreshMenuChecks.
         If Not (value < 0 Or value > 3) Then
-            AppGlobals._maxCount = value
+            AppGlobals._denoiseModel = value
 
-            If AppGlobals._counter = 1 Or AppGlobals._counter = 3 Then Call renewTimer()
+            If AppGlobals._filterMode = 1 Or AppGlobals._filterMode = 3 Then Call renewTimer()
 
             Call RefreshMenuChecks()
 
@@ -674,19 +674,19 @@ Partial Public Class FrmMain
         Dim eraseSubReports As Boolean = False
 
         ' Choosing the current mode, or a value outside 0–3, changes nothing and saves nothing.
-        If AppGlobals._counter = value Then Exit Sub
+        If AppGlobals._filterMode = value Then Exit Sub
 
         If value < 0 Or value > 3 Then
             Exit Sub
         End If
 
-        If (AppGlobals._counter = 1 Or AppGlobals._counter = 3) And value = 0 Then
+        If (AppGlobals._filterMode = 1 Or AppGlobals._filterMode = 3) And value = 0 Then
             eraseSubReports = True
         End If
 
-        If AppGlobals._counter = 0 And (value = 1 Or value = 3) Then eraseSubReports = True
+        If AppGlobals._filterMode = 0 And (value = 1 Or value = 3) Then eraseSubReports = True
 
-        AppGlobals._counter = value
+        AppGlobals._filterMode = value
 
         Call renewTimer()
 
@@ -703,9 +703,9 @@ Partial Public Class FrmMain
         MenuBar7Item3Sub2.Checked = False
         MenuBar7Item3Sub3.Checked = False
 
-        ' _counter is read as two flags. 1 or 3 checks MenuBar7Item1, and 2 or 3 checks
+        ' _filterMode is read as two flags. 1 or 3 checks MenuBar7Item1, and 2 or 3 checks
         ' MenuBar7Item2, so 3 means both.
-        If AppGlobals._counter = 1 Or AppGlobals._counter = 3 Then
+        If AppGlobals._filterMode = 1 Or AppGlobals._filterMode = 3 Then
             MenuBar7Item1.Checked = True
             LbMsg.Text = StringLookup.LookupString(-1790706737)
             LbMsg.ForeColor = Color.Blue
@@ -714,15 +714,15 @@ Partial Public Class FrmMain
             LbMsg.ForeColor = Color.Black
         End If
 
-        If AppGlobals._counter = 2 Or AppGlobals._counter = 3 Then
+        If AppGlobals._filterMode = 2 Or AppGlobals._filterMode = 3 Then
             MenuBar7Item2.Checked = True
         End If
 
-        If AppGlobals._maxCount = 1 Then
+        If AppGlobals._denoiseModel = 1 Then
             MenuBar7Item3Sub1.Checked = True
-        ElseIf AppGlobals._maxCount = 2 Then
+        ElseIf AppGlobals._denoiseModel = 2 Then
             MenuBar7Item3Sub2.Checked = True
-        ElseIf AppGlobals._maxCount = 3 Then
+        ElseIf AppGlobals._denoiseModel = 3 Then
             MenuBar7Item3Sub3.Checked = True
         End If
 
@@ -743,7 +743,7 @@ Partial Public Class FrmMain
     Private Sub OnToggleModeMenuClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuBar7Item1.Click
         ' Works the same as OnToggleModeClick: mode 0 switches to 3, and any other mode switches
         ' back to 0.
-        If AppGlobals._counter = 0 Then
+        If AppGlobals._filterMode = 0 Then
             Call SetMode(3)
         Else
             Call SetMode(0)
@@ -752,13 +752,13 @@ Partial Public Class FrmMain
 
     Private Sub OnCycleModeClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuBar7Item2.Click
         ' Cycles through the modes in the order 0 → 2 → 3 → 1 → 0.
-        If AppGlobals._counter = 0 Then
+        If AppGlobals._filterMode = 0 Then
             Call SetMode(2)
-        ElseIf AppGlobals._counter = 1 Then
+        ElseIf AppGlobals._filterMode = 1 Then
             Call SetMode(3)
-        ElseIf AppGlobals._counter = 2 Then
+        ElseIf AppGlobals._filterMode = 2 Then
             Call SetMode(0)
-        ElseIf AppGlobals._counter = 3 Then
+        ElseIf AppGlobals._filterMode = 3 Then
             Call SetMode(1)
         End If
     End Sub

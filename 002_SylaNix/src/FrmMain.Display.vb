@@ -150,18 +150,18 @@ Partial Public Class FrmMain
             ' With no record, an empty DocumentInfo is plotted so the grid still draws. 1000 and
             ' 400 fill the sample-rate and resolution arguments taken from the header below.
             ' _amplitudeFactor must be nonzero, since Decimal division by zero throws.
-            Call SeriesPlotter.PlotGraph(Me.GraphSheet, (New DocumentInfo).Signals, (New DocumentInfo).LeadNames, SeriesPlotter.PlotKind.Standard, 1000, 400, Me._displayLimit, False, 0.5 / Me._amplitudeFactor, Me._savedPriceB)
+            Call SeriesPlotter.PlotGraph(Me.GraphSheet, (New DocumentInfo).Signals, (New DocumentInfo).LeadNames, SeriesPlotter.PlotKind.Standard, 1000, 400, Me._speed, False, 0.5 / Me._amplitudeFactor, Me._scale)
             Exit Sub
         End If
         Dim signals As Short()()
         Dim mesure As Boolean = False
 
-        ' Denoising runs only when _counter is 1 or 3 and _maxCount is nonzero. It works on a
+        ' Denoising runs only when _filterMode is 1 or 3 and _denoiseModel is nonzero. It works on a
         ' clone, so the loaded document keeps its raw samples, and mesure tells the plotter the
         ' data was filtered.
-        If (AppGlobals._counter = 1 Or AppGlobals._counter = 3) And Not (AppGlobals._maxCount = 0) And Not IsNothing(AppGlobals._currentDocument) Then
+        If (AppGlobals._filterMode = 1 Or AppGlobals._filterMode = 3) And Not (AppGlobals._denoiseModel = 0) And Not IsNothing(AppGlobals._currentDocument) Then
             signals = SystemHelpers.CloneJaggedArray(AppGlobals._currentDocument.Signals)
-            EcgNative.DenoiseWithDefault(signals, AppGlobals._maxCount)
+            EcgNative.DenoiseWithDefault(signals, AppGlobals._denoiseModel)
             mesure = True
         Else : signals = AppGlobals._currentDocument.Signals
         End If
@@ -174,9 +174,9 @@ Partial Public Class FrmMain
             Case 0, 1
                 ' SampleRate and Resolution must fit in a Short, or CShort throws
                 ' OverflowException.
-                Call SeriesPlotter.PlotGraph(Me.GraphSheet, signals, AppGlobals._currentDocument.LeadNames, SeriesPlotter.PlotKind.Standard, CShort(AppGlobals._currentDocument.Header.SampleRate), CShort(AppGlobals._currentDocument.Header.Resolution), Me._displayLimit, mesure, 0.5 / Me._amplitudeFactor, Me._savedPriceB)
+                Call SeriesPlotter.PlotGraph(Me.GraphSheet, signals, AppGlobals._currentDocument.LeadNames, SeriesPlotter.PlotKind.Standard, CShort(AppGlobals._currentDocument.Header.SampleRate), CShort(AppGlobals._currentDocument.Header.Resolution), Me._speed, mesure, 0.5 / Me._amplitudeFactor, Me._scale)
             Case 2
-                Call SeriesPlotter.PlotGraph(Me.GraphSheet, signals, AppGlobals._currentDocument.LeadNames, SeriesPlotter.PlotKind.Split, CShort(AppGlobals._currentDocument.Header.SampleRate), CShort(AppGlobals._currentDocument.Header.Resolution), Me._displayLimit, mesure, 0.5 / Me._amplitudeFactor, Me._savedPriceB)
+                Call SeriesPlotter.PlotGraph(Me.GraphSheet, signals, AppGlobals._currentDocument.LeadNames, SeriesPlotter.PlotKind.Split, CShort(AppGlobals._currentDocument.Header.SampleRate), CShort(AppGlobals._currentDocument.Header.Resolution), Me._speed, mesure, 0.5 / Me._amplitudeFactor, Me._scale)
         End Select
     End Sub
 
@@ -289,9 +289,9 @@ Partial Public Class FrmMain
 #Region "Sensitivity"
 
     Private Sub fillLabelMostrats()
-        ' Example: a _displayLimit of 200 gives 1000 / 200 * 5 = 25, and an _amplitudeFactor of
+        ' Example: a _speed of 200 gives 1000 / 200 * 5 = 25, and an _amplitudeFactor of
         ' 0.5 gives 1 / 0.5 * 5 = 10. A zero _amplitudeFactor makes Decimal.Divide throw.
-        Dim MostrSignal As String = Str(1000 / _displayLimit * 5) & StringLookup.LookupString(-1790715680) & Str(Decimal.Divide(1D, _amplitudeFactor) * 5) & StringLookup.LookupString(-1790715694)
+        Dim MostrSignal As String = Str(1000 / _speed * 5) & StringLookup.LookupString(-1790715680) & Str(Decimal.Divide(1D, _amplitudeFactor) * 5) & StringLookup.LookupString(-1790715694)
 
         Me.Label2.Text = MostrSignal
 
@@ -396,13 +396,13 @@ Partial Public Class FrmMain
 #Region "canvis en el senyal / Grafica"
 
     Private Sub setNewSignalDisplay(ByVal c As Integer)
-        ' Reselecting the current page does nothing. Otherwise the page is copied to _minCount
+        ' Reselecting the current page does nothing. Otherwise the page is copied to _savedPage
         ' before the options refresh.
         If Me._currentPage = c Then
             Exit Sub
         End If
         Me._currentPage = c
-        AppGlobals._minCount = c
+        AppGlobals._savedPage = c
         fillChannelDisplayMenu()
         Refresher.RefreshOptions()
         Me.fillSignalDisplay()
@@ -425,10 +425,10 @@ Partial Public Class FrmMain
     End Sub
 
     Private Sub setNewSpeed(ByVal s As Short)
-        ' The speed is copied to _maxRecords before the options refresh.
-        If Not (s = Me._displayLimit) Then
-            Me._displayLimit = s
-            AppGlobals._maxRecords = s
+        ' The speed is copied to _savedSpeed before the options refresh.
+        If Not (s = Me._speed) Then
+            Me._speed = s
+            AppGlobals._savedSpeed = s
             Refresher.RefreshOptions()
             fillMenuSpeed()
             fillLabelMostrats()
@@ -443,7 +443,7 @@ Partial Public Class FrmMain
         MenuTemp50.CheckState = CheckState.Unchecked
 
         ' Speeds other than 50, 100, 200 and 400 leave every speed item unchecked.
-        Select Case Me._displayLimit
+        Select Case Me._speed
             Case 50
                 MenuTemp50.CheckState = CheckState.Checked
             Case 100
@@ -463,9 +463,9 @@ Partial Public Class FrmMain
     Private Sub setScale(ByVal s1 As Decimal)
         ' Only values from 0.4 to 1.6 inclusive that differ from the current one are applied.
         ' Others are silently ignored.
-        If (s1 <> Me._savedPriceB) And ((s1 >= 0.4) And (s1 <= 1.6)) Then
-            Me._savedPriceB = s1
-            AppGlobals._unitValue = s1
+        If (s1 <> Me._scale) And ((s1 >= 0.4) And (s1 <= 1.6)) Then
+            Me._scale = s1
+            AppGlobals._savedScale = s1
             Refresher.RefreshOptions()
             fillMenuScale()
             Me.fillSignalDisplay()
@@ -481,7 +481,7 @@ Partial Public Class FrmMain
         MenuZoomItem6.CheckState = CheckState.Unchecked
         MenuZoomItem7.CheckState = CheckState.Unchecked
         MenuZoomItem8.CheckState = CheckState.Unchecked
-        Dim s1 As Decimal = _savedPriceB
+        Dim s1 As Decimal = _scale
         Select Case s1
             Case 0.4D
                 MenuZoomItem1.CheckState = CheckState.Checked
@@ -502,9 +502,9 @@ Partial Public Class FrmMain
         End Select
         ' Shows the scale in hundredths, truncated by Int. For example, 1.25 shows 125 and 0.655
         ' shows 65.
-        MenuZoom.Text = StringLookup.LookupString(-1790708074) + Str(Int(Me._savedPriceB * 100)) + StringLookup.LookupString(-1790728853)
+        MenuZoom.Text = StringLookup.LookupString(-1790708074) + Str(Int(Me._scale * 100)) + StringLookup.LookupString(-1790728853)
 
-        Me.ZoomComboBox.Text = Trim(Str(Int(Me._savedPriceB * 100)))
+        Me.ZoomComboBox.Text = Trim(Str(Int(Me._scale * 100)))
     End Sub
 #End Region
 
@@ -512,10 +512,10 @@ Partial Public Class FrmMain
 
     Private Sub setNewScaleml(ByVal s1 As Decimal)
         ' There is no range check here, and a zero factor makes the later divisions throw. The
-        ' value is copied to _threshold.
+        ' value is copied to _savedAmplitude.
         If Not (s1 = _amplitudeFactor) Then
             Me._amplitudeFactor = s1
-            AppGlobals._threshold = s1
+            AppGlobals._savedAmplitude = s1
             Refresher.RefreshOptions()
             fillMenuScale_ml()
             Me.fillSignalDisplay()

@@ -7,7 +7,7 @@ Partial Public Class FrmMain
     ''' Held as a Short, so any value stored here must fit in -32768 to 32767. Assigning a larger
     ''' value raises OverflowException unless integer overflow checks are turned off.
     ''' </summary>
-    Private _displayLimit As Short = 200
+    Private _speed As Short = 200
     ''' <summary>
     ''' The D suffix makes this a Decimal literal. A plain 0.5 would be a Double, and the narrowing
     ''' conversion to Decimal is rejected under Option Strict On.
@@ -16,7 +16,7 @@ Partial Public Class FrmMain
     ''' <summary>
     ''' The integer literal widens to Decimal exactly, so this starts at precisely 1.
     ''' </summary>
-    Private _savedPriceB As Decimal = 1
+    Private _scale As Decimal = 1
     ''' <summary>
     ''' Starts at 1, not 0.
     ''' </summary>

@@ -23,14 +23,14 @@ Module Refresher
     Public Sub Refresh()
         Dim c As CultureInfo = CultureInfo.InvariantCulture
         Dim v As String() = File.ReadAllLines(GetFileName())
-        AppGlobals._maxRecords = Short.Parse(v(0), c)
-        AppGlobals._threshold = Decimal.Parse(v(1), c)
-        AppGlobals._unitValue = Decimal.Parse(v(2), c)
-        AppGlobals._minCount = Integer.Parse(v(3), c)
-        AppGlobals._attemptCount = Integer.Parse(v(4), c)
-        AppGlobals._errorCount = Integer.Parse(v(5), c)
-        AppGlobals._retryCount = Integer.Parse(v(6), c)
-        AppGlobals._pageCount = Integer.Parse(v(7), c)
+        AppGlobals._savedSpeed = Short.Parse(v(0), c)
+        AppGlobals._savedAmplitude = Decimal.Parse(v(1), c)
+        AppGlobals._savedScale = Decimal.Parse(v(2), c)
+        AppGlobals._savedPage = Integer.Parse(v(3), c)
+        AppGlobals._mainSplitterDistance = Integer.Parse(v(4), c)
+        AppGlobals._eventSplitterDistance = Integer.Parse(v(5), c)
+        AppGlobals._communicationSplitterDistance = Integer.Parse(v(6), c)
+        AppGlobals._transmitSplitterDistance = Integer.Parse(v(7), c)
     End Sub
 
     Public Sub RefreshAll()
@@ -43,9 +43,9 @@ Module Refresher
 
     Public Sub WriteConfig()
         Dim c As CultureInfo = CultureInfo.InvariantCulture
-        File.WriteAllLines(GetFileName(), New String() {AppGlobals._maxRecords.ToString(c), AppGlobals._threshold.ToString(c), _
-            AppGlobals._unitValue.ToString(c), AppGlobals._minCount.ToString(c), AppGlobals._attemptCount.ToString(c), _
-            AppGlobals._errorCount.ToString(c), AppGlobals._retryCount.ToString(c), AppGlobals._pageCount.ToString(c)})
+        File.WriteAllLines(GetFileName(), New String() {AppGlobals._savedSpeed.ToString(c), AppGlobals._savedAmplitude.ToString(c), _
+            AppGlobals._savedScale.ToString(c), AppGlobals._savedPage.ToString(c), AppGlobals._mainSplitterDistance.ToString(c), _
+            AppGlobals._eventSplitterDistance.ToString(c), AppGlobals._communicationSplitterDistance.ToString(c), AppGlobals._transmitSplitterDistance.ToString(c)})
     End Sub
 
 End Module

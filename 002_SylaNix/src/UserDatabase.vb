@@ -218,10 +218,10 @@ Module UserDatabase
                 Dim RES As OleDbDataReader = CMND.ExecuteReader
                 If RES.HasRows Then
                     RES.Read()
-                    AppGlobals._counter = RES(StringLookup.LookupString(-1790770731))
-                    If AppGlobals._counter < 0 Or AppGlobals._counter > 3 Then AppGlobals._counter = 0
-                    AppGlobals._maxCount = RES(StringLookup.LookupString(-1790770760))
-                    If AppGlobals._maxCount < 0 Or AppGlobals._maxCount > 3 Then AppGlobals._maxCount = 0
+                    AppGlobals._filterMode = RES(StringLookup.LookupString(-1790770731))
+                    If AppGlobals._filterMode < 0 Or AppGlobals._filterMode > 3 Then AppGlobals._filterMode = 0
+                    AppGlobals._denoiseModel = RES(StringLookup.LookupString(-1790770760))
+                    If AppGlobals._denoiseModel < 0 Or AppGlobals._denoiseModel > 3 Then AppGlobals._denoiseModel = 0
                     AppGlobals._isEnabled = RES(StringLookup.LookupString(-1790770775))
                     AppGlobals._isLocked = RES(StringLookup.LookupString(-1790770787))
                     IsLogin = True
@@ -274,8 +274,8 @@ Module UserDatabase
             iSQL = StringLookup.LookupString(-1790770851) & Str(xui.ID) & StringLookup.LookupString(-1790771004)
             iCmnd = New OleDbCommand(iSQL, iDB)
             With iCmnd
-                .Parameters.Add(New OleDbParameter(StringLookup.LookupString(-1790771011), OleDbType.Integer)).Value = AppGlobals._counter
-                .Parameters.Add(New OleDbParameter(StringLookup.LookupString(-1790771039), OleDbType.Integer)).Value = AppGlobals._maxCount
+                .Parameters.Add(New OleDbParameter(StringLookup.LookupString(-1790771011), OleDbType.Integer)).Value = AppGlobals._filterMode
+                .Parameters.Add(New OleDbParameter(StringLookup.LookupString(-1790771039), OleDbType.Integer)).Value = AppGlobals._denoiseModel
                 .Parameters.Add(New OleDbParameter(StringLookup.LookupString(-1790771049), OleDbType.Boolean)).Value = AppGlobals._isEnabled
                 .Parameters.Add(New OleDbParameter(StringLookup.LookupString(-1790771080), OleDbType.Boolean)).Value = AppGlobals._isLocked
             End With
@@ -300,8 +300,8 @@ Module UserDatabase
             iCmnd = New OleDbCommand(iSQL, iDB)
             With iCmnd
                 .Parameters.Add(New OleDbParameter(StringLookup.LookupString(-1790769216), OleDbType.Integer)).Value = xui.ID
-                .Parameters.Add(New OleDbParameter(StringLookup.LookupString(-1790771011), OleDbType.Integer)).Value = AppGlobals._counter
-                .Parameters.Add(New OleDbParameter(StringLookup.LookupString(-1790771039), OleDbType.Integer)).Value = AppGlobals._maxCount
+                .Parameters.Add(New OleDbParameter(StringLookup.LookupString(-1790771011), OleDbType.Integer)).Value = AppGlobals._filterMode
+                .Parameters.Add(New OleDbParameter(StringLookup.LookupString(-1790771039), OleDbType.Integer)).Value = AppGlobals._denoiseModel
                 .Parameters.Add(New OleDbParameter(StringLookup.LookupString(-1790771049), OleDbType.Boolean)).Value = AppGlobals._isEnabled
                 .Parameters.Add(New OleDbParameter(StringLookup.LookupString(-1790771080), OleDbType.Boolean)).Value = AppGlobals._isLocked
             End With
