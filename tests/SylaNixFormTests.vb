@@ -66,7 +66,7 @@ Public Class SylaNixFormTests
         doc.patientName = "Ana"
         doc.PatientId = "42"
         doc.patientSex = "F"
-        doc.Parameters.Title = "20240102030405"
+        doc.Parameters.StartTime = "20240102030405"
         doc.Parameters.SampleRate = 25
         doc.Parameters.Resolution = 10
         ' The print layout takes the 12 standard leads.

@@ -134,7 +134,7 @@ Public NotInheritable Class DocumentInfo
         Get
             Dim birth, recorded As Date
             If Parameters Is Nothing OrElse Not Date.TryParseExact(Left(patientBirth, 8), "yyyyMMdd", Nothing, Globalization.DateTimeStyles.None, birth) _
-                OrElse Not Date.TryParseExact(Left(Parameters.Title, 8), "yyyyMMdd", Nothing, Globalization.DateTimeStyles.None, recorded) Then Return 0
+                OrElse Not Date.TryParseExact(Left(Parameters.StartTime, 8), "yyyyMMdd", Nothing, Globalization.DateTimeStyles.None, recorded) Then Return 0
             Age = recorded.Year - birth.Year
             If recorded.AddYears(-Age) < birth Then Age -= 1
         End Get

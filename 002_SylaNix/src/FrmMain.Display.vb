@@ -278,7 +278,7 @@ Partial Public Class FrmMain
     Public Sub setECGData(ByVal pt As DocumentInfo)
         Dim str As String = String.Empty
         If Not (pt Is Nothing) Then
-            str = StringLookup.LookupString(-1790709655) + pt.Header.Frequency.ToString + StringLookup.LookupString(-1790709665) + pt.Header.Gain.ToString + StringLookup.LookupString(-1790733352) + pt.Header.HighPass.ToString + StringLookup.LookupString(-1790733352) + pt.Header.HighPassMax.ToString + StringLookup.LookupString(-1790709704) + pt.Header.LowPass.ToString + StringLookup.LookupString(-1790709707) + pt.Header.Notch.ToString + StringLookup.LookupString(-1790709742) + pt.Header.NotchText.ToString + StringLookup.LookupString(-1790733352) + pt.Header.Threshold.ToString + StringLookup.LookupString(-1790715670)
+            str = StringLookup.LookupString(-1790709655) + pt.Header.Frequency.ToString + StringLookup.LookupString(-1790709665) + pt.Header.HeartRate.ToString + StringLookup.LookupString(-1790733352) + pt.Header.HighPass.ToString + StringLookup.LookupString(-1790733352) + pt.Header.HighPassMax.ToString + StringLookup.LookupString(-1790709704) + pt.Header.LowPass.ToString + StringLookup.LookupString(-1790709707) + pt.Header.Notch.ToString + StringLookup.LookupString(-1790709742) + pt.Header.NotchText.ToString + StringLookup.LookupString(-1790733352) + pt.Header.Threshold.ToString + StringLookup.LookupString(-1790715670)
         End If
         Label1.Text = str
         Label1.Left = Me.Width - Label1.Width - 5

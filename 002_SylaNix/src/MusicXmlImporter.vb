@@ -93,7 +93,7 @@ Public Module MusicXmlImporter
             If xmlItem.Attributes("value").Value <> String.Empty Then
                 ' At most the first 14 characters; a shorter value, such as a date alone, is kept
                 ' whole.
-                ecg.Info.Title = Left(xmlItem.Attributes("value").Value, 14)
+                ecg.Info.StartTime = Left(xmlItem.Attributes("value").Value, 14)
             End If
         End If
 
@@ -142,7 +142,7 @@ Public Module MusicXmlImporter
                         For Each sub_Node As XmlNode In chValues.ChildNodes
                             If sub_Node.Name = "sampleInterval" AndAlso sub_Node.Attributes("value").Value <> String.Empty Then
                                 ' Read the same way, an interval of "2" gives 1000 / 2 = 500.
-                                ecg.Info.Retries = CInt(1000 / (Double.Parse(sub_Node.Attributes("value").Value, Globalization.CultureInfo.InvariantCulture)))
+                                ecg.Info.SampleRate = CInt(1000 / (Double.Parse(sub_Node.Attributes("value").Value, Globalization.CultureInfo.InvariantCulture)))
                             ElseIf sub_Node.Name = "digits" Then
                                 elem_sl.sh_ChPara = parseSeq(sub_Node.InnerText.Trim)
                                 ' The sample count is the number of space-separated tokens left by
@@ -227,7 +227,7 @@ Public Module MusicXmlImporter
             ElseIf nodename = StringLookup.LookupString(-1790736575) Then
                 tmp = parseSeq(lead)
                 If tmp <> String.Empty Then
-                    ecg.Info.MinValue = Integer.Parse(tmp)
+                    ecg.Info.QT = Integer.Parse(tmp)
                 Else
                     If ecg.Info.Width = 0 OrElse ecg.Info.LeftMargin = 0 Then
                         For Each elem As XmlNode In lead.FirstChild.ChildNodes
@@ -243,7 +243,7 @@ Public Module MusicXmlImporter
                     End If
                     ' Same pattern as TopMargin: the values come from earlier nodes or nested
                     ' children, and the result is LeftMargin - Width.
-                    ecg.Info.MinValue = ecg.Info.LeftMargin - ecg.Info.Width
+                    ecg.Info.QT = ecg.Info.LeftMargin - ecg.Info.Width
                 End If
 
             ElseIf nodename = StringLookup.LookupString(-1790736489) Then
@@ -269,17 +269,17 @@ Public Module MusicXmlImporter
 
             ElseIf nodename = StringLookup.LookupString(-1790736638) Then
                 tmp = parseSeq(lead, "value")
-                If tmp <> String.Empty Then ecg.Info.StartIndex = Integer.Parse(tmp)
+                If tmp <> String.Empty Then ecg.Info.RRInterval = Integer.Parse(tmp)
 
             ElseIf nodename = StringLookup.LookupString(-1790736661) Then
                 tmp = parseSeq(lead)
                 ' CShort throws if the value is outside the Short range.
-                If tmp <> String.Empty Then ecg.Info.Gain = CShort(Integer.Parse(tmp))
+                If tmp <> String.Empty Then ecg.Info.HeartRate = CShort(Integer.Parse(tmp))
 
             ElseIf nodename = StringLookup.LookupString(-1790736688) Then
                 tmp = parseSeq(lead)
                 If tmp <> String.Empty Then
-                    ecg.Info.MaxValue = Integer.Parse(tmp)
+                    ecg.Info.QTc = Integer.Parse(tmp)
                 Else
                     ' iPPTime takes the first matching value and then the difference to the second
                     ' one. Example: 400 and 1200 give 800.
@@ -301,12 +301,12 @@ Public Module MusicXmlImporter
                             End If
                         End If
                     Next
-                    ' / is floating-point division, so 800 gives 60 / 0.8 = 75. Gain is only
+                    ' / is floating-point division, so 800 gives 60 / 0.8 = 75. HeartRate is only
                     ' derived if no earlier node set it.
-                    If ecg.Info.Gain = 0 AndAlso iPPTime > 0 Then ecg.Info.Gain = CShort(60 / (iPPTime / 1000))
-                    ' Example: MinValue 400 and iPPTime 800 give 400 / sqrt(0.8), which CInt
+                    If ecg.Info.HeartRate = 0 AndAlso iPPTime > 0 Then ecg.Info.HeartRate = CShort(60 / (iPPTime / 1000))
+                    ' Example: QT 400 and iPPTime 800 give 400 / sqrt(0.8), which CInt
                     ' rounds to 447.
-                    If ecg.Info.MinValue <> 0 AndAlso iPPTime > 0 Then ecg.Info.MaxValue = CInt(ecg.Info.MinValue / Math.Sqrt(iPPTime / 1000))
+                    If ecg.Info.QT <> 0 AndAlso iPPTime > 0 Then ecg.Info.QTc = CInt(ecg.Info.QT / Math.Sqrt(iPPTime / 1000))
                 End If
 
             ElseIf nodename = StringLookup.LookupString(-1790736730) Then
@@ -327,9 +327,9 @@ Public Module MusicXmlImporter
             End If
         Next
 
-        ' Fallback after all nodes are read: 60 / Gain is the interval in seconds. Example: Gain
-        ' 75 gives 0.8 s, and MinValue 400 gives 447.
-        If ecg.Info.MaxValue = 0 AndAlso ecg.Info.MinValue <> 0 AndAlso ecg.Info.Gain > 10 Then ecg.Info.MaxValue = CInt(ecg.Info.MinValue / Math.Sqrt(60 / ecg.Info.Gain))
+        ' Fallback after all nodes are read: 60 / HeartRate is the interval in seconds. Example:
+        ' HeartRate 75 gives 0.8 s, and QT 400 gives 447.
+        If ecg.Info.QTc = 0 AndAlso ecg.Info.QT <> 0 AndAlso ecg.Info.HeartRate > 10 Then ecg.Info.QTc = CInt(ecg.Info.QT / Math.Sqrt(60 / ecg.Info.HeartRate))
 
         Call BuildNoteArrays(ecg)
 

@@ -117,7 +117,7 @@ Public NotInheritable Class ReportParser
         node = root.SelectSingleNode(StringLookup.LookupString(-1790707476))
         If node IsNot Nothing AndAlso node.Attributes(StringLookup.LookupString(-1790707274)).Value <> String.Empty Then
             ' After formatting, the title has four substrings stripped out.
-            document.Parameters.Title = String.Format(StringLookup.LookupString(-1790707454), node.Attributes(StringLookup.LookupString(-1790707274)).Value).Replace(StringLookup.LookupString(-1790722624), String.Empty).Replace(StringLookup.LookupString(-1790736967), String.Empty).Replace(StringLookup.LookupString(-1790707521), String.Empty).Replace(StringLookup.LookupString(-1790707529), String.Empty)
+            document.Parameters.StartTime = String.Format(StringLookup.LookupString(-1790707454), node.Attributes(StringLookup.LookupString(-1790707274)).Value).Replace(StringLookup.LookupString(-1790722624), String.Empty).Replace(StringLookup.LookupString(-1790736967), String.Empty).Replace(StringLookup.LookupString(-1790707521), String.Empty).Replace(StringLookup.LookupString(-1790707529), String.Empty)
         End If
         node = root.SelectSingleNode(StringLookup.LookupString(-1790707539))
         If node IsNot Nothing AndAlso node.Attributes(StringLookup.LookupString(-1790707274)).Value <> String.Empty Then
@@ -125,7 +125,7 @@ Public NotInheritable Class ReportParser
         End If
         node = root.SelectSingleNode(StringLookup.LookupString(-1790707599))
         If node IsNot Nothing AndAlso node.Attributes(StringLookup.LookupString(-1790707274)).Value <> String.Empty Then
-            document.Parameters.Gain = CShort(String.Format(StringLookup.LookupString(-1790707454), node.Attributes(StringLookup.LookupString(-1790707274)).Value))
+            document.Parameters.HeartRate = CShort(String.Format(StringLookup.LookupString(-1790707454), node.Attributes(StringLookup.LookupString(-1790707274)).Value))
         End If
         node = root.SelectSingleNode(StringLookup.LookupString(-1790707651))
         If node IsNot Nothing AndAlso node.Attributes(StringLookup.LookupString(-1790707274)).Value <> String.Empty Then
@@ -165,17 +165,17 @@ Public NotInheritable Class ReportParser
         End If
         node = root.SelectSingleNode(StringLookup.LookupString(-1790706393))
         If node IsNot Nothing AndAlso node.Attributes(StringLookup.LookupString(-1790707274)).Value <> String.Empty Then
-            document.Parameters.MinValue = CInt(String.Format(StringLookup.LookupString(-1790707454), node.Attributes(StringLookup.LookupString(-1790707274)).Value))
+            document.Parameters.QT = CInt(String.Format(StringLookup.LookupString(-1790707454), node.Attributes(StringLookup.LookupString(-1790707274)).Value))
         End If
         node = root.SelectSingleNode(StringLookup.LookupString(-1790706494))
         If node IsNot Nothing AndAlso node.Attributes(StringLookup.LookupString(-1790707274)).Value <> String.Empty Then
-            document.Parameters.MaxValue = CInt(String.Format(StringLookup.LookupString(-1790707454), node.Attributes(StringLookup.LookupString(-1790707274)).Value))
+            document.Parameters.QTc = CInt(String.Format(StringLookup.LookupString(-1790707454), node.Attributes(StringLookup.LookupString(-1790707274)).Value))
         End If
-        ' This uses the same lookup key as Delay, so when the node is present StartIndex equals
+        ' This uses the same lookup key as Delay, so when the node is present RRInterval equals
         ' Delay.
         node = root.SelectSingleNode(StringLookup.LookupString(-1790706223))
         If node IsNot Nothing AndAlso node.Attributes(StringLookup.LookupString(-1790707274)).Value <> String.Empty Then
-            document.Parameters.StartIndex = CInt(String.Format(StringLookup.LookupString(-1790707454), node.Attributes(StringLookup.LookupString(-1790707274)).Value))
+            document.Parameters.RRInterval = CInt(String.Format(StringLookup.LookupString(-1790707454), node.Attributes(StringLookup.LookupString(-1790707274)).Value))
         End If
         node = root.SelectSingleNode(StringLookup.LookupString(-1790706578))
         If node IsNot Nothing AndAlso node.Attributes(StringLookup.LookupString(-1790707274)).Value <> String.Empty Then
@@ -205,9 +205,9 @@ Public NotInheritable Class ReportParser
                     scale *= CDbl(child.Attributes(StringLookup.LookupString(-1790707274)).Value) / 5
                 End If
             End If
-            ' CInt rounds halves to even, so 2.5 becomes 2. If the first child is missing, Retries
+            ' CInt rounds halves to even, so 2.5 becomes 2. If the first child is missing, SampleRate
             ' is 0.
-            document.Parameters.Retries = CInt(scale)
+            document.Parameters.SampleRate = CInt(scale)
         End If
 
         nodes = root.SelectNodes(StringLookup.LookupString(-1790713078))

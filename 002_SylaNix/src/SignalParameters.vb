@@ -3,12 +3,12 @@
 ''' </summary>
 Public NotInheritable Class SignalParameters
 
-    Public Title As String
+    Public StartTime As String
     Public Scale As Short
     Public Offset As Short
-    Public Gain As Short
+    Public HeartRate As Short
 
-    Public StartIndex As Integer
+    Public RRInterval As Integer
     Public EndIndex As Integer
     Public SampleCount As Integer
     Public Width As Integer
@@ -17,14 +17,14 @@ Public NotInheritable Class SignalParameters
     Public RightMargin As Integer
     Public TopMargin As Integer
     Public BottomMargin As Integer
-    Public MinValue As Integer
-    Public MaxValue As Integer
+    Public QT As Integer
+    Public QTc As Integer
     Public StepSize As Integer
     Public Threshold As Integer
     Public Interval As Integer
     Public Delay As Integer
     Public Timeout As Integer
-    Public Retries As Integer
+    Public SampleRate As Integer
     Public Channel As Integer
 
     ' Values the screens show that no parser fills.
@@ -38,20 +38,10 @@ Public NotInheritable Class SignalParameters
     Public RR_D As Integer
     Public RR_E As Integer
 
-    ' The screens read the parsers' fields under these names. Retries holds the sample rate
-    ' (MusicXmlImporter: 1000 / sample interval), Title the 14-character start time, StartIndex
-    ' the R-R time, MinValue QT, MaxValue QTc and Gain the heart rate (60 / RR).
-    Public Property SampleRate As Integer
-        Get
-            Return Retries
-        End Get
-        Set(ByVal v As Integer)
-            Retries = v
-        End Set
-    End Property
+    ' The screens read the parsers' fields under these names.
     Public ReadOnly Property Frequency As Integer
         Get
-            Return Retries
+            Return SampleRate
         End Get
     End Property
     Public Property Resolution As Integer
@@ -64,37 +54,37 @@ Public NotInheritable Class SignalParameters
     End Property
     Public ReadOnly Property RecordDate As String
         Get
-            Return Title
+            Return StartTime
         End Get
     End Property
     Public ReadOnly Property DateTimeText As String
         Get
-            Return Title
+            Return StartTime
         End Get
     End Property
     Public ReadOnly Property timeStamp As String
         Get
-            Return Title
+            Return StartTime
         End Get
     End Property
     Public ReadOnly Property RR As Integer
         Get
-            Return StartIndex
+            Return RRInterval
         End Get
     End Property
     Public ReadOnly Property QTi As Integer
         Get
-            Return MinValue
+            Return QT
         End Get
     End Property
     Public ReadOnly Property QT_QTc As Integer
         Get
-            Return MaxValue
+            Return QTc
         End Get
     End Property
     Public ReadOnly Property HR_E As Short
         Get
-            Return Gain
+            Return HeartRate
         End Get
     End Property
 
