@@ -143,7 +143,7 @@ Public Class FrmMainTests
             doc.wichtig_ch.Add(New ChannelEntry With {.sh_ID = lead, .sh_ChPara = String.Join(" ", Enumerable.Range(0, 1000).Select(Function(i) CStr((i Mod 100) * 4)))})
             doc.wichtig_sh.Add(New ChannelEntry With {.sh_ChPara = "1 2"})
         Next
-        MusicXmlImporter.BuildNoteArrays(doc)
+        EcgXmlImporter.BuildSampleArrays(doc)
         doc.Info.SampleRate = 500
         doc.Info.Resolution = 10
         SetDocument(doc)

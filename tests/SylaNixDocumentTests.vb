@@ -67,14 +67,14 @@ Public Class SylaNixDocumentTests
 
     <Fact>
     Public Sub ChannelsBecomeTheSignalsAndLeadNamesThePlotterDraws()
-        ' As LoadScore leaves them: one entry per lead with its samples, and the second sequences,
+        ' As LoadEcg leaves them: one entry per lead with its samples, and the second sequences,
         ' here fewer than the leads.
         Dim doc As New DocumentInfo()
         For Each lead As String In {"I", "II"}
             doc.wichtig_ch.Add(New ChannelEntry With {.sh_ID = lead, .sh_ChPara = String.Join(" ", Enumerable.Repeat("5", 1000))})
         Next
         doc.wichtig_sh.Add(New ChannelEntry With {.sh_ChPara = "1 2"})
-        MusicXmlImporter.BuildNoteArrays(doc)
+        EcgXmlImporter.BuildSampleArrays(doc)
         ' Each row gets one slot more than its samples, left at 0.
         Assert.Equal(1001, doc.Signals(0).Length)
         Assert.Equal(0, doc.Signals(1)(1000))
@@ -88,7 +88,7 @@ Public Class SylaNixDocumentTests
         For Each lead As String In {"III", "aVR", "aVL", "aVF", "V1", "V2", "V3", "V4", "V5", "V6"}
             doc.wichtig_ch.Add(New ChannelEntry With {.sh_ID = lead, .sh_ChPara = String.Join(" ", Enumerable.Repeat("5", 1000))})
         Next
-        MusicXmlImporter.BuildNoteArrays(doc)
+        EcgXmlImporter.BuildSampleArrays(doc)
         bmp = Plot(doc, SeriesPlotter.PlotKind.Blank, 400, 1D)
         ' The strips (near y 228 and 261 px) end where the leads do, near x 184 px.
         Assert.True(HasInk(bmp, 100, 100, 215, 270, Function(c) c.A = 255 AndAlso c.R < 60 AndAlso c.G < 60 AndAlso c.B < 60))

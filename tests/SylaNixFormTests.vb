@@ -74,7 +74,7 @@ Public Class SylaNixFormTests
             doc.wichtig_ch.Add(New ChannelEntry With {.sh_ID = lead, .sh_ChPara = String.Join(" ", Enumerable.Repeat("5", 1000))})
             doc.wichtig_sh.Add(New ChannelEntry With {.sh_ChPara = "1 2"})
         Next
-        MusicXmlImporter.BuildNoteArrays(doc)
+        EcgXmlImporter.BuildSampleArrays(doc)
         Dim print As FormPrint = Nothing
         ' The program loads the texts at start and plots the current document.
         RefusalBox.Dismiss(Sub()

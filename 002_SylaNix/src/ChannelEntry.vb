@@ -1,6 +1,6 @@
 ''' <summary>
 ''' One channel of a loaded file: its samples as space-separated text, its lead label and the
-''' sample count. MusicXmlImporter sets the same three under its own names.
+''' sample count. EcgXmlImporter sets the same three under its own names.
 ''' </summary>
 Public NotInheritable Class ChannelEntry
 

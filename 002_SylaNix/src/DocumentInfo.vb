@@ -1,5 +1,5 @@
 ''' <summary>
-''' One loaded ECG. ReportParser, MusicXmlImporter and the screens each name its members their own
+''' One loaded ECG. ReportParser, EcgXmlImporter and the screens each name its members their own
 ''' way; every other name below is the same member under a caller's name.
 ''' </summary>
 Public NotInheritable Class DocumentInfo
@@ -101,7 +101,7 @@ Public NotInheritable Class DocumentInfo
             Return Parameters
         End Get
     End Property
-    ' ReportParser joins the two name parts as MusicXmlImporter does for patientName.
+    ' ReportParser joins the two name parts as EcgXmlImporter does for patientName.
     Public Property Name As String
         Get
             Return patientName

@@ -15,10 +15,10 @@ Public NotInheritable Class EcgFileReader
         Dim document As DocumentInfo = Nothing
         _errorText = String.Empty
         Try
-            ' MusicXmlImporter's files carry its "ECGCard" ident; ReportParser checks its own marker
+            ' EcgXmlImporter's files carry its "ECGCard" ident; ReportParser checks its own marker
             ' and gives Nothing for any other file.
             If SystemHelpers.ReadTextFile(_path, System.Text.Encoding.Default, _errorText).Contains("ECGCard") Then
-                document = MusicXmlImporter.LoadScore(_path)
+                document = EcgXmlImporter.LoadEcg(_path)
             Else
                 document = New ReportParser().ParseDocument(_path)
             End If

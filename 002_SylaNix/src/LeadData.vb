@@ -1,5 +1,5 @@
 ''' <summary>
-''' One annotation of a loaded file: its number, its text and a comment. MusicXmlImporter and the
+''' One annotation of a loaded file: its number, its text and a comment. EcgXmlImporter and the
 ''' screens use their own names for the same fields.
 ''' </summary>
 Public NotInheritable Class LeadData

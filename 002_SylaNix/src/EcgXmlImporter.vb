@@ -10,15 +10,15 @@ Imports System.Text.RegularExpressions
 ''' Turns one ECG XML file into a DocumentInfo. Values that are missing are derived from related
 ''' measurements after the file is read.
 ''' </summary>
-Public Module MusicXmlImporter
+Public Module EcgXmlImporter
 
 
 #Region "XML_Reading"
-    ' == LoadScore ================================================================================
+    ' == LoadEcg ==================================================================================
     ' = Reads the given XML file and fills a DocumentInfo object with its values =
     ' =============================================================================================
 
-    Public Function LoadScore(ByVal strXML As String) As DocumentInfo
+    Public Function LoadEcg(ByVal fileName As String) As DocumentInfo
         Dim xmlECG As New XmlDocument
         Dim xmlhead As XmlNode
         Dim nsmgr As XmlNamespaceManager
@@ -29,7 +29,7 @@ Public Module MusicXmlImporter
         Dim strContent As String
         Dim nsURI As String
 
-        strContent = SystemHelpers.ReadTextFile(strXML, System.Text.Encoding.Default, String.Empty)
+        strContent = SystemHelpers.ReadTextFile(fileName, System.Text.Encoding.Default, String.Empty)
 
 
         ' Extra Überprüfung des Dateiinhalts mit head_Ident
@@ -52,12 +52,12 @@ Public Module MusicXmlImporter
 
         ' == Get the doc header ==================================================================================
 
-        xmlhead = GetSibling(xmlECG, strStartPath, nsmgr, StringLookup.LookupString(-1790737782))
+        xmlhead = GetSingleNode(xmlECG, strStartPath, nsmgr, StringLookup.LookupString(-1790737782))
 
         If Not xmlhead Is Nothing Then
             Try
                 ' == patientName ==rem
-                xmlItem = GetSibling(xmlECG, strStartPath + "patient/name", nsmgr, StringLookup.LookupString(-1790737782))
+                xmlItem = GetSingleNode(xmlECG, strStartPath + "patient/name", nsmgr, StringLookup.LookupString(-1790737782))
                 If Not xmlItem Is Nothing Then
                     ' With two children the last one is written first, followed by a space and
                     ' then the first one.
@@ -69,14 +69,14 @@ Public Module MusicXmlImporter
                 End If
 
                 ' == patientBirth ==rem
-                xmlItem = GetSibling(xmlECG, strStartPath + "patient/birthTime", nsmgr, StringLookup.LookupString(-1790737782))
+                xmlItem = GetSingleNode(xmlECG, strStartPath + "patient/birthTime", nsmgr, StringLookup.LookupString(-1790737782))
                 ' A missing birthTime or gender element leaves only that field unset.
                 If Not xmlItem Is Nothing AndAlso xmlItem.Attributes.Count > 0 Then
                     ecg.patientBirth = xmlItem.Attributes("code").Value
                 End If
 
                 ' == patientSex ==rem
-                xmlItem = GetSibling(xmlECG, strStartPath + "patient/administrativeGenderCode", nsmgr, StringLookup.LookupString(-1790737782))
+                xmlItem = GetSingleNode(xmlECG, strStartPath + "patient/administrativeGenderCode", nsmgr, StringLookup.LookupString(-1790737782))
                 If Not xmlItem Is Nothing AndAlso xmlItem.Attributes.Count > 0 Then
                     ecg.patientSex = xmlItem.Attributes(StringLookup.LookupString(-1790737996)).Value
                 End If
@@ -88,7 +88,7 @@ Public Module MusicXmlImporter
 
         ' == Starttime ==rem
         ecg.Info = New SignalParameters
-        xmlItem = GetSibling(xmlECG, StringLookup.LookupString(-1790738012), nsmgr, StringLookup.LookupString(-1790737782))
+        xmlItem = GetSingleNode(xmlECG, StringLookup.LookupString(-1790738012), nsmgr, StringLookup.LookupString(-1790737782))
         If Not xmlItem Is Nothing Then
             If xmlItem.Attributes("value").Value <> String.Empty Then
                 ' At most the first 14 characters; a shorter value, such as a date alone, is kept
@@ -322,7 +322,7 @@ Public Module MusicXmlImporter
                 If tmp <> String.Empty Then ecg.Info.Timeout = Integer.Parse(tmp)
 
             ElseIf nodename = StringLookup.LookupString(-1790736824) Then
-                Call xmlMIE2(ecg, lead)
+                Call ReadAmplitudeCodes(ecg, lead)
 
             End If
         Next
@@ -331,7 +331,7 @@ Public Module MusicXmlImporter
         ' HeartRate 75 gives 0.8 s, and QT 400 gives 447.
         If ecg.Info.QTc = 0 AndAlso ecg.Info.QT <> 0 AndAlso ecg.Info.HeartRate > 10 Then ecg.Info.QTc = CInt(ecg.Info.QT / Math.Sqrt(60 / ecg.Info.HeartRate))
 
-        Call BuildNoteArrays(ecg)
+        Call BuildSampleArrays(ecg)
 
         Return ecg
     End Function
@@ -340,7 +340,7 @@ Public Module MusicXmlImporter
     ''' Numbers amplitude entries from 1 in document order, counting only the two amplitude codes.
     ''' ex_codes must already exist; it is not created here.
     ''' </summary>
-    Private Sub xmlMIE2(ByVal newECG As DocumentInfo, ByVal N_Amp As XmlNode)
+    Private Sub ReadAmplitudeCodes(ByVal newECG As DocumentInfo, ByVal N_Amp As XmlNode)
 
         Dim N_AmpIndex As Short = 0
         If Not N_Amp.FirstChild Is Nothing Then
@@ -431,7 +431,7 @@ Public Module MusicXmlImporter
         Return returnData
     End Function
 
-    Public Sub BuildNoteArrays(ByVal newECG As DocumentInfo)
+    Public Sub BuildSampleArrays(ByVal newECG As DocumentInfo)
         If IsNothing(newECG) Then Exit Sub
         Dim l, i As Long
         Dim size_ch As Long = newECG.wichtig_ch.Count
@@ -471,7 +471,7 @@ Public Module MusicXmlImporter
         Next
     End Sub
 
-    Private Function GetSibling(ByVal xmlDoc As System.Xml.XmlDocument, ByVal basePath As String, ByVal nsmgr As System.Xml.XmlNamespaceManager, ByVal prefix As String) As System.Xml.XmlNode
+    Private Function GetSingleNode(ByVal xmlDoc As System.Xml.XmlDocument, ByVal basePath As String, ByVal nsmgr As System.Xml.XmlNamespaceManager, ByVal prefix As String) As System.Xml.XmlNode
         Return xmlDoc.DocumentElement.SelectSingleNode(getPathFor(basePath, prefix), nsmgr)
     End Function
 
@@ -480,8 +480,7 @@ Public Module MusicXmlImporter
     End Function
 
     Private Function getPathFor(ByVal basePath As String, ByVal prefix As String) As String
-        Dim strCompleteStartPath As String = basePath
-        Dim path() As String = strCompleteStartPath.Split("/"c)
+        Dim path() As String = basePath.Split("/"c)
         Dim strWorkPath As String = String.Empty
         For Each s As String In path
             If s.Trim.Equals(String.Empty) Then
