@@ -117,7 +117,7 @@ Public Class SylaNixServiceTests
             Dim store As New SylaNix.MenuItemInfo("127.0.0.1:" & port, "sylanix", True, "", "secret")
             Dim user As New SylaNix.UserRecord("bob", "pw", New PictureBox(), "Dr. Bob", True, False)
             Assert.True(SylaNix.UserDatabase.StoreUserRecord(store, "INBOX", user, False))
-            Dim uid As Integer = SylaNix.UserDatabase.StoreValue(store, "INBOX", "bob")
+            Dim uid As Integer = SylaNix.UserDatabase.FindMessageId(store, "INBOX", "bob")
             Assert.Equal(user, SylaNix.UserDatabase.LoadUserRecordFrom(store, "INBOX", CStr(uid), False))
             Process.Start("kill", CStr(server.Id)).WaitForExit()
         End Using

@@ -24,20 +24,20 @@ Module ImapHelper
         End Try
     End Function
 
-    ''' <summary>The UID of the newest message whose subject is WhereValue; -1 when there is none.</summary>
-    Public Function FindMessageUidBySubject(ByVal pSender As MenuItemInfo, ByVal WhereClause As String, ByVal WhereValue As String) As Integer
-        Dim uids As List(Of MailKit.UniqueId) = WithFolder(pSender, WhereClause, MailKit.FolderAccess.ReadOnly,
-            Function(f) f.Fetch(f.Search(MailKit.Search.SearchQuery.SubjectContains(WhereValue)), New MailKit.FetchRequest(MailKit.MessageSummaryItems.Envelope Or MailKit.MessageSummaryItems.UniqueId)) _
-                .Where(Function(m) m.Envelope.Subject = WhereValue).Select(Function(m) m.UniqueId).ToList())
+    ''' <summary>The UID of the newest message whose subject is the given one; -1 when there is none.</summary>
+    Public Function FindMessageUidBySubject(ByVal pSender As MenuItemInfo, ByVal folderName As String, ByVal subject As String) As Integer
+        Dim uids As List(Of MailKit.UniqueId) = WithFolder(pSender, folderName, MailKit.FolderAccess.ReadOnly,
+            Function(f) f.Fetch(f.Search(MailKit.Search.SearchQuery.SubjectContains(subject)), New MailKit.FetchRequest(MailKit.MessageSummaryItems.Envelope Or MailKit.MessageSummaryItems.UniqueId)) _
+                .Where(Function(m) m.Envelope.Subject = subject).Select(Function(m) m.UniqueId).ToList())
         If uids Is Nothing OrElse uids.Count = 0 Then Return -1
         Return CInt(uids.Last().Id)
     End Function
 
     ''' <summary>Deletes the messages of a comma-separated UID list from the current system's folder.</summary>
-    Public Function DeleteMessageList(ByVal uidList As String, ByVal WhereClause As String) As Boolean
+    Public Function DeleteMessageList(ByVal uidList As String, ByVal folderName As String) As Boolean
         Dim uids As MailKit.UniqueIdSet = Nothing
         If Not MailKit.UniqueIdSet.TryParse(uidList, uids) Then Return False
-        Return WithFolder(AppGlobals.GetCurrentSystem(), WhereClause, MailKit.FolderAccess.ReadWrite,
+        Return WithFolder(AppGlobals.GetCurrentSystem(), folderName, MailKit.FolderAccess.ReadWrite,
             Function(f)
                 MailKit.IMailFolderExtensions.AddFlags(f, uids, MailKit.MessageFlags.Deleted, True)
                 f.Expunge(uids)
@@ -46,26 +46,26 @@ Module ImapHelper
     End Function
 
     ''' <summary>Stores data under the subject as base64 text, the body FetchBodyText hands back.</summary>
-    Public Function AppendBinaryMessage(ByVal pSender As MenuItemInfo, ByVal WhereClause As String, ByVal Subject As String, ByVal data As Byte()) As Boolean
+    Public Function AppendBinaryMessage(ByVal pSender As MenuItemInfo, ByVal folderName As String, ByVal Subject As String, ByVal data As Byte()) As Boolean
         Dim message As New MimeKit.MimeMessage()
         message.Subject = Subject
         message.Body = New MimeKit.TextPart("plain") With {.Text = Convert.ToBase64String(data)}
-        Return WithFolder(pSender, WhereClause, MailKit.FolderAccess.ReadWrite,
+        Return WithFolder(pSender, folderName, MailKit.FolderAccess.ReadWrite,
             Function(f)
                 MailKit.IMailFolderExtensions.Append(f, message)
                 Return True
             End Function)
     End Function
 
-    ''' <summary>The text body of the message with the UID WhereValue; Nothing when it is absent.</summary>
-    Public Function FetchBodyText(ByVal pSender As MenuItemInfo, ByVal WhereClause As String, ByVal WhereValue As String) As String
-        Return WithFolder(pSender, WhereClause, MailKit.FolderAccess.ReadOnly,
-            Function(f) New LumiSoft.Net.Mime.Mime(f.GetMessage(New MailKit.UniqueId(CUInt(WhereValue)))).BodyText)
+    ''' <summary>The text body of the message with the given UID; Nothing when it is absent.</summary>
+    Public Function FetchBodyText(ByVal pSender As MenuItemInfo, ByVal folderName As String, ByVal uid As String) As String
+        Return WithFolder(pSender, folderName, MailKit.FolderAccess.ReadOnly,
+            Function(f) New LumiSoft.Net.Mime.Mime(f.GetMessage(New MailKit.UniqueId(CUInt(uid)))).BodyText)
     End Function
 
     ''' <summary>Every message of the folder; never Nothing.</summary>
-    Public Function GetMessages(ByVal pSender As MenuItemInfo, ByVal WhereClause As String) As List(Of LumiSoft.Net.Mime.Mime)
-        Dim messages As List(Of LumiSoft.Net.Mime.Mime) = WithFolder(pSender, WhereClause, MailKit.FolderAccess.ReadOnly,
+    Public Function GetMessages(ByVal pSender As MenuItemInfo, ByVal folderName As String) As List(Of LumiSoft.Net.Mime.Mime)
+        Dim messages As List(Of LumiSoft.Net.Mime.Mime) = WithFolder(pSender, folderName, MailKit.FolderAccess.ReadOnly,
             Function(f) Enumerable.Range(0, f.Count).Select(Function(i) New LumiSoft.Net.Mime.Mime(f.GetMessage(i))).ToList())
         Return If(messages, New List(Of LumiSoft.Net.Mime.Mime))
     End Function

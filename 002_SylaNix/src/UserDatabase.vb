@@ -24,7 +24,6 @@ Module UserDatabase
         Dim lDB As OleDbConnection
         Dim lComm As OleDbCommand
         Dim lSQL As String
-        Dim ex As OleDbException
         Try
             lDB = GetConnection()
             lSQL = StringLookup.LookupString(-1790763742)
@@ -42,29 +41,28 @@ Module UserDatabase
             lComm.ExecuteNonQuery()
             lDB.Close()
             Return True
-        Catch ex
+        Catch ex As OleDbException
             lDB.Close()
             MessageBox.Show(StringLookup.LookupString(-1790770187) & Environment.NewLine & Environment.NewLine & StringLookup.LookupString(-1790733489) & ex.ErrorCode & StringLookup.LookupString(-1790730481) & ex.Message)
             Return False
         End Try
     End Function
 
-    Public Function UpdateUser(ByVal xui As UserRecord, ByVal ShouldSaveBotPhoto As Boolean) As Boolean
+    Public Function UpdateUser(ByVal xui As UserRecord, ByVal ShouldSavePhoto As Boolean) As Boolean
         Dim lDB As OleDbConnection
         Dim lComm As OleDbCommand
         Dim lSQL As String
-        Dim ex As OleDbException
         Try
             lDB = GetConnection()
             lSQL = StringLookup.LookupString(-1790770221)
             Dim iFlg As Integer
-            If Not ShouldSaveBotPhoto OrElse xui.ImageData Is Nothing Then iFlg = 0 Else iFlg = 1
+            If Not ShouldSavePhoto OrElse xui.ImageData Is Nothing Then iFlg = 0 Else iFlg = 1
             lSQL = lSQL + IIf(iFlg = 1, StringLookup.LookupString(-1790770260), String.Empty) + StringLookup.LookupString(-1790770295) + StringLookup.LookupString(-1790770383) + Replace(xui.Username, "'", "''") + StringLookup.LookupString(-1790770406)
             If xui.ImageData Is Nothing Then lSQL = lSQL.Replace(StringLookup.LookupString(-1790763908), String.Empty).Replace(StringLookup.LookupString(-1790763934), String.Empty)
             lComm = New OleDbCommand(lSQL, lDB)
             With lComm
                 .Parameters.Add(New OleDbParameter(StringLookup.LookupString(-1790763953), OleDbType.VarChar, 50)).Value = ConfigReader.Encrypt(xui.Passwd, String.Empty)
-                If ShouldSaveBotPhoto AndAlso xui.ImageData IsNot Nothing Then _
+                If ShouldSavePhoto AndAlso xui.ImageData IsNot Nothing Then _
                     .Parameters.Add(New OleDbParameter(StringLookup.LookupString(-1790763975), OleDbType.LongVarBinary, xui.ImageData.Length)).Value = xui.ImageData
                 .Parameters.Add(New OleDbParameter(StringLookup.LookupString(-1790763986), OleDbType.VarChar, 100)).Value = xui.SignName
                 .Parameters.Add(New OleDbParameter(StringLookup.LookupString(-1790764002), OleDbType.Boolean)).Value = xui.Administrator
@@ -74,7 +72,7 @@ Module UserDatabase
             lComm.ExecuteNonQuery()
             lDB.Close()
             Return True
-        Catch ex
+        Catch ex As OleDbException
             MessageBox.Show(StringLookup.LookupString(-1790770187) & Environment.NewLine & Environment.NewLine & StringLookup.LookupString(-1790733489) & ex.ErrorCode & StringLookup.LookupString(-1790730481) & ex.Message)
             Return False
         End Try
@@ -208,13 +206,13 @@ Module UserDatabase
         End Try
     End Function
 
-    Public Function LoadUserSettings(ByVal el As Long) As Boolean
+    Public Function LoadUserSettings(ByVal userId As Long) As Boolean
         Dim IsLogin As Boolean = False
         Dim DB As OleDbConnection = GetConnection()
         Try
             DB.Open()
             If TableExists(DB, StringLookup.LookupString(-1790770679)) Then
-                Dim CMND As OleDbCommand = New OleDbCommand(StringLookup.LookupString(-1790770695) & Str(el) & StringLookup.LookupString(-1790733909), DB)
+                Dim CMND As OleDbCommand = New OleDbCommand(StringLookup.LookupString(-1790770695) & Str(userId) & StringLookup.LookupString(-1790733909), DB)
                 Dim RES As OleDbDataReader = CMND.ExecuteReader
                 If RES.HasRows Then
                     RES.Read()
@@ -268,7 +266,6 @@ Module UserDatabase
         Dim iDB As OleDbConnection
         Dim iSQL As String
         Dim iCmnd As OleDbCommand
-        Dim ex As OleDbException
         Try
             iDB = GetConnection()
             iSQL = StringLookup.LookupString(-1790770851) & Str(xui.ID) & StringLookup.LookupString(-1790771004)
@@ -283,7 +280,7 @@ Module UserDatabase
             iCmnd.ExecuteNonQuery()
             iDB.Close()
             Return True
-        Catch ex
+        Catch ex As OleDbException
             MessageBox.Show(StringLookup.LookupString(-1790770187) & Environment.NewLine & Environment.NewLine & StringLookup.LookupString(-1790733489) & ex.ErrorCode & StringLookup.LookupString(-1790730481) & ex.Message)
             Return False
         End Try
@@ -293,7 +290,6 @@ Module UserDatabase
         Dim iDB As OleDbConnection
         Dim iSQL As String
         Dim iCmnd As OleDbCommand
-        Dim ex As OleDbException
         Try
             iDB = GetConnection()
             iSQL = StringLookup.LookupString(-1790771091)
@@ -309,7 +305,7 @@ Module UserDatabase
             iCmnd.ExecuteNonQuery()
             iDB.Close()
             Return True
-        Catch ex
+        Catch ex As OleDbException
             iDB.Close()
             MessageBox.Show(StringLookup.LookupString(-1790770187) & Environment.NewLine & Environment.NewLine & StringLookup.LookupString(-1790733489) & ex.ErrorCode & StringLookup.LookupString(-1790730481) & ex.Message)
             Return False
@@ -464,74 +460,74 @@ Module UserDatabase
 
 #Region "المستخدمين المتصلين"
 
-    Public Function StoreValue(ByVal pSender As MenuItemInfo, ByVal WhereClause As String, ByVal WhereValue As String) As Integer
-        Return ImapHelper.FindMessageUidBySubject(pSender, WhereClause, WhereValue)
+    Public Function FindMessageId(ByVal pSender As MenuItemInfo, ByVal folderName As String, ByVal subject As String) As Integer
+        Return ImapHelper.FindMessageUidBySubject(pSender, folderName, subject)
     End Function
 
-    Public Function ReadFlag(ByVal Username As String) As Boolean
+    Public Function DeleteUserRecord(ByVal Username As String) As Boolean
         Dim success As Boolean = False
         Dim lMessageID As Integer = 0
-        lMessageID = StoreValue(AppGlobals.GetCurrentSystem(), StringLookup.LookupString(-1790721519), Username)
+        lMessageID = FindMessageId(AppGlobals.GetCurrentSystem(), StringLookup.LookupString(-1790721519), Username)
         If lMessageID <> -1 Then
             success = ImapHelper.DeleteMessageList(CStr(lMessageID), StringLookup.LookupString(-1790721519))
         End If
         Return success
     End Function
 
-    Public Function StoreUserRecord(ByVal pSender As MenuItemInfo, ByVal WhereClause As String, ByVal xui As UserRecord, ByVal SaveBotPhotoToo As Boolean) As Boolean
+    Public Function StoreUserRecord(ByVal pSender As MenuItemInfo, ByVal folderName As String, ByVal xui As UserRecord, ByVal SavePhotoToo As Boolean) As Boolean
         Dim lUserAsByteArray() As Byte
         Dim iDidSuccess As Boolean = False
-        Dim ABF As Runtime.Serialization.Formatters.Binary.BinaryFormatter
-        Dim Str As System.IO.MemoryStream
-        ABF = New Runtime.Serialization.Formatters.Binary.BinaryFormatter()
-        Str = New System.IO.MemoryStream()
-        ABF.Serialize(Str, xui)
-        lUserAsByteArray = Str.GetBuffer
-        Str.Close()
-        iDidSuccess = ImapHelper.AppendBinaryMessage(pSender, WhereClause, xui.Username, lUserAsByteArray)
+        Dim formatter As Runtime.Serialization.Formatters.Binary.BinaryFormatter
+        Dim stream As System.IO.MemoryStream
+        formatter = New Runtime.Serialization.Formatters.Binary.BinaryFormatter()
+        stream = New System.IO.MemoryStream()
+        formatter.Serialize(stream, xui)
+        lUserAsByteArray = stream.GetBuffer
+        stream.Close()
+        iDidSuccess = ImapHelper.AppendBinaryMessage(pSender, folderName, xui.Username, lUserAsByteArray)
         If iDidSuccess Then
-            If SaveBotPhotoToo AndAlso xui.ImageData IsNot Nothing Then
+            If SavePhotoToo AndAlso xui.ImageData IsNot Nothing Then
                 iDidSuccess = StoreUserBlob(pSender, StringLookup.LookupString(-1790769366), xui)
             End If
         End If
         Return iDidSuccess
     End Function
 
-    Public Function StoreUserBlob(ByVal pSender As MenuItemInfo, ByVal WhereClause As String, ByVal xui As UserRecord) As Boolean
-        Return ImapHelper.AppendBinaryMessage(pSender, WhereClause, xui.Username, xui.ImageData)
+    Public Function StoreUserBlob(ByVal pSender As MenuItemInfo, ByVal folderName As String, ByVal xui As UserRecord) As Boolean
+        Return ImapHelper.AppendBinaryMessage(pSender, folderName, xui.Username, xui.ImageData)
     End Function
 
-    Public Function LoadUserRecord(ByVal Username As String, ByVal WithBotPhotoIfThere As Boolean) As UserRecord
+    Public Function LoadUserRecord(ByVal Username As String, ByVal WithPhotoIfThere As Boolean) As UserRecord
         Dim xui As UserRecord = Nothing
         Dim MSGID As Integer = 0
-        MSGID = StoreValue(AppGlobals.GetCurrentSystem(), StringLookup.LookupString(-1790721519), Username)
+        MSGID = FindMessageId(AppGlobals.GetCurrentSystem(), StringLookup.LookupString(-1790721519), Username)
         If MSGID >= 1 Then
-            xui = LoadUserRecordFrom(AppGlobals.GetCurrentSystem(), StringLookup.LookupString(-1790721519), CStr(MSGID), WithBotPhotoIfThere)
+            xui = LoadUserRecordFrom(AppGlobals.GetCurrentSystem(), StringLookup.LookupString(-1790721519), CStr(MSGID), WithPhotoIfThere)
         End If
         Return xui
     End Function
 
-    Public Function LoadUserRecordFrom(ByVal pSender As MenuItemInfo, ByVal WhereClause As String, ByVal WhereValue As String, ByVal WithBotPhotoIfThere As Boolean) As UserRecord
+    Public Function LoadUserRecordFrom(ByVal pSender As MenuItemInfo, ByVal folderName As String, ByVal uid As String, ByVal WithPhotoIfThere As Boolean) As UserRecord
         Dim lUserByteArray() As Byte
-        Dim Str As System.IO.MemoryStream
+        Dim stream As System.IO.MemoryStream
 
         Dim xui As UserRecord = Nothing
-        Dim lABF As Runtime.Serialization.Formatters.Binary.BinaryFormatter
+        Dim formatter As Runtime.Serialization.Formatters.Binary.BinaryFormatter
         Dim UserAsString As String
-        UserAsString = ImapHelper.FetchBodyText(pSender, WhereClause, WhereValue)
+        UserAsString = ImapHelper.FetchBodyText(pSender, folderName, uid)
         If UserAsString Is Nothing Then Return Nothing
         lUserByteArray = Convert.FromBase64String(UserAsString)
-        Str = New System.IO.MemoryStream(lUserByteArray)
-        Str.Position = 0
-        lABF = New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter()
-        lABF.Binder = New SystemHelpers.TypeNameBinder
-        xui = lABF.Deserialize(Str)
-        Str.Close()
-        If WithBotPhotoIfThere Then
+        stream = New System.IO.MemoryStream(lUserByteArray)
+        stream.Position = 0
+        formatter = New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter()
+        formatter.Binder = New SystemHelpers.TypeNameBinder
+        xui = formatter.Deserialize(stream)
+        stream.Close()
+        If WithPhotoIfThere Then
             Dim MSGID As Integer = 0
-            MSGID = StoreValue(AppGlobals.GetCurrentSystem(), WhereClause & StringLookup.LookupString(-1790719796), xui.Username)
+            MSGID = FindMessageId(AppGlobals.GetCurrentSystem(), folderName & StringLookup.LookupString(-1790719796), xui.Username)
             If MSGID >= 1 Then
-                UserAsString = ImapHelper.FetchBodyText(pSender, WhereClause & StringLookup.LookupString(-1790719796), CStr(MSGID))
+                UserAsString = ImapHelper.FetchBodyText(pSender, folderName & StringLookup.LookupString(-1790719796), CStr(MSGID))
 
                 If UserAsString IsNot Nothing Then xui.ImageData = Convert.FromBase64String(UserAsString)
             End If
@@ -543,37 +539,37 @@ Module UserDatabase
 
     Public Sub SyncUserRecords()
         If AppGlobals._users Is Nothing Then Exit Sub
-        Dim ltms As List(Of UserRecord) = ReadUserRecords()
-        If ltms.Count = 0 Then Exit Sub
-        For i As Integer = 0 To ltms.Count - 1
-            If ltms(i) Is Nothing Then Continue For
-            If HasUserRecord(ltms(i)) Then
-                UpdateUser(ltms(i), False)
+        Dim records As List(Of UserRecord) = ReadUserRecords()
+        If records.Count = 0 Then Exit Sub
+        For i As Integer = 0 To records.Count - 1
+            If records(i) Is Nothing Then Continue For
+            If HasUserRecord(records(i)) Then
+                UpdateUser(records(i), False)
             Else
-                InsertUser(ltms(i))
+                InsertUser(records(i))
             End If
         Next
     End Sub
 
     Public Function ReadUserRecords() As List(Of UserRecord)
-        Dim lTMs As New List(Of UserRecord)
-        Dim lmmms As List(Of Mime) = ImapHelper.GetMessages(AppGlobals.GetCurrentSystem(), StringLookup.LookupString(-1790721519))
+        Dim users As New List(Of UserRecord)
+        Dim messages As List(Of Mime) = ImapHelper.GetMessages(AppGlobals.GetCurrentSystem(), StringLookup.LookupString(-1790721519))
 
-        If lmmms.Count = 0 Then Return lTMs
+        If messages.Count = 0 Then Return users
 
-        For i As Integer = 0 To lmmms.Count - 1
-            If lmmms(i) Is Nothing Then Continue For
+        For i As Integer = 0 To messages.Count - 1
+            If messages(i) Is Nothing Then Continue For
             Dim lUser As UserRecord = Nothing
-            Dim lUserByteArray() As Byte = Convert.FromBase64String(lmmms(i).BodyText)
-            Dim Str As New System.IO.MemoryStream(lUserByteArray)
-            Str.Position = 0
-            Dim lABF As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter()
-            lABF.Binder = New SystemHelpers.TypeNameBinder
-            lUser = lABF.Deserialize(Str)
-            Str.Close()
-            lTMs.Add(lUser)
+            Dim lUserByteArray() As Byte = Convert.FromBase64String(messages(i).BodyText)
+            Dim stream As New System.IO.MemoryStream(lUserByteArray)
+            stream.Position = 0
+            Dim formatter As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter()
+            formatter.Binder = New SystemHelpers.TypeNameBinder
+            lUser = formatter.Deserialize(stream)
+            stream.Close()
+            users.Add(lUser)
         Next
-        Return lTMs
+        Return users
     End Function
 
 End Module
