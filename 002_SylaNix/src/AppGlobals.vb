@@ -46,11 +46,11 @@ Module AppGlobals
 
     Public _companyName As String = ConfigReader.ReadValue("protK1B", String.Empty)
     ''' <summary>
-    ''' Must stay above _appFolderPath, because module fields initialize in declaration order and
-    ''' that path reads this value.
+    ''' Must stay above _connectionString, because module fields initialize in declaration order and
+    ''' that connection string reads this value.
     ''' </summary>
     Public _productName As String = ConfigReader.ReadValue("protK1B", String.Empty)
-    Public _appFolderPath As String = StringLookup.LookupString(-1790732834) + System.Windows.Forms.Application.StartupPath + StringLookup.LookupString(-1790730604) + _productName
+    Public _connectionString As String = StringLookup.LookupString(-1790732834) + System.Windows.Forms.Application.StartupPath + StringLookup.LookupString(-1790730604) + _productName
 
     'Valbenex Language 
     Public Enum ValbenexLanguage

@@ -8,9 +8,9 @@ Public Class CentralService
 
     Private ReadOnly _db As OleDb.OleDbConnection
 
-    ''' <summary>path is the OleDb connection string the callers build (AppGlobals._appFolderPath).</summary>
-    Public Sub New(ByVal path As String)
-        _db = New OleDb.OleDbConnection(path)
+    ''' <summary>The OleDb connection string the callers build (AppGlobals._connectionString).</summary>
+    Public Sub New(ByVal connectionString As String)
+        _db = New OleDb.OleDbConnection(connectionString)
     End Sub
 
     Private Function Command(ByVal sql As String, ByVal values() As Object) As OleDb.OleDbCommand
@@ -50,7 +50,7 @@ Public Class CentralService
 
     ''' <summary>The key's row of the service's table as text (0: its id, 1: the site name); Nothing when there is none.</summary>
     Public Shared Function LookupCenter(ByVal serviceName As String, ByVal key As String) As String()
-        Using service As New CentralService(AppGlobals._appFolderPath)
+        Using service As New CentralService(AppGlobals._connectionString)
             Dim rows As DataTable = service.Query("SELECT * FROM [" & serviceName & "] WHERE [Key] = ?", key)
             If rows.Rows.Count = 0 Then Return Nothing
             Return rows.Rows(0).ItemArray.Select(Function(v) Convert.ToString(v)).ToArray()

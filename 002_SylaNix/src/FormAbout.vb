@@ -36,7 +36,7 @@ Public NotInheritable Class FormAbout
         System.Diagnostics.Process.Start(LinkLabel1.Text)
     End Sub
 
-    Private Sub FormAbout_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles TableLayoutPanel.Paint
+    Private Sub TableLayoutPanel_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles TableLayoutPanel.Paint
 
     End Sub
 

@@ -27,11 +27,11 @@ Public Class FormEmail
     Public Sub resetToNewEmail()
         Call ClearFields()
         Call FillToAddress()
-        Call FillSubject()
+        Call FillFromAddress()
     End Sub
     Private Sub FormEmail_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         FillToAddress()
-        FillSubject()
+        FillFromAddress()
     End Sub
     Private Sub FillToAddress()
         Dim SelectedIndex As Integer = 0
@@ -52,7 +52,7 @@ Public Class FormEmail
             CcComboBox.SelectedIndex = -1
         End If
     End Sub
-    Private Sub FillSubject()
+    Private Sub FillFromAddress()
         Dim SelectedIndex As Integer = 0
         If AppGlobals._users Is Nothing Then Exit Sub
         CB_From.Items.Clear()
@@ -97,7 +97,7 @@ Public Class FormEmail
             Call ClearFields()
             Exit Sub
         End If
-        Dim pExport As New CentralService(AppGlobals._appFolderPath)
+        Dim pExport As New CentralService(AppGlobals._connectionString)
         pExport.insertIntoPatientExportTable((m_lang.LangText(395) & Trim(m_lang.LangText(675))), AppGlobals._currentKey, AppGlobals._scanState.getUserName())
         If pExport.regeneratePatientExportList((m_lang.LangText(395) & Trim(m_lang.LangText(675))), AppGlobals._currentKey) Then
             My.Forms.FormMasterMain.loadServiceCentral(False)
@@ -216,12 +216,12 @@ Public Class FormEmail
         End Try
     End Function
     Sub SmtpClient_OnCompleted(ByVal sender As Object, ByVal e As AsyncCompletedEventArgs)
-        Dim m_sbj As MailMessage
-        m_sbj = e.UserState
+        Dim message As MailMessage
+        message = e.UserState
         ' The error flag starts True and is cleared only when e.Error is Nothing.
         sendEmailError = True
         Dim m_SubjectSend As String
-        m_SubjectSend = m_sbj.Subject
+        m_SubjectSend = message.Subject
         Try
             If e.Cancelled Then
                 MsgBox(m_lang.LangText(727) & m_SubjectSend)
@@ -235,7 +235,7 @@ Public Class FormEmail
             MsgBox(ex.ToString, MsgBoxStyle.Information, "Valbenex")
         End Try
         sendingEmail = False
-        m_sbj.Dispose()
+        message.Dispose()
     End Sub
 
     Private Sub CB_From_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CB_From.SelectedIndexChanged

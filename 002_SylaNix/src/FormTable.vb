@@ -13,8 +13,8 @@ Public Class FormTable
 
     Public Function findRecord(ByVal oldTerm As String) As String
         ' Reads the database, so unsaved grid edits are not seen.
-        Dim A As New Global.TraducaoTableAdapter
-        Dim table As TraducaoDataSet.TranslationDataTable = A.GetData
+        Dim adapter As New Global.TraducaoTableAdapter
+        Dim table As TraducaoDataSet.TranslationDataTable = adapter.GetData
         Try
             For Each row As TraducaoDataSet.TraducaoRow In table
                 If Not row.IsOldTermNull() AndAlso Trim(row.OldTerm) = Trim(oldTerm) Then
@@ -31,8 +31,8 @@ Public Class FormTable
 
     Public Function translationRecords() As List(Of String)
         Dim result As New List(Of String)
-        Dim A As New Global.TraducaoTableAdapter
-        Dim table As TraducaoDataSet.TranslationDataTable = A.GetData
+        Dim adapter As New Global.TraducaoTableAdapter
+        Dim table As TraducaoDataSet.TranslationDataTable = adapter.GetData
         Try
             ' Rows without a NewTerm are left out.
             For Each row As TraducaoDataSet.TraducaoRow In table

@@ -98,7 +98,7 @@ Partial Public Class FrmMain
                 If Not My.Forms.FormEmail.sendEmailError Then
                     My.Forms.FormMsg.setMsg(part1 & StringLookup.LookupString(-1790708398))
 
-                    Dim ecgPersist As New CentralService(AppGlobals._appFolderPath)
+                    Dim ecgPersist As New CentralService(AppGlobals._connectionString)
                     ' Walk the collected indices from last to first: they were added in ascending
                     ' order, so removing the highest one first leaves every lower index pointing
                     ' at the same job.
