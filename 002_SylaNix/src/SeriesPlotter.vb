@@ -48,8 +48,8 @@ Friend Module SeriesPlotter
             yPos -= graph.Yscale_units * (Int(graph.Yscale_Max / graph.Yscale_units) Mod 5)
 
 
-            Dim ini As Integer = GetPointCount(signals(pt), CShort(2), gain, timeFactor)
-            graph.AddPoints(signals(pt), gain, yPos, xPos, ini, timeFactor, ampFactor)
+            Dim pointCount As Integer = GetPointCount(signals(pt), 2, gain, timeFactor)
+            graph.AddPoints(signals(pt), gain, yPos, xPos, pointCount, timeFactor, ampFactor)
             graph.AddNewCurve()
 
         Next
@@ -62,7 +62,7 @@ Friend Module SeriesPlotter
 
         Dim yPos As Decimal = 0D
         Dim unit As Decimal = 0D
-        Dim flag As Integer
+        Dim pointCount As Integer
         Dim xPos As Integer
 
         Dim desfase As Decimal = CDec(graph.Xscale_units * 5 * timeFactor)
@@ -85,8 +85,8 @@ Friend Module SeriesPlotter
             yPos = yPos - spacing + unit
             yPos -= graph.Yscale_units * (Int(graph.Yscale_Max / graph.Yscale_units) Mod 5)
 
-            flag = GetPointCount(signals(pt), CShort(2), gain, timeFactor)
-            graph.AddPoints(signals(pt), gain, yPos, xPos, flag, timeFactor, ampFactor)
+            pointCount = GetPointCount(signals(pt), 2, gain, timeFactor)
+            graph.AddPoints(signals(pt), gain, yPos, xPos, pointCount, timeFactor, ampFactor)
             graph.AddNewCurve()
 
         Next
@@ -102,14 +102,14 @@ Friend Module SeriesPlotter
             graph.AddNewCurve()
         Next
 
-        Dim by2(13) As String
+        Dim curveNames(13) As String
         ' Curve names follow curve order: 12 lead names, then the two rhythm strips. names needs
         ' at least 12 entries or Array.Copy throws.
-        Array.Copy(names, by2, 12)
-        by2(12) = names(1)
-        by2(13) = names(6)
+        Array.Copy(names, curveNames, 12)
+        curveNames(12) = names(1)
+        curveNames(13) = names(6)
 
-        graph.SetCurveNames(by2)
+        graph.SetCurveNames(curveNames)
 
     End Sub
     Private Sub PlotFourColumnsWithRhythm(ByVal graph As SignalDisplay.GraphSheet, ByRef signals()() As Short, ByVal names() As String, Optional ByVal gain As Decimal = 1D, Optional ByVal spacing As Decimal = 0D, Optional ByVal timeFactor As Decimal = 1D, Optional ByVal ampFactor As Decimal = 1D)
@@ -121,7 +121,7 @@ Friend Module SeriesPlotter
         Dim unit As Decimal = 0D
         Dim num As Integer
         Dim xPos As Integer
-        Dim flag As Integer
+        Dim pointCount As Integer
 
         Dim desfase As Decimal = CDec(graph.Xscale_units * 5 * timeFactor)
         ' 3 lead rows plus 2 rhythm rows.
@@ -155,8 +155,8 @@ Friend Module SeriesPlotter
             yPos = yPos - spacing + unit
             yPos -= graph.Yscale_units * (Int(graph.Yscale_Max / graph.Yscale_units) Mod 5)
 
-            flag = GetPointCount(signals(pt), CShort(4), gain, timeFactor)
-            graph.AddPoints(signals(pt), gain, yPos, xPos, flag, timeFactor, ampFactor)
+            pointCount = GetPointCount(signals(pt), 4, gain, timeFactor)
+            graph.AddPoints(signals(pt), gain, yPos, xPos, pointCount, timeFactor, ampFactor)
             graph.AddNewCurve()
 
         Next
@@ -173,12 +173,12 @@ Friend Module SeriesPlotter
             graph.AddNewCurve()
         Next
 
-        Dim by2(13) As String
-        Array.Copy(names, by2, 12)
-        by2(12) = names(1)
-        by2(13) = names(6)
+        Dim curveNames(13) As String
+        Array.Copy(names, curveNames, 12)
+        curveNames(12) = names(1)
+        curveNames(13) = names(6)
 
-        graph.SetCurveNames(by2)
+        graph.SetCurveNames(curveNames)
 
     End Sub
     Private Sub PlotSingleLead(ByVal graph As SignalDisplay.GraphSheet, ByRef signal() As Short, ByVal name As String, Optional ByVal gain As Decimal = 1D, Optional ByVal spacing As Decimal = 0D, Optional ByVal timeFactor As Decimal = 1D, Optional ByVal ampFactor As Decimal = 1D)
@@ -212,7 +212,7 @@ Friend Module SeriesPlotter
     Public Sub PlotGraph(ByVal graph As SignalDisplay.GraphSheet, ByRef signals()() As Short, ByVal names() As String, ByVal kind As PlotKind, ByVal timeScale As Short, ByVal ampScale As Short, ByVal sampleRate As Short, ByVal showValues As Boolean, Optional ByVal ampFactor As Decimal = 1D, Optional ByVal pixelScale As Decimal = 1D)
 
 
-        Dim pt As Integer
+        Dim spacing As Integer
         Dim calSec, calAmp As Short
         Dim cant As Integer
 
@@ -273,15 +273,15 @@ Friend Module SeriesPlotter
         ' Row spacing is a whole number of major squares. Example: height 800 and calSec 4 give 40
         ' squares, 12 rows give 3, so spacing is 60. Subtracting Mod 1 floors these positive
         ' values.
-        pt = CInt(graph.Yscale_Max - graph.Yscale_Max Mod graph.Yscale_units)
-        pt = CInt(pt / (5 * calSec) - pt / (5 * calSec) Mod 1)
-        pt = CInt(pt / cant - pt / cant Mod 1)
+        spacing = CInt(graph.Yscale_Max - graph.Yscale_Max Mod graph.Yscale_units)
+        spacing = CInt(spacing / (5 * calSec) - spacing / (5 * calSec) Mod 1)
+        spacing = CInt(spacing / cant - spacing / cant Mod 1)
         ' At least one major square per row, even when the rows do not fit.
-        If pt = 0 Then pt = 1
-        pt = CInt(pt * calSec * 5)
+        If spacing = 0 Then spacing = 1
+        spacing = spacing * calSec * 5
 
         ' pixelScale goes in as gain. timeFactor is sampleRate/200, so 500 Hz gives 2.5.
-        PlotByKind(graph, signals, names, kind, pixelScale, CDec(pt), CDec(sampleRate / 200), ampFactor)
+        PlotByKind(graph, signals, names, kind, pixelScale, spacing, CDec(sampleRate / 200), ampFactor)
 
         graph.DrawGraph(SignalDisplay.GraphSheet.PlotType.Curve, _
         Color.Black, showValues, False)
