@@ -132,7 +132,7 @@ Public Class FrmMainTests
         ' Finished without a key: nothing is stored, and the next load does not wait for the save.
         IdleWithoutKey()
         Answer(DialogResult.OK, Sub() frm.MenuBar8Item1.PerformClick())
-        Assert.False(CBool(GetType(FrmMain).GetField("_formReady", Hidden).GetValue(frm)))
+        Assert.False(CBool(GetType(FrmMain).GetField("_isSaving", Hidden).GetValue(frm)))
     End Sub
 
     <Fact>

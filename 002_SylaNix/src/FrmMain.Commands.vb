@@ -186,7 +186,7 @@ Partial Public Class FrmMain
 
     Private Sub SaveReportAs(ByVal prompt As Boolean)
         ' This temp file is deleted on both the cancel path and after the PDF is written.
-        Dim lastFilter As String = My.Computer.FileSystem.GetTempFileName
+        Dim tempFile As String = My.Computer.FileSystem.GetTempFileName
         Dim ecgFileName As String = AppGlobals._currentDocument.getPdfFileName()
 
         Dim dlgSave As New SaveFileDialog
@@ -195,25 +195,25 @@ Partial Public Class FrmMain
         If dlgSave.ShowDialog = Windows.Forms.DialogResult.OK Then
             ecgFileName = dlgSave.FileName
         Else
-            My.Computer.FileSystem.DeleteFile(lastFilter)
+            My.Computer.FileSystem.DeleteFile(tempFile)
             Return
         End If
 
         Call GenerateReportPdf(StringLookup.LookupString(-1790708271) & AppGlobals._currentDocument.ecgFileName, prompt, ecgFileName)
 
-        My.Computer.FileSystem.DeleteFile(lastFilter)
+        My.Computer.FileSystem.DeleteFile(tempFile)
     End Sub
 
     Private Function GenerateReportPdf(ByVal fileName As String, ByVal prompt As Boolean, ByVal pdfOutputFile As String) As String
-        Dim fileName2 As String
+        Dim tempImage As String
 
         ' GetTempFileName creates a new empty file. Retry if the returned name holds more than 5
         ' bytes, so the screenshot never lands on top of existing content.
         Do
-            fileName2 = My.Computer.FileSystem.GetTempFileName
-        Loop While My.Computer.FileSystem.GetFileInfo(fileName2).Length > 5
+            tempImage = My.Computer.FileSystem.GetTempFileName
+        Loop While My.Computer.FileSystem.GetFileInfo(tempImage).Length > 5
 
-        Dim clinic As String = SystemHelpers.SaveControlScreenshot(My.Forms.FormPrint, My.Forms.FormPrint.GraphSplitContainer.Panel1, prompt, fileName2)
+        Dim ecgImage As String = SystemHelpers.SaveControlScreenshot(My.Forms.FormPrint, My.Forms.FormPrint.GraphSplitContainer.Panel1, prompt, tempImage)
 
         If prompt Then
             SystemHelpers.ProcessMessages()
@@ -233,11 +233,11 @@ Partial Public Class FrmMain
         Dim pdf As New ccPDFCreator.PDFGenerator
         pdf.InitPDF(StringLookup.LookupString(-1790732174), StringLookup.LookupString(-1790708566))
 
-        Dim copyName As String
+        Dim institution As String
         ' The label is printed only when the MenuBar8Item5Sub1 option (_isEnabled) is on.
-        copyName = IIf(AppGlobals._isEnabled, AppGlobals._defaultLabel, String.Empty)
+        institution = IIf(AppGlobals._isEnabled, AppGlobals._defaultLabel, String.Empty)
 
-        pdf.CreateECGPdf(pdfName, clinic, copyName, _
+        pdf.CreateECGPdf(pdfName, ecgImage, institution, _
                          AppGlobals._currentDocument.ecgFileName, _
                          My.Forms.FormPrint.printAdmin, _
                          My.Forms.FormPrint.printClinic, _
@@ -250,7 +250,7 @@ Partial Public Class FrmMain
                          True, False, False, False)
 
         ' The screenshot file is removed only after CreateECGPdf has finished with it.
-        My.Computer.FileSystem.DeleteFile(fileName2)
+        My.Computer.FileSystem.DeleteFile(tempImage)
 
         Return pdfName
     End Function
@@ -511,7 +511,7 @@ Partial Public Class FrmMain
 
             txtContent.Enabled = True
 
-            _ecgLoaded = True
+            _reopenedFromOutbox = True
             Button1.Enabled = True
 
             Call loadECGMemory()

@@ -57,13 +57,13 @@ Partial Public Class FrmMain
 	End Sub
 
     ''' <summary>
-    ''' Blocks while _formReady is True, which saveCurrentFile sets during a save. It polls every
+    ''' Blocks while _isSaving is True, which saveCurrentFile sets during a save. It polls every
     ''' 500 ms. After four polls (about 2 s) it asks the user; Yes stops waiting, and No restarts
     ''' the 2 s count.
     ''' </summary>
-    Private Sub ExitThread()
+    Private Sub WaitForSave()
         Dim cont As Integer = 0
-        While Me._formReady
+        While Me._isSaving
             SystemHelpers.SleepMilliseconds(500)
             cont += 1
             If cont = 4 Then
@@ -90,14 +90,14 @@ Partial Public Class FrmMain
             Else : origFile = filename.Substring(0, filename.Length - 4)
             End If
         End If
-        Me.ExitThread()
+        Me.WaitForSave()
         'procés per a llegir l'arxiu ecg
         Dim reader As New EcgFileReader(origFile)
         ' Cleared before reading so that a redraw during the read plots the empty grid and not the
         ' previous record.
         AppGlobals._currentDocument = Nothing
 
-        _ecgLoaded = False
+        _reopenedFromOutbox = False
         _isFiltering = False
         btnMail.Visible = False
         splitEventPanel.Panel2Collapsed = Not AppGlobals.IsStageIdle()
@@ -122,14 +122,14 @@ Partial Public Class FrmMain
         End If
         MenuBar8Item1.Enabled = True
         btnRun.Enabled = True
-        btnMail.Visible = _ecgLoaded
+        btnMail.Visible = _reopenedFromOutbox
         If Not AppGlobals._currentDocument.Header Is Nothing Then
             ' The buffer size follows the sample rate of the loaded header.
             AppGlobals._maxBufferSize = AppGlobals._currentDocument.Header.SampleRate
         End If
         fillLabelSiteEcgPacientData(AppGlobals._currentDocument)
-        ' Annotation text is rebuilt only while _ecgLoaded is False.
-        If Not (_ecgLoaded) Then
+        ' Annotation text is rebuilt only while _reopenedFromOutbox is False.
+        If Not (_reopenedFromOutbox) Then
             allEcgOnMemory(AppGlobals._currentDocument)
         End If
 
@@ -324,13 +324,12 @@ Partial Public Class FrmMain
     ''' The file holds space-separated values, and the last token is dropped. For example, "10 20 30
     ''' " splits into 4 tokens and gives 3 samples, which is also the return value.
     ''' </summary>
-    Private Function readDataFromBuffer(ByVal textBuffer As String, ByVal canal As Short) As Integer
-        Dim currentOrdre As String = textBuffer
+    Private Function readDataFromBuffer(ByVal fileName As String, ByVal canal As Short) As Integer
         Dim enc As System.Text.Encoding = System.Text.Encoding.UTF8
         Dim errorText As String = String.Empty
-        Dim textBuffer1 As String
-        textBuffer1 = SystemHelpers.ReadTextFile(currentOrdre, enc, errorText)
-        Dim t() As String = textBuffer1.Split(New Char() {" "c})
+        Dim content As String
+        content = SystemHelpers.ReadTextFile(fileName, enc, errorText)
+        Dim t() As String = content.Split(New Char() {" "c})
         ' An array is created only for an empty channel. An existing array must be at least as
         ' long as the file's sample count, and each value must fit in a Short.
         If IsNothing(AppGlobals._currentDocument.Signals(canal)) Then
@@ -746,8 +745,8 @@ Partial Public Class FrmMain
         Dim filenameWork As String = String.Empty
 
         indexInList = -1
-        ' Makes ExitThread in loadECGFile wait while this save runs.
-        _formReady = True
+        ' Makes WaitForSave in loadECGFile wait while this save runs.
+        _isSaving = True
         Try
             If Not (AppGlobals._currentDocument Is Nothing) Then
                 filenameOrigin = AppGlobals._currentDocument.GenerateFileName()
@@ -824,7 +823,7 @@ Partial Public Class FrmMain
                 SystemHelpers.ProcessMessages()
             End If
         Finally
-            _formReady = False
+            _isSaving = False
         End Try
     End Sub
 

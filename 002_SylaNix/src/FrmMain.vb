@@ -1,7 +1,7 @@
 Partial Public Class FrmMain
     Inherits Form
 
-    Private _formReady As Boolean = False
+    Private _isSaving As Boolean = False
     Private _components As System.ComponentModel.IContainer
     ''' <summary>
     ''' Held as a Short, so any value stored here must fit in -32768 to 32767. Assigning a larger
@@ -21,7 +21,7 @@ Partial Public Class FrmMain
     ''' Starts at 1, not 0.
     ''' </summary>
     Private _currentPage As Integer = 1
-    Private _ecgLoaded As Boolean = False
+    Private _reopenedFromOutbox As Boolean = False
     Private _isFiltering As Boolean = False
 
     ''' <summary>
