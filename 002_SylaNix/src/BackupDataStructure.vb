@@ -36,9 +36,8 @@ Public NotInheritable Class BackupDataStructure
         Dim result As BackupDataStructure = Nothing
 
         If SystemHelpers.FileExists(fileName) Then
-            Dim encryptedFileName As String = fileName
             Dim errorMessage As String = String.Empty
-            Dim tmpContent As Byte() = SystemHelpers.ReadFileBytes(encryptedFileName, errorMessage)
+            Dim tmpContent As Byte() = SystemHelpers.ReadFileBytes(fileName, errorMessage)
             If (Not tmpContent Is Nothing) Then
                 Dim memStream As MemoryStream = New MemoryStream(tmpContent)
                 memStream.Position = 0
@@ -64,9 +63,8 @@ Public NotInheritable Class BackupDataStructure
             memStream.Close()
 
             If (Not streamedContent Is Nothing) Then
-                Dim encryptedFileName As String = fileName
                 Dim errorMessage As String = String.Empty
-                result = SystemHelpers.WriteFileBytes(encryptedFileName, streamedContent, errorMessage)
+                result = SystemHelpers.WriteFileBytes(fileName, streamedContent, errorMessage)
             End If
 
         Catch ex As Exception

@@ -76,7 +76,6 @@ Module SystemHelpers
         Dim result() As Byte
         If Not FileExists(path) Then Return result
         Dim fs As FileStream
-        Dim sError As String = String.Empty
         Try
             fs = New FileStream(path, FileMode.Open, FileAccess.Read)
             Dim br As New BinaryReader(fs)
@@ -177,7 +176,7 @@ Module SystemHelpers
         ' BitBlt copies what the window shows on screen, so covered or off-screen parts do not
         ' hold the container's own drawing.
         Dim dc2 As IntPtr = GetWindowDC(container.Handle)
-        BitBlt(dc1, 0, 0, container.Width, container.Height, dc2, 0, 0, CType(13369376, Integer))
+        BitBlt(dc1, 0, 0, container.Width, container.Height, dc2, 0, 0, CInt(CopyPixelOperation.SourceCopy))
         ' The HDC must be released before the bitmap or its Graphics is used by GDI+ again.
         memoryGraphics.ReleaseHdc(dc1)
         ReleaseDC(container.Handle, dc2)
@@ -194,7 +193,7 @@ Module SystemHelpers
         Dim memoryGraphics As Graphics = Graphics.FromImage(memoryImage)
         Dim dc1 As IntPtr = memoryGraphics.GetHdc()
         Dim dc2 As IntPtr = GetWindowDC(panel.Handle)
-        BitBlt(dc1, 0, 0, panel.Width, panel.Height, dc2, 0, 0, CType(13369376, Integer))
+        BitBlt(dc1, 0, 0, panel.Width, panel.Height, dc2, 0, 0, CInt(CopyPixelOperation.SourceCopy))
         memoryGraphics.ReleaseHdc(dc1)
         ReleaseDC(panel.Handle, dc2)
         memoryGraphics.Dispose()
@@ -256,18 +255,14 @@ Module SystemHelpers
     ''' </summary>
     Public Function GetUtf32String(ByVal data As Byte()) As String
         Dim cod As New UTF32Encoding()
-        Dim result As String = cod.GetString(data)
-        Dim len As Integer = result.Length
-        Return result
+        Return cod.GetString(data)
     End Function
     ''' <summary>
     ''' Bytes above 127 decode to "?".
     ''' </summary>
     Public Function GetAsciiString(ByVal data As Byte()) As String
         Dim cod As New ASCIIEncoding()
-        Dim result As String = cod.GetString(data)
-        Dim len As Integer = result.Length
-        Return result
+        Return cod.GetString(data)
     End Function
     Public Function PtrToAnsiString(ByVal pointer As IntPtr) As String
         ' A zero pointer returns an empty string instead of Nothing.
@@ -289,8 +284,7 @@ Module SystemHelpers
                 s = s & Mid(text, i, 1)
             End If
         Next
-        Dim s2 As String = Trim(s)
-        Return s2
+        Return Trim(s)
     End Function
 
     ''' <summary>Splits a given string into lines, cleans each line and drops lines that are too short</summary>
