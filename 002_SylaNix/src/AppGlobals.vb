@@ -311,8 +311,7 @@ Module AppGlobals
         Dim len As Integer = AppGlobals._pendingJobs.Count()
         While (i <= (len - 1))
             If (AppGlobals._pendingJobs.Item(i).RecordId = recordId OrElse AppGlobals._pendingJobs.Item(i).AlternateId = recordId) Then
-                Dim s As String = value
-                If (AppGlobals._pendingJobs.Item(i).Value = CDbl(s)) Then
+                If (AppGlobals._pendingJobs.Item(i).Value = CDbl(value)) Then
                     Return True
                 End If
             End If

@@ -197,9 +197,8 @@ Public Class FormEmail
             If assync Then
                 ' The message travels as userState so the completion handler can read its subject
                 ' and dispose it once the asynchronous send ends.
-                Dim userState As Object = msg
                 AddHandler smtp.SendCompleted, New SendCompletedEventHandler(AddressOf SmtpClient_OnCompleted)
-                smtp.SendAsync(msg, userState)
+                smtp.SendAsync(msg, msg)
                 Return True
             Else
                 smtp.Send(msg)

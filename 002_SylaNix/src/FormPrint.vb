@@ -119,8 +119,7 @@ Public Class FormPrint
     Private Sub setScale()
         ' With zoomFactor 200 and scaleAmplitude 0.5 this gives 1000 / 200 * 5 = 25 and 1 / 0.5 *
         ' 5 = 10; Str puts a leading space before each positive number.
-        Dim mmSecs As String = Str(1000 / zoomFactor * 5) + " mm/s - " + Str(1D / scaleAmplitude * 5D) + " ad/mV"
-        BottomScaleLabel.Text = mmSecs
+        BottomScaleLabel.Text = Str(1000 / zoomFactor * 5) + " mm/s - " + Str(1D / scaleAmplitude * 5D) + " ad/mV"
     End Sub
 
     Private Sub setSignStandard()

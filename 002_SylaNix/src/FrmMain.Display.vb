@@ -480,8 +480,7 @@ Partial Public Class FrmMain
         MenuZoomItem6.CheckState = CheckState.Unchecked
         MenuZoomItem7.CheckState = CheckState.Unchecked
         MenuZoomItem8.CheckState = CheckState.Unchecked
-        Dim s1 As Decimal = _scale
-        Select Case s1
+        Select Case _scale
             Case 0.4D
                 MenuZoomItem1.CheckState = CheckState.Checked
             Case 0.6D
@@ -627,8 +626,7 @@ Partial Public Class FrmMain
 
     Private Sub menu_print_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuFileItem2.Click
         Dim printPreview As FormPrint = My.Forms.FormPrint
-        Dim p As New Point(0, 0)
-        printPreview.Location = p
+        printPreview.Location = New Point(0, 0)
         If Not AppGlobals._currentDocument Is Nothing Then
             My.Forms.FormPrint.setAllData(AppGlobals._currentDocument)
             My.Forms.FormPrint.Show()

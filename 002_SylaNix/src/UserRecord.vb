@@ -21,15 +21,13 @@ Public NotInheritable Class UserRecord
     ''' </summary>
     Public Sub New(ByVal user As String, ByVal password As String, ByRef pic As System.Windows.Forms.PictureBox, ByVal signature As String, ByVal asAdministrator As Boolean, ByVal asAdministrative As Boolean)
         If pic.Image IsNot Nothing Then
-            Dim output As Byte()
             Dim strm As System.IO.MemoryStream
             strm = New System.IO.MemoryStream()
             ' Saves in the image's own RawFormat, so the bytes keep its original encoding. An image
             ' made in memory has no encoder for its raw format and is saved as PNG.
             pic.Image.Save(strm, If(pic.Image.RawFormat.Equals(System.Drawing.Imaging.ImageFormat.MemoryBmp), System.Drawing.Imaging.ImageFormat.Png, pic.Image.RawFormat))
-            output = strm.ToArray
+            ImageData = strm.ToArray
             strm.Close()
-            ImageData = output
         End If
         Me.Username = user
         Me.Passwd = password
