@@ -120,7 +120,7 @@ Public Class FrmMainTests
         Dim frm As FrmMain = NewForm()
         Dim file As String = Path.Combine(Path.GetTempPath(), "frmmain_record.xml")
         Dim name As String = SylaNixDocumentTests.WriteEcgFile(file)
-        Dim told As Integer = Answer(DialogResult.OK, Sub() frm.MenuFileItem1.PerformClick(), Sub() ChooseFile(frm.OpenFileDialog1, file))
+        Dim told As Integer = Answer(DialogResult.OK, Sub() frm.MenuOpenFile.PerformClick(), Sub() ChooseFile(frm.OpenFileDialog1, file))
         IO.File.Delete(file)
         Assert.Equal(name, Document().ecgFileName)
         ' The record's (empty) patient id takes the caption's place; the name label keeps its caption.

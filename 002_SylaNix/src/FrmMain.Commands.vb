@@ -180,7 +180,7 @@ Partial Public Class FrmMain
         End If
     End Function
 
-    Private Sub OnSaveReportClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuFileItem4.Click
+    Private Sub OnSaveReportClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveAsPdf.Click
         Call SaveReportAs(True)
     End Sub
 
@@ -255,38 +255,38 @@ Partial Public Class FrmMain
         Return pdfName
     End Function
 
-    Private Sub OnGainPreset12Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuZoomItem5.Click
+    Private Sub OnGainPreset12Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuZoom120.Click
         Call setScale(1.2D)
     End Sub
 
-    Private Sub OnGainPreset1Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuZoomItem4.Click
+    Private Sub OnGainPreset1Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuZoom100.Click
         Call setScale(1D)
     End Sub
 
-    Private Sub OnGainPreset04Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuZoomItem1.Click
+    Private Sub OnGainPreset04Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuZoom40.Click
         Call setScale(0.4D)
     End Sub
 
-    Private Sub OnGainPreset06Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuZoomItem2.Click
+    Private Sub OnGainPreset06Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuZoom60.Click
         Call setScale(0.6D)
     End Sub
 
-    Private Sub OnGainPreset08Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuZoomItem3.Click
+    Private Sub OnGainPreset08Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuZoom80.Click
         Call setScale(0.8D)
     End Sub
 
-    Private Sub OnGainPreset14Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuZoomItem6.Click
+    Private Sub OnGainPreset14Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuZoom140.Click
         Call setScale(1.4D)
     End Sub
 
-    Private Sub OnGainPreset16Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuZoomItem7.Click
+    Private Sub OnGainPreset16Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuZoom160.Click
         Call setScale(1.6D)
     End Sub
 
-    Private Sub OnCustomGainClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ZoomComboBox.SelectedIndexChanged
-        ' ZoomComboBox holds a percentage, so "120" gives a gain of 1.2. Val returns 0 for text
+    Private Sub OnCustomGainClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuComboBoxZoom.SelectedIndexChanged
+        ' MenuComboBoxZoom holds a percentage, so "120" gives a gain of 1.2. Val returns 0 for text
         ' that is not numeric, which gives a gain of 0.
-        Call setScale(CDec(Val(ZoomComboBox.Text) / 100))
+        Call setScale(CDec(Val(MenuComboBoxZoom.Text) / 100))
     End Sub
 
     Private Sub OnSaveToolClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuBar9Item2.Click
@@ -697,16 +697,16 @@ Partial Public Class FrmMain
     End Sub
 
     Private Sub RefreshMenuChecks()
-        MenuBar7Item1.Checked = False
-        MenuBar7Item2.Checked = False
-        MenuBar7Item3Sub1.Checked = False
-        MenuBar7Item3Sub2.Checked = False
-        MenuBar7Item3Sub3.Checked = False
+        MenuFilterDisplay.Checked = False
+        MenuFilterReport.Checked = False
+        MenuFilterNoiseBaselineWander.Checked = False
+        MenuFilterNoiseHighFrequency.Checked = False
+        MenuFilterNoiseBoth.Checked = False
 
-        ' _filterMode is read as two flags. 1 or 3 checks MenuBar7Item1, and 2 or 3 checks
-        ' MenuBar7Item2, so 3 means both.
+        ' _filterMode is read as two flags. 1 or 3 checks MenuFilterDisplay, and 2 or 3 checks
+        ' MenuFilterReport, so 3 means both.
         If AppGlobals._filterMode = 1 Or AppGlobals._filterMode = 3 Then
-            MenuBar7Item1.Checked = True
+            MenuFilterDisplay.Checked = True
             LbMsg.Text = StringLookup.LookupString(-1790706737)
             LbMsg.ForeColor = Color.Blue
         Else
@@ -715,32 +715,32 @@ Partial Public Class FrmMain
         End If
 
         If AppGlobals._filterMode = 2 Or AppGlobals._filterMode = 3 Then
-            MenuBar7Item2.Checked = True
+            MenuFilterReport.Checked = True
         End If
 
         If AppGlobals._denoiseModel = 1 Then
-            MenuBar7Item3Sub1.Checked = True
+            MenuFilterNoiseBaselineWander.Checked = True
         ElseIf AppGlobals._denoiseModel = 2 Then
-            MenuBar7Item3Sub2.Checked = True
+            MenuFilterNoiseHighFrequency.Checked = True
         ElseIf AppGlobals._denoiseModel = 3 Then
-            MenuBar7Item3Sub3.Checked = True
+            MenuFilterNoiseBoth.Checked = True
         End If
 
     End Sub
 
-    Private Sub OnModeItemAClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuBar7Item3Sub1.Click
+    Private Sub OnModeItemAClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuFilterNoiseBaselineWander.Click
         Call ApplyDisplayMode(1)
     End Sub
 
-    Private Sub OnModeItemBClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuBar7Item3Sub2.Click
+    Private Sub OnModeItemBClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuFilterNoiseHighFrequency.Click
         Call ApplyDisplayMode(2)
     End Sub
 
-    Private Sub OnModeItemCClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuBar7Item3Sub3.Click
+    Private Sub OnModeItemCClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuFilterNoiseBoth.Click
         Call ApplyDisplayMode(3)
     End Sub
 
-    Private Sub OnToggleModeMenuClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuBar7Item1.Click
+    Private Sub OnToggleModeMenuClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuFilterDisplay.Click
         ' Works the same as OnToggleModeClick: mode 0 switches to 3, and any other mode switches
         ' back to 0.
         If AppGlobals._filterMode = 0 Then
@@ -750,7 +750,7 @@ Partial Public Class FrmMain
         End If
     End Sub
 
-    Private Sub OnCycleModeClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuBar7Item2.Click
+    Private Sub OnCycleModeClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuFilterReport.Click
         ' Cycles through the modes in the order 0 → 2 → 3 → 1 → 0.
         If AppGlobals._filterMode = 0 Then
             Call SetMode(2)
@@ -773,16 +773,16 @@ Partial Public Class FrmMain
 
     Private Sub RefreshLanguageMenu()
         ' Every item is cleared first, so a language with no Case below ends with nothing checked.
-        For Each itm As ToolStripMenuItem In MenuBar8Item6.DropDownItems
+        For Each itm As ToolStripMenuItem In MenuLanguage.DropDownItems
             itm.Checked = False
         Next
         Select Case AppGlobals._language
             Case AppGlobals.ValbenexLanguage.English
-                MenuBar8Item6Sub1.Checked = True
+                MenuLanguageEnglish.Checked = True
             Case AppGlobals.ValbenexLanguage.Portuguese
-                MenuBar8Item6Sub2.Checked = True
+                MenuLanguagePortuguese.Checked = True
             Case AppGlobals.ValbenexLanguage.Spanish
-                MenuBar8Item6Sub3.Checked = True
+                MenuLanguageSpanish.Checked = True
         End Select
     End Sub
 
@@ -827,7 +827,7 @@ Partial Public Class FrmMain
         End If
     End Sub
 
-    Private Sub OnOpenFileClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuFileItem1.Click
+    Private Sub OnOpenFileClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuOpenFile.Click
         AppGlobals.CompleteStage()
 
         OpenFileDialog1.FileName = String.Empty

@@ -9,13 +9,13 @@ Partial Public Class FrmMain
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(FrmMain))
         Me.MenuMain = New System.Windows.Forms.MenuStrip
         Me.FileMenu = New System.Windows.Forms.ToolStripMenuItem
-        Me.MenuFileItem1 = New System.Windows.Forms.ToolStripMenuItem
+        Me.MenuOpenFile = New System.Windows.Forms.ToolStripMenuItem
         Me.ToolStripSeparator2 = New System.Windows.Forms.ToolStripSeparator
         Me.OpenMenu = New System.Windows.Forms.ToolStripMenuItem
-        Me.MenuFileItem2 = New System.Windows.Forms.ToolStripMenuItem
+        Me.PrintPreview = New System.Windows.Forms.ToolStripMenuItem
         Me.ToolStripSeparator3 = New System.Windows.Forms.ToolStripSeparator
-        Me.MenuFileItem3 = New System.Windows.Forms.ToolStripMenuItem
-        Me.MenuFileItem4 = New System.Windows.Forms.ToolStripMenuItem
+        Me.SaveAsPicture = New System.Windows.Forms.ToolStripMenuItem
+        Me.SaveAsPdf = New System.Windows.Forms.ToolStripMenuItem
         Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator
         Me.MenuExit = New System.Windows.Forms.ToolStripMenuItem
         Me.MenuBar2 = New System.Windows.Forms.ToolStripMenuItem
@@ -32,23 +32,23 @@ Partial Public Class FrmMain
         Me.MenuAmplitude1 = New System.Windows.Forms.ToolStripMenuItem
         Me.MenuBar5 = New System.Windows.Forms.ToolStripMenuItem
         Me.MenuZoom = New System.Windows.Forms.ToolStripMenuItem
-        Me.MenuZoomItem1 = New System.Windows.Forms.ToolStripMenuItem
-        Me.MenuZoomItem2 = New System.Windows.Forms.ToolStripMenuItem
-        Me.MenuZoomItem3 = New System.Windows.Forms.ToolStripMenuItem
-        Me.MenuZoomItem4 = New System.Windows.Forms.ToolStripMenuItem
-        Me.MenuZoomItem5 = New System.Windows.Forms.ToolStripMenuItem
-        Me.MenuZoomItem6 = New System.Windows.Forms.ToolStripMenuItem
-        Me.MenuZoomItem7 = New System.Windows.Forms.ToolStripMenuItem
-        Me.MenuZoomItem8 = New System.Windows.Forms.ToolStripMenuItem
-        Me.ZoomComboBox = New System.Windows.Forms.ToolStripComboBox
-        Me.MenuBar7 = New System.Windows.Forms.ToolStripMenuItem
-        Me.MenuBar7Item1 = New System.Windows.Forms.ToolStripMenuItem
-        Me.MenuBar7Item2 = New System.Windows.Forms.ToolStripMenuItem
+        Me.MenuZoom40 = New System.Windows.Forms.ToolStripMenuItem
+        Me.MenuZoom60 = New System.Windows.Forms.ToolStripMenuItem
+        Me.MenuZoom80 = New System.Windows.Forms.ToolStripMenuItem
+        Me.MenuZoom100 = New System.Windows.Forms.ToolStripMenuItem
+        Me.MenuZoom120 = New System.Windows.Forms.ToolStripMenuItem
+        Me.MenuZoom140 = New System.Windows.Forms.ToolStripMenuItem
+        Me.MenuZoom160 = New System.Windows.Forms.ToolStripMenuItem
+        Me.MenuCustomSelect = New System.Windows.Forms.ToolStripMenuItem
+        Me.MenuComboBoxZoom = New System.Windows.Forms.ToolStripComboBox
+        Me.MenuFilter = New System.Windows.Forms.ToolStripMenuItem
+        Me.MenuFilterDisplay = New System.Windows.Forms.ToolStripMenuItem
+        Me.MenuFilterReport = New System.Windows.Forms.ToolStripMenuItem
         Me.ToolStripSeparator4 = New System.Windows.Forms.ToolStripSeparator
-        Me.MenuBar7Item3 = New System.Windows.Forms.ToolStripMenuItem
-        Me.MenuBar7Item3Sub1 = New System.Windows.Forms.ToolStripMenuItem
-        Me.MenuBar7Item3Sub2 = New System.Windows.Forms.ToolStripMenuItem
-        Me.MenuBar7Item3Sub3 = New System.Windows.Forms.ToolStripMenuItem
+        Me.MenuFilterNoise = New System.Windows.Forms.ToolStripMenuItem
+        Me.MenuFilterNoiseBaselineWander = New System.Windows.Forms.ToolStripMenuItem
+        Me.MenuFilterNoiseHighFrequency = New System.Windows.Forms.ToolStripMenuItem
+        Me.MenuFilterNoiseBoth = New System.Windows.Forms.ToolStripMenuItem
         Me.MenuBar8 = New System.Windows.Forms.ToolStripMenuItem
         Me.MenuBar8Item1 = New System.Windows.Forms.ToolStripMenuItem
         Me.MenuBar8Item2 = New System.Windows.Forms.ToolStripMenuItem
@@ -60,10 +60,10 @@ Partial Public Class FrmMain
         Me.MenuBar8Item5 = New System.Windows.Forms.ToolStripMenuItem
         Me.MenuBar8Item5Sub1 = New System.Windows.Forms.ToolStripMenuItem
         Me.MenuBar8Item5Sub2 = New System.Windows.Forms.ToolStripMenuItem
-        Me.MenuBar8Item6 = New System.Windows.Forms.ToolStripMenuItem
-        Me.MenuBar8Item6Sub1 = New System.Windows.Forms.ToolStripMenuItem
-        Me.MenuBar8Item6Sub2 = New System.Windows.Forms.ToolStripMenuItem
-        Me.MenuBar8Item6Sub3 = New System.Windows.Forms.ToolStripMenuItem
+        Me.MenuLanguage = New System.Windows.Forms.ToolStripMenuItem
+        Me.MenuLanguageEnglish = New System.Windows.Forms.ToolStripMenuItem
+        Me.MenuLanguagePortuguese = New System.Windows.Forms.ToolStripMenuItem
+        Me.MenuLanguageSpanish = New System.Windows.Forms.ToolStripMenuItem
         Me.MenuBar9 = New System.Windows.Forms.ToolStripMenuItem
         Me.MenuBar9Item1 = New System.Windows.Forms.ToolStripMenuItem
         Me.ToolStripSeparator8 = New System.Windows.Forms.ToolStripSeparator
@@ -158,7 +158,7 @@ Partial Public Class FrmMain
         'MenuMain
         '
         Me.MenuMain.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
-        Me.MenuMain.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FileMenu, Me.MenuBar2, Me.MenuTempDiv, Me.MenuAmplitudeDiv, Me.MenuBar5, Me.MenuZoom, Me.MenuBar7, Me.MenuBar8, Me.MenuBar9, Me.MenuBar10, Me.MenuBar11})
+        Me.MenuMain.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FileMenu, Me.MenuBar2, Me.MenuTempDiv, Me.MenuAmplitudeDiv, Me.MenuBar5, Me.MenuZoom, Me.MenuFilter, Me.MenuBar8, Me.MenuBar9, Me.MenuBar10, Me.MenuBar11})
         Me.MenuMain.Location = New System.Drawing.Point(0, 0)
         Me.MenuMain.Name = StringLookup.LookupString(-1790727633)
         Me.MenuMain.Size = New System.Drawing.Size(1012, 24)
@@ -167,17 +167,17 @@ Partial Public Class FrmMain
         '
         'FileMenu
         '
-        Me.FileMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MenuFileItem1, Me.ToolStripSeparator2, Me.OpenMenu, Me.MenuFileItem2, Me.ToolStripSeparator3, Me.MenuFileItem3, Me.MenuFileItem4, Me.ToolStripSeparator1, Me.MenuExit})
+        Me.FileMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MenuOpenFile, Me.ToolStripSeparator2, Me.OpenMenu, Me.PrintPreview, Me.ToolStripSeparator3, Me.SaveAsPicture, Me.SaveAsPdf, Me.ToolStripSeparator1, Me.MenuExit})
         Me.FileMenu.Name = StringLookup.LookupString(-1790721922)
         Me.FileMenu.Size = New System.Drawing.Size(35, 20)
         Me.FileMenu.Text = StringLookup.LookupString(-1790721943)
         '
-        'MenuFileItem1
+        'MenuOpenFile
         '
-        Me.MenuFileItem1.Name = StringLookup.LookupString(-1790721948)
-        Me.MenuFileItem1.ShortcutKeys = System.Windows.Forms.Keys.F1
-        Me.MenuFileItem1.Size = New System.Drawing.Size(190, 22)
-        Me.MenuFileItem1.Text = StringLookup.LookupString(-1790721981)
+        Me.MenuOpenFile.Name = StringLookup.LookupString(-1790721948)
+        Me.MenuOpenFile.ShortcutKeys = System.Windows.Forms.Keys.F1
+        Me.MenuOpenFile.Size = New System.Drawing.Size(190, 22)
+        Me.MenuOpenFile.Text = StringLookup.LookupString(-1790721981)
         '
         'ToolStripSeparator2
         '
@@ -192,28 +192,28 @@ Partial Public Class FrmMain
         Me.OpenMenu.Size = New System.Drawing.Size(190, 22)
         Me.OpenMenu.Text = StringLookup.LookupString(-1790720007)
         '
-        'MenuFileItem2
+        'PrintPreview
         '
-        Me.MenuFileItem2.Name = StringLookup.LookupString(-1790720031)
-        Me.MenuFileItem2.Size = New System.Drawing.Size(190, 22)
-        Me.MenuFileItem2.Text = StringLookup.LookupString(-1790720044)
+        Me.PrintPreview.Name = StringLookup.LookupString(-1790720031)
+        Me.PrintPreview.Size = New System.Drawing.Size(190, 22)
+        Me.PrintPreview.Text = StringLookup.LookupString(-1790720044)
         '
         'ToolStripSeparator3
         '
         Me.ToolStripSeparator3.Name = StringLookup.LookupString(-1790720072)
         Me.ToolStripSeparator3.Size = New System.Drawing.Size(187, 6)
         '
-        'MenuFileItem3
+        'SaveAsPicture
         '
-        Me.MenuFileItem3.Name = StringLookup.LookupString(-1790720089)
-        Me.MenuFileItem3.Size = New System.Drawing.Size(190, 22)
-        Me.MenuFileItem3.Text = StringLookup.LookupString(-1790720117)
+        Me.SaveAsPicture.Name = StringLookup.LookupString(-1790720089)
+        Me.SaveAsPicture.Size = New System.Drawing.Size(190, 22)
+        Me.SaveAsPicture.Text = StringLookup.LookupString(-1790720117)
         '
-        'MenuFileItem4
+        'SaveAsPdf
         '
-        Me.MenuFileItem4.Name = StringLookup.LookupString(-1790720131)
-        Me.MenuFileItem4.Size = New System.Drawing.Size(190, 22)
-        Me.MenuFileItem4.Text = StringLookup.LookupString(-1790720174)
+        Me.SaveAsPdf.Name = StringLookup.LookupString(-1790720131)
+        Me.SaveAsPdf.Size = New System.Drawing.Size(190, 22)
+        Me.SaveAsPdf.Text = StringLookup.LookupString(-1790720174)
         '
         'ToolStripSeparator1
         '
@@ -319,123 +319,123 @@ Partial Public Class FrmMain
         '
         'MenuZoom
         '
-        Me.MenuZoom.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MenuZoomItem1, Me.MenuZoomItem2, Me.MenuZoomItem3, Me.MenuZoomItem4, Me.MenuZoomItem5, Me.MenuZoomItem6, Me.MenuZoomItem7, Me.MenuZoomItem8})
+        Me.MenuZoom.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MenuZoom40, Me.MenuZoom60, Me.MenuZoom80, Me.MenuZoom100, Me.MenuZoom120, Me.MenuZoom140, Me.MenuZoom160, Me.MenuCustomSelect})
         Me.MenuZoom.Image = ImageResources.menu_zoom
         Me.MenuZoom.Name = StringLookup.LookupString(-1790720652)
         Me.MenuZoom.Size = New System.Drawing.Size(93, 20)
         Me.MenuZoom.Text = StringLookup.LookupString(-1790720665)
         '
-        'MenuZoomItem1
+        'MenuZoom40
         '
-        Me.MenuZoomItem1.Name = StringLookup.LookupString(-1790720681)
-        Me.MenuZoomItem1.Size = New System.Drawing.Size(121, 22)
-        Me.MenuZoomItem1.Text = StringLookup.LookupString(-1790720700)
+        Me.MenuZoom40.Name = StringLookup.LookupString(-1790720681)
+        Me.MenuZoom40.Size = New System.Drawing.Size(121, 22)
+        Me.MenuZoom40.Text = StringLookup.LookupString(-1790720700)
         '
-        'MenuZoomItem2
+        'MenuZoom60
         '
-        Me.MenuZoomItem2.Name = StringLookup.LookupString(-1790720718)
-        Me.MenuZoomItem2.Size = New System.Drawing.Size(121, 22)
-        Me.MenuZoomItem2.Text = StringLookup.LookupString(-1790720733)
+        Me.MenuZoom60.Name = StringLookup.LookupString(-1790720718)
+        Me.MenuZoom60.Size = New System.Drawing.Size(121, 22)
+        Me.MenuZoom60.Text = StringLookup.LookupString(-1790720733)
         '
-        'MenuZoomItem3
+        'MenuZoom80
         '
-        Me.MenuZoomItem3.Name = StringLookup.LookupString(-1790720743)
-        Me.MenuZoomItem3.Size = New System.Drawing.Size(121, 22)
-        Me.MenuZoomItem3.Text = StringLookup.LookupString(-1790720754)
+        Me.MenuZoom80.Name = StringLookup.LookupString(-1790720743)
+        Me.MenuZoom80.Size = New System.Drawing.Size(121, 22)
+        Me.MenuZoom80.Text = StringLookup.LookupString(-1790720754)
         '
-        'MenuZoomItem4
+        'MenuZoom100
         '
-        Me.MenuZoomItem4.Checked = True
-        Me.MenuZoomItem4.CheckState = System.Windows.Forms.CheckState.Checked
-        Me.MenuZoomItem4.Name = StringLookup.LookupString(-1790720764)
-        Me.MenuZoomItem4.Size = New System.Drawing.Size(121, 22)
-        Me.MenuZoomItem4.Text = StringLookup.LookupString(-1790720790)
+        Me.MenuZoom100.Checked = True
+        Me.MenuZoom100.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.MenuZoom100.Name = StringLookup.LookupString(-1790720764)
+        Me.MenuZoom100.Size = New System.Drawing.Size(121, 22)
+        Me.MenuZoom100.Text = StringLookup.LookupString(-1790720790)
         '
-        'MenuZoomItem5
+        'MenuZoom120
         '
-        Me.MenuZoomItem5.Name = StringLookup.LookupString(-1790720799)
-        Me.MenuZoomItem5.Size = New System.Drawing.Size(121, 22)
-        Me.MenuZoomItem5.Text = StringLookup.LookupString(-1790720809)
+        Me.MenuZoom120.Name = StringLookup.LookupString(-1790720799)
+        Me.MenuZoom120.Size = New System.Drawing.Size(121, 22)
+        Me.MenuZoom120.Text = StringLookup.LookupString(-1790720809)
         '
-        'MenuZoomItem6
+        'MenuZoom140
         '
-        Me.MenuZoomItem6.Name = StringLookup.LookupString(-1790720830)
-        Me.MenuZoomItem6.Size = New System.Drawing.Size(121, 22)
-        Me.MenuZoomItem6.Text = StringLookup.LookupString(-1790720848)
+        Me.MenuZoom140.Name = StringLookup.LookupString(-1790720830)
+        Me.MenuZoom140.Size = New System.Drawing.Size(121, 22)
+        Me.MenuZoom140.Text = StringLookup.LookupString(-1790720848)
         '
-        'MenuZoomItem7
+        'MenuZoom160
         '
-        Me.MenuZoomItem7.Name = StringLookup.LookupString(-1790720849)
-        Me.MenuZoomItem7.Size = New System.Drawing.Size(121, 22)
-        Me.MenuZoomItem7.Text = StringLookup.LookupString(-1790720867)
+        Me.MenuZoom160.Name = StringLookup.LookupString(-1790720849)
+        Me.MenuZoom160.Size = New System.Drawing.Size(121, 22)
+        Me.MenuZoom160.Text = StringLookup.LookupString(-1790720867)
         '
-        'MenuZoomItem8
+        'MenuCustomSelect
         '
-        Me.MenuZoomItem8.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ZoomComboBox})
-        Me.MenuZoomItem8.Name = StringLookup.LookupString(-1790720888)
-        Me.MenuZoomItem8.Size = New System.Drawing.Size(121, 22)
-        Me.MenuZoomItem8.Text = StringLookup.LookupString(-1790720909)
+        Me.MenuCustomSelect.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MenuComboBoxZoom})
+        Me.MenuCustomSelect.Name = StringLookup.LookupString(-1790720888)
+        Me.MenuCustomSelect.Size = New System.Drawing.Size(121, 22)
+        Me.MenuCustomSelect.Text = StringLookup.LookupString(-1790720909)
         '
-        'ZoomComboBox
+        'MenuComboBoxZoom
         '
-        Me.ZoomComboBox.Items.AddRange(New Object() {StringLookup.LookupString(-1790720916), StringLookup.LookupString(-1790720923), StringLookup.LookupString(-1790720942), StringLookup.LookupString(-1790720949), StringLookup.LookupString(-1790720960), StringLookup.LookupString(-1790720967), StringLookup.LookupString(-1790720970), StringLookup.LookupString(-1790720977), StringLookup.LookupString(-1790720988), StringLookup.LookupString(-1790720995), StringLookup.LookupString(-1790721014), StringLookup.LookupString(-1790721021), StringLookup.LookupString(-1790718984), StringLookup.LookupString(-1790718991), StringLookup.LookupString(-1790718994), StringLookup.LookupString(-1790719001), StringLookup.LookupString(-1790719012), StringLookup.LookupString(-1790719019), StringLookup.LookupString(-1790719038), StringLookup.LookupString(-1790719045), StringLookup.LookupString(-1790719056), StringLookup.LookupString(-1790719063), StringLookup.LookupString(-1790719066), StringLookup.LookupString(-1790719073), StringLookup.LookupString(-1790719084), StringLookup.LookupString(-1790719091), StringLookup.LookupString(-1790719110), StringLookup.LookupString(-1790719117), StringLookup.LookupString(-1790719128), StringLookup.LookupString(-1790719135), StringLookup.LookupString(-1790719138), StringLookup.LookupString(-1790719148), StringLookup.LookupString(-1790719166), StringLookup.LookupString(-1790719176), StringLookup.LookupString(-1790719178), StringLookup.LookupString(-1790719188), StringLookup.LookupString(-1790719206), StringLookup.LookupString(-1790719216), StringLookup.LookupString(-1790719218), StringLookup.LookupString(-1790719228), StringLookup.LookupString(-1790719246), StringLookup.LookupString(-1790719256), StringLookup.LookupString(-1790719258), StringLookup.LookupString(-1790719268), StringLookup.LookupString(-1790719286), StringLookup.LookupString(-1790719296), StringLookup.LookupString(-1790719298), StringLookup.LookupString(-1790719308), StringLookup.LookupString(-1790719326), StringLookup.LookupString(-1790719336), StringLookup.LookupString(-1790719338), StringLookup.LookupString(-1790719348), StringLookup.LookupString(-1790719366), StringLookup.LookupString(-1790719376), StringLookup.LookupString(-1790719378), StringLookup.LookupString(-1790719388), StringLookup.LookupString(-1790719406), StringLookup.LookupString(-1790719416), StringLookup.LookupString(-1790719418), StringLookup.LookupString(-1790719428), StringLookup.LookupString(-1790719446)})
-        Me.ZoomComboBox.Name = StringLookup.LookupString(-1790719456)
-        Me.ZoomComboBox.Size = New System.Drawing.Size(121, 21)
+        Me.MenuComboBoxZoom.Items.AddRange(New Object() {StringLookup.LookupString(-1790720916), StringLookup.LookupString(-1790720923), StringLookup.LookupString(-1790720942), StringLookup.LookupString(-1790720949), StringLookup.LookupString(-1790720960), StringLookup.LookupString(-1790720967), StringLookup.LookupString(-1790720970), StringLookup.LookupString(-1790720977), StringLookup.LookupString(-1790720988), StringLookup.LookupString(-1790720995), StringLookup.LookupString(-1790721014), StringLookup.LookupString(-1790721021), StringLookup.LookupString(-1790718984), StringLookup.LookupString(-1790718991), StringLookup.LookupString(-1790718994), StringLookup.LookupString(-1790719001), StringLookup.LookupString(-1790719012), StringLookup.LookupString(-1790719019), StringLookup.LookupString(-1790719038), StringLookup.LookupString(-1790719045), StringLookup.LookupString(-1790719056), StringLookup.LookupString(-1790719063), StringLookup.LookupString(-1790719066), StringLookup.LookupString(-1790719073), StringLookup.LookupString(-1790719084), StringLookup.LookupString(-1790719091), StringLookup.LookupString(-1790719110), StringLookup.LookupString(-1790719117), StringLookup.LookupString(-1790719128), StringLookup.LookupString(-1790719135), StringLookup.LookupString(-1790719138), StringLookup.LookupString(-1790719148), StringLookup.LookupString(-1790719166), StringLookup.LookupString(-1790719176), StringLookup.LookupString(-1790719178), StringLookup.LookupString(-1790719188), StringLookup.LookupString(-1790719206), StringLookup.LookupString(-1790719216), StringLookup.LookupString(-1790719218), StringLookup.LookupString(-1790719228), StringLookup.LookupString(-1790719246), StringLookup.LookupString(-1790719256), StringLookup.LookupString(-1790719258), StringLookup.LookupString(-1790719268), StringLookup.LookupString(-1790719286), StringLookup.LookupString(-1790719296), StringLookup.LookupString(-1790719298), StringLookup.LookupString(-1790719308), StringLookup.LookupString(-1790719326), StringLookup.LookupString(-1790719336), StringLookup.LookupString(-1790719338), StringLookup.LookupString(-1790719348), StringLookup.LookupString(-1790719366), StringLookup.LookupString(-1790719376), StringLookup.LookupString(-1790719378), StringLookup.LookupString(-1790719388), StringLookup.LookupString(-1790719406), StringLookup.LookupString(-1790719416), StringLookup.LookupString(-1790719418), StringLookup.LookupString(-1790719428), StringLookup.LookupString(-1790719446)})
+        Me.MenuComboBoxZoom.Name = StringLookup.LookupString(-1790719456)
+        Me.MenuComboBoxZoom.Size = New System.Drawing.Size(121, 21)
         '
-        'MenuBar7
+        'MenuFilter
         '
-        Me.MenuBar7.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MenuBar7Item1, Me.MenuBar7Item2, Me.ToolStripSeparator4, Me.MenuBar7Item3})
-        Me.MenuBar7.Image = ImageResources.menu_bar7
-        Me.MenuBar7.Name = StringLookup.LookupString(-1790719467)
-        Me.MenuBar7.Size = New System.Drawing.Size(59, 20)
-        Me.MenuBar7.Text = StringLookup.LookupString(-1790725095)
+        Me.MenuFilter.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MenuFilterDisplay, Me.MenuFilterReport, Me.ToolStripSeparator4, Me.MenuFilterNoise})
+        Me.MenuFilter.Image = ImageResources.menu_bar7
+        Me.MenuFilter.Name = StringLookup.LookupString(-1790719467)
+        Me.MenuFilter.Size = New System.Drawing.Size(59, 20)
+        Me.MenuFilter.Text = StringLookup.LookupString(-1790725095)
         '
-        'MenuBar7Item1
+        'MenuFilterDisplay
         '
-        Me.MenuBar7Item1.Name = StringLookup.LookupString(-1790719494)
-        Me.MenuBar7Item1.Size = New System.Drawing.Size(153, 22)
-        Me.MenuBar7Item1.Text = StringLookup.LookupString(-1790719518)
+        Me.MenuFilterDisplay.Name = StringLookup.LookupString(-1790719494)
+        Me.MenuFilterDisplay.Size = New System.Drawing.Size(153, 22)
+        Me.MenuFilterDisplay.Text = StringLookup.LookupString(-1790719518)
         '
-        'MenuBar7Item2
+        'MenuFilterReport
         '
-        Me.MenuBar7Item2.Name = StringLookup.LookupString(-1790719521)
-        Me.MenuBar7Item2.Size = New System.Drawing.Size(153, 22)
-        Me.MenuBar7Item2.Text = StringLookup.LookupString(-1790731033)
-        Me.MenuBar7Item2.Visible = False
+        Me.MenuFilterReport.Name = StringLookup.LookupString(-1790719521)
+        Me.MenuFilterReport.Size = New System.Drawing.Size(153, 22)
+        Me.MenuFilterReport.Text = StringLookup.LookupString(-1790731033)
+        Me.MenuFilterReport.Visible = False
         '
         'ToolStripSeparator4
         '
         Me.ToolStripSeparator4.Name = StringLookup.LookupString(-1790719546)
         Me.ToolStripSeparator4.Size = New System.Drawing.Size(150, 6)
         '
-        'MenuBar7Item3
+        'MenuFilterNoise
         '
-        Me.MenuBar7Item3.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MenuBar7Item3Sub1, Me.MenuBar7Item3Sub2, Me.MenuBar7Item3Sub3})
-        Me.MenuBar7Item3.Name = StringLookup.LookupString(-1790719572)
-        Me.MenuBar7Item3.Size = New System.Drawing.Size(153, 22)
-        Me.MenuBar7Item3.Text = StringLookup.LookupString(-1790719594)
+        Me.MenuFilterNoise.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MenuFilterNoiseBaselineWander, Me.MenuFilterNoiseHighFrequency, Me.MenuFilterNoiseBoth})
+        Me.MenuFilterNoise.Name = StringLookup.LookupString(-1790719572)
+        Me.MenuFilterNoise.Size = New System.Drawing.Size(153, 22)
+        Me.MenuFilterNoise.Text = StringLookup.LookupString(-1790719594)
         '
-        'MenuBar7Item3Sub1
+        'MenuFilterNoiseBaselineWander
         '
-        Me.MenuBar7Item3Sub1.Name = StringLookup.LookupString(-1790719611)
-        Me.MenuBar7Item3Sub1.Size = New System.Drawing.Size(165, 22)
-        Me.MenuBar7Item3Sub1.Text = StringLookup.LookupString(-1790719655)
+        Me.MenuFilterNoiseBaselineWander.Name = StringLookup.LookupString(-1790719611)
+        Me.MenuFilterNoiseBaselineWander.Size = New System.Drawing.Size(165, 22)
+        Me.MenuFilterNoiseBaselineWander.Text = StringLookup.LookupString(-1790719655)
         '
-        'MenuBar7Item3Sub2
+        'MenuFilterNoiseHighFrequency
         '
-        Me.MenuBar7Item3Sub2.Name = StringLookup.LookupString(-1790719677)
-        Me.MenuBar7Item3Sub2.Size = New System.Drawing.Size(165, 22)
-        Me.MenuBar7Item3Sub2.Text = StringLookup.LookupString(-1790719706)
+        Me.MenuFilterNoiseHighFrequency.Name = StringLookup.LookupString(-1790719677)
+        Me.MenuFilterNoiseHighFrequency.Size = New System.Drawing.Size(165, 22)
+        Me.MenuFilterNoiseHighFrequency.Text = StringLookup.LookupString(-1790719706)
         '
-        'MenuBar7Item3Sub3
+        'MenuFilterNoiseBoth
         '
-        Me.MenuBar7Item3Sub3.Name = StringLookup.LookupString(-1790719733)
-        Me.MenuBar7Item3Sub3.Size = New System.Drawing.Size(165, 22)
-        Me.MenuBar7Item3Sub3.Text = StringLookup.LookupString(-1790719759)
+        Me.MenuFilterNoiseBoth.Name = StringLookup.LookupString(-1790719733)
+        Me.MenuFilterNoiseBoth.Size = New System.Drawing.Size(165, 22)
+        Me.MenuFilterNoiseBoth.Text = StringLookup.LookupString(-1790719759)
         '
         'MenuBar8
         '
-        Me.MenuBar8.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MenuBar8Item1, Me.MenuBar8Item2, Me.ToolStripSeparator5, Me.MenuBar8Item3, Me.ToolStripSeparator6, Me.MenuBar8Item4, Me.ToolStripSeparator7, Me.MenuBar8Item5, Me.MenuBar8Item6})
+        Me.MenuBar8.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MenuBar8Item1, Me.MenuBar8Item2, Me.ToolStripSeparator5, Me.MenuBar8Item3, Me.ToolStripSeparator6, Me.MenuBar8Item4, Me.ToolStripSeparator7, Me.MenuBar8Item5, Me.MenuLanguage})
         Me.MenuBar8.Image = ImageResources.menu_bar8
         Me.MenuBar8.Name = StringLookup.LookupString(-1790719764)
         Me.MenuBar8.Size = New System.Drawing.Size(68, 20)
@@ -502,30 +502,30 @@ Partial Public Class FrmMain
         Me.MenuBar8Item5Sub2.Size = New System.Drawing.Size(189, 22)
         Me.MenuBar8Item5Sub2.Text = StringLookup.LookupString(-1790718027)
         '
-        'MenuBar8Item6
+        'MenuLanguage
         '
-        Me.MenuBar8Item6.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MenuBar8Item6Sub1, Me.MenuBar8Item6Sub2, Me.MenuBar8Item6Sub3})
-        Me.MenuBar8Item6.Name = StringLookup.LookupString(-1790718061)
-        Me.MenuBar8Item6.Size = New System.Drawing.Size(167, 22)
-        Me.MenuBar8Item6.Text = StringLookup.LookupString(-1790718074)
+        Me.MenuLanguage.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MenuLanguageEnglish, Me.MenuLanguagePortuguese, Me.MenuLanguageSpanish})
+        Me.MenuLanguage.Name = StringLookup.LookupString(-1790718061)
+        Me.MenuLanguage.Size = New System.Drawing.Size(167, 22)
+        Me.MenuLanguage.Text = StringLookup.LookupString(-1790718074)
         '
-        'MenuBar8Item6Sub1
+        'MenuLanguageEnglish
         '
-        Me.MenuBar8Item6Sub1.Name = StringLookup.LookupString(-1790718095)
-        Me.MenuBar8Item6Sub1.Size = New System.Drawing.Size(140, 22)
-        Me.MenuBar8Item6Sub1.Text = StringLookup.LookupString(-1790718113)
+        Me.MenuLanguageEnglish.Name = StringLookup.LookupString(-1790718095)
+        Me.MenuLanguageEnglish.Size = New System.Drawing.Size(140, 22)
+        Me.MenuLanguageEnglish.Text = StringLookup.LookupString(-1790718113)
         '
-        'MenuBar8Item6Sub2
+        'MenuLanguagePortuguese
         '
-        Me.MenuBar8Item6Sub2.Name = StringLookup.LookupString(-1790718135)
-        Me.MenuBar8Item6Sub2.Size = New System.Drawing.Size(140, 22)
-        Me.MenuBar8Item6Sub2.Text = StringLookup.LookupString(-1790718166)
+        Me.MenuLanguagePortuguese.Name = StringLookup.LookupString(-1790718135)
+        Me.MenuLanguagePortuguese.Size = New System.Drawing.Size(140, 22)
+        Me.MenuLanguagePortuguese.Text = StringLookup.LookupString(-1790718166)
         '
-        'MenuBar8Item6Sub3
+        'MenuLanguageSpanish
         '
-        Me.MenuBar8Item6Sub3.Name = StringLookup.LookupString(-1790718181)
-        Me.MenuBar8Item6Sub3.Size = New System.Drawing.Size(140, 22)
-        Me.MenuBar8Item6Sub3.Text = StringLookup.LookupString(-1790718207)
+        Me.MenuLanguageSpanish.Name = StringLookup.LookupString(-1790718181)
+        Me.MenuLanguageSpanish.Size = New System.Drawing.Size(140, 22)
+        Me.MenuLanguageSpanish.Text = StringLookup.LookupString(-1790718207)
         '
         'MenuBar9
         '
@@ -1282,34 +1282,14 @@ Partial Public Class FrmMain
 
     End Sub
 
-    Friend WithEvents MenuFileItem1 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuFileItem2 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuFileItem3 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuFileItem4 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MenuBar2 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MenuBar2Item1 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MenuBar2Item2 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MenuBar5 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuZoomItem1 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuZoomItem2 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuZoomItem3 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuZoomItem4 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuZoomItem5 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuZoomItem6 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuZoomItem7 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuZoomItem8 As System.Windows.Forms.ToolStripMenuItem
     ''' <summary>
-    ''' This combo box is the only child of MenuZoomItem8, and its item list is filled entirely from
+    ''' This combo box is the only child of MenuCustomSelect, and its item list is filled entirely from
     ''' lookup strings.
     ''' </summary>
-    Friend WithEvents ZoomComboBox As System.Windows.Forms.ToolStripComboBox
-    Friend WithEvents MenuBar7 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuBar7Item1 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuBar7Item2 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuBar7Item3 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuBar7Item3Sub1 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuBar7Item3Sub2 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuBar7Item3Sub3 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MenuBar8 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MenuBar8Item1 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MenuBar8Item2 As System.Windows.Forms.ToolStripMenuItem
@@ -1318,10 +1298,6 @@ Partial Public Class FrmMain
     Friend WithEvents MenuBar8Item5 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MenuBar8Item5Sub1 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MenuBar8Item5Sub2 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuBar8Item6 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuBar8Item6Sub1 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuBar8Item6Sub2 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuBar8Item6Sub3 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MenuBar9 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MenuBar9Item1 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MenuBar9Item2 As System.Windows.Forms.ToolStripMenuItem
@@ -1364,7 +1340,7 @@ Partial Public Class FrmMain
     Friend WithEvents txtSubject As System.Windows.Forms.TextBox
     ''' <summary>
     ''' btnMail, txtSubject and BtnSave start both hidden and, for btnMail, disabled. MenuBar9 and
-    ''' MenuBar7Item2 start hidden, and MenuBar8Item1 and MenuBar8Item2 start disabled.
+    ''' MenuFilterReport start hidden, and MenuBar8Item1 and MenuBar8Item2 start disabled.
     ''' </summary>
     Friend WithEvents btnMail As System.Windows.Forms.Button
     Friend WithEvents txtContent As System.Windows.Forms.TextBox

@@ -472,37 +472,37 @@ Partial Public Class FrmMain
     End Sub
 
     Private Sub fillMenuScale()
-        MenuZoomItem1.CheckState = CheckState.Unchecked
-        MenuZoomItem2.CheckState = CheckState.Unchecked
-        MenuZoomItem3.CheckState = CheckState.Unchecked
-        MenuZoomItem4.CheckState = CheckState.Unchecked
-        MenuZoomItem5.CheckState = CheckState.Unchecked
-        MenuZoomItem6.CheckState = CheckState.Unchecked
-        MenuZoomItem7.CheckState = CheckState.Unchecked
-        MenuZoomItem8.CheckState = CheckState.Unchecked
+        MenuZoom40.CheckState = CheckState.Unchecked
+        MenuZoom60.CheckState = CheckState.Unchecked
+        MenuZoom80.CheckState = CheckState.Unchecked
+        MenuZoom100.CheckState = CheckState.Unchecked
+        MenuZoom120.CheckState = CheckState.Unchecked
+        MenuZoom140.CheckState = CheckState.Unchecked
+        MenuZoom160.CheckState = CheckState.Unchecked
+        MenuCustomSelect.CheckState = CheckState.Unchecked
         Select Case _scale
             Case 0.4D
-                MenuZoomItem1.CheckState = CheckState.Checked
+                MenuZoom40.CheckState = CheckState.Checked
             Case 0.6D
-                MenuZoomItem2.CheckState = CheckState.Checked
+                MenuZoom60.CheckState = CheckState.Checked
             Case 0.8D
-                MenuZoomItem3.CheckState = CheckState.Checked
+                MenuZoom80.CheckState = CheckState.Checked
             Case 1D
-                MenuZoomItem4.CheckState = CheckState.Checked
+                MenuZoom100.CheckState = CheckState.Checked
             Case 1.2D
-                MenuZoomItem5.CheckState = CheckState.Checked
+                MenuZoom120.CheckState = CheckState.Checked
             Case 1.4D
-                MenuZoomItem6.CheckState = CheckState.Checked
+                MenuZoom140.CheckState = CheckState.Checked
             Case 1.6D
-                MenuZoomItem7.CheckState = CheckState.Checked
+                MenuZoom160.CheckState = CheckState.Checked
             Case Else
-                MenuZoomItem8.CheckState = CheckState.Checked
+                MenuCustomSelect.CheckState = CheckState.Checked
         End Select
         ' Shows the scale in hundredths, truncated by Int. For example, 1.25 shows 125 and 0.655
         ' shows 65.
         MenuZoom.Text = StringLookup.LookupString(-1790708074) + Str(Int(Me._scale * 100)) + StringLookup.LookupString(-1790728853)
 
-        Me.ZoomComboBox.Text = Trim(Str(Int(Me._scale * 100)))
+        Me.MenuComboBoxZoom.Text = Trim(Str(Int(Me._scale * 100)))
     End Sub
 #End Region
 
@@ -616,7 +616,7 @@ Partial Public Class FrmMain
 
 #Region "Buttons"
 
-    Private Sub menuVisual_print_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuFileItem3.Click
+    Private Sub menuVisual_print_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveAsPicture.Click
         Dim frm As Form = Me
         Dim ctl As Control = Me.SplitContainer1.Panel1
         Dim preview As Boolean = False
@@ -624,9 +624,9 @@ Partial Public Class FrmMain
         SystemHelpers.SaveControlScreenshot(frm, ctl, preview, fileName)
     End Sub
 
-    Private Sub menu_print_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuFileItem2.Click
-        Dim printPreview As FormPrint = My.Forms.FormPrint
-        printPreview.Location = New Point(0, 0)
+    Private Sub menu_print_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrintPreview.Click
+        Dim preview As FormPrint = My.Forms.FormPrint
+        preview.Location = New Point(0, 0)
         If Not AppGlobals._currentDocument Is Nothing Then
             My.Forms.FormPrint.setAllData(AppGlobals._currentDocument)
             My.Forms.FormPrint.Show()
