@@ -225,7 +225,7 @@ Public Class FrmMainTests
         Dim support As FormSupport = Application.OpenForms.OfType(Of FormSupport)().Single()
         edit.Close()
         support.Close()
-        frm.MenuBar10Item8.PerformClick()
+        frm.MenuQuickExit.PerformClick()
         Assert.True(frm.IsDisposed)
     End Sub
 

@@ -234,7 +234,7 @@ Partial Public Class FrmMain
         pdf.InitPDF(StringLookup.LookupString(-1790732174), StringLookup.LookupString(-1790708566))
 
         Dim institution As String
-        ' The label is printed only when the MenuBar8Item5Sub1 option (_isEnabled) is on.
+        ' The label is printed only when the MenuReportPrintInstName option (_isEnabled) is on.
         institution = IIf(AppGlobals._isEnabled, AppGlobals._defaultLabel, String.Empty)
 
         pdf.CreateECGPdf(pdfName, ecgImage, institution, _
@@ -452,7 +452,7 @@ Partial Public Class FrmMain
         My.Forms.FormEmail.Show()
     End Sub
 
-    Private Sub OnExitClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuBar10Item8.Click
+    Private Sub OnExitClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuQuickExit.Click
         Close()
     End Sub
 
@@ -764,9 +764,9 @@ Partial Public Class FrmMain
     End Sub
 
     Private Sub RefreshTimestampMenu()
-        MenuBar8Item5Sub1.Checked = False
+        MenuReportPrintInstName.Checked = False
         If AppGlobals._isEnabled Then
-            MenuBar8Item5Sub1.Checked = True
+            MenuReportPrintInstName.Checked = True
         End If
         Call RefreshLanguageMenu()
     End Sub
@@ -786,7 +786,7 @@ Partial Public Class FrmMain
         End Select
     End Sub
 
-    Private Sub OnToggleTimestampClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuBar8Item5Sub1.Click
+    Private Sub OnToggleTimestampClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuReportPrintInstName.Click
         AppGlobals._isEnabled = Not AppGlobals._isEnabled
         RefreshTimestampMenu()
         Call UserDatabase.SaveUserRecord(AppGlobals._currentUserRecord)
@@ -849,7 +849,7 @@ Partial Public Class FrmMain
         My.Forms.FormSupport.Show()
     End Sub
 
-    Private Sub OnShowAboutClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuBar11.Click
+    Private Sub OnShowAboutClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AboutValbenexToolStripMenuItem.Click
         ' The About form needs a logged-in user.
         If AppGlobals._currentUserRecord Is Nothing Then
             MsgBox(StringLookup.LookupString(-1790714791))

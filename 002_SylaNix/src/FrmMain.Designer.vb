@@ -53,12 +53,12 @@ Partial Public Class FrmMain
         Me.MenuBar8Item1 = New System.Windows.Forms.ToolStripMenuItem
         Me.MenuBar8Item2 = New System.Windows.Forms.ToolStripMenuItem
         Me.ToolStripSeparator5 = New System.Windows.Forms.ToolStripSeparator
-        Me.MenuBar8Item3 = New System.Windows.Forms.ToolStripMenuItem
+        Me.MenuTranslationTable = New System.Windows.Forms.ToolStripMenuItem
         Me.ToolStripSeparator6 = New System.Windows.Forms.ToolStripSeparator
         Me.MenuBar8Item4 = New System.Windows.Forms.ToolStripMenuItem
         Me.ToolStripSeparator7 = New System.Windows.Forms.ToolStripSeparator
         Me.MenuBar8Item5 = New System.Windows.Forms.ToolStripMenuItem
-        Me.MenuBar8Item5Sub1 = New System.Windows.Forms.ToolStripMenuItem
+        Me.MenuReportPrintInstName = New System.Windows.Forms.ToolStripMenuItem
         Me.MenuBar8Item5Sub2 = New System.Windows.Forms.ToolStripMenuItem
         Me.MenuLanguage = New System.Windows.Forms.ToolStripMenuItem
         Me.MenuLanguageEnglish = New System.Windows.Forms.ToolStripMenuItem
@@ -79,8 +79,8 @@ Partial Public Class FrmMain
         Me.MenuBar10Item6 = New System.Windows.Forms.ToolStripMenuItem
         Me.MenuBar10Item7 = New System.Windows.Forms.ToolStripMenuItem
         Me.ToolStripSeparator11 = New System.Windows.Forms.ToolStripSeparator
-        Me.MenuBar10Item8 = New System.Windows.Forms.ToolStripMenuItem
-        Me.MenuBar11 = New System.Windows.Forms.ToolStripMenuItem
+        Me.MenuQuickExit = New System.Windows.Forms.ToolStripMenuItem
+        Me.AboutValbenexToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.OpenFileDialog1 = New System.Windows.Forms.OpenFileDialog
         Me.SplitContainer1 = New System.Windows.Forms.SplitContainer
         Me.Label1 = New System.Windows.Forms.Label
@@ -158,7 +158,7 @@ Partial Public Class FrmMain
         'MenuMain
         '
         Me.MenuMain.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
-        Me.MenuMain.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FileMenu, Me.MenuBar2, Me.MenuTempDiv, Me.MenuAmplitudeDiv, Me.MenuBar5, Me.MenuZoom, Me.MenuFilter, Me.MenuBar8, Me.MenuBar9, Me.MenuBar10, Me.MenuBar11})
+        Me.MenuMain.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FileMenu, Me.MenuBar2, Me.MenuTempDiv, Me.MenuAmplitudeDiv, Me.MenuBar5, Me.MenuZoom, Me.MenuFilter, Me.MenuBar8, Me.MenuBar9, Me.MenuBar10, Me.AboutValbenexToolStripMenuItem})
         Me.MenuMain.Location = New System.Drawing.Point(0, 0)
         Me.MenuMain.Name = StringLookup.LookupString(-1790727633)
         Me.MenuMain.Size = New System.Drawing.Size(1012, 24)
@@ -435,7 +435,7 @@ Partial Public Class FrmMain
         '
         'MenuBar8
         '
-        Me.MenuBar8.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MenuBar8Item1, Me.MenuBar8Item2, Me.ToolStripSeparator5, Me.MenuBar8Item3, Me.ToolStripSeparator6, Me.MenuBar8Item4, Me.ToolStripSeparator7, Me.MenuBar8Item5, Me.MenuLanguage})
+        Me.MenuBar8.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MenuBar8Item1, Me.MenuBar8Item2, Me.ToolStripSeparator5, Me.MenuTranslationTable, Me.ToolStripSeparator6, Me.MenuBar8Item4, Me.ToolStripSeparator7, Me.MenuBar8Item5, Me.MenuLanguage})
         Me.MenuBar8.Image = ImageResources.menu_bar8
         Me.MenuBar8.Name = StringLookup.LookupString(-1790719764)
         Me.MenuBar8.Size = New System.Drawing.Size(68, 20)
@@ -461,11 +461,11 @@ Partial Public Class FrmMain
         Me.ToolStripSeparator5.Name = StringLookup.LookupString(-1790719841)
         Me.ToolStripSeparator5.Size = New System.Drawing.Size(164, 6)
         '
-        'MenuBar8Item3
+        'MenuTranslationTable
         '
-        Me.MenuBar8Item3.Name = StringLookup.LookupString(-1790719867)
-        Me.MenuBar8Item3.Size = New System.Drawing.Size(167, 22)
-        Me.MenuBar8Item3.Text = StringLookup.LookupString(-1790715478)
+        Me.MenuTranslationTable.Name = StringLookup.LookupString(-1790719867)
+        Me.MenuTranslationTable.Size = New System.Drawing.Size(167, 22)
+        Me.MenuTranslationTable.Text = StringLookup.LookupString(-1790715478)
         '
         'ToolStripSeparator6
         '
@@ -485,16 +485,16 @@ Partial Public Class FrmMain
         '
         'MenuBar8Item5
         '
-        Me.MenuBar8Item5.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MenuBar8Item5Sub1, Me.MenuBar8Item5Sub2})
+        Me.MenuBar8Item5.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MenuReportPrintInstName, Me.MenuBar8Item5Sub2})
         Me.MenuBar8Item5.Name = StringLookup.LookupString(-1790719939)
         Me.MenuBar8Item5.Size = New System.Drawing.Size(167, 22)
         Me.MenuBar8Item5.Text = StringLookup.LookupString(-1790719972)
         '
-        'MenuBar8Item5Sub1
+        'MenuReportPrintInstName
         '
-        Me.MenuBar8Item5Sub1.Name = StringLookup.LookupString(-1790719999)
-        Me.MenuBar8Item5Sub1.Size = New System.Drawing.Size(189, 22)
-        Me.MenuBar8Item5Sub1.Text = StringLookup.LookupString(-1790717981)
+        Me.MenuReportPrintInstName.Name = StringLookup.LookupString(-1790719999)
+        Me.MenuReportPrintInstName.Size = New System.Drawing.Size(189, 22)
+        Me.MenuReportPrintInstName.Text = StringLookup.LookupString(-1790717981)
         '
         'MenuBar8Item5Sub2
         '
@@ -561,7 +561,7 @@ Partial Public Class FrmMain
         '
         'MenuBar10
         '
-        Me.MenuBar10.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MenuBar10Item1, Me.MenuBar10Item2, Me.MenuBar10Item3, Me.MenuBar10Item4, Me.ToolStripSeparator10, Me.MenuBar10Item5, Me.MenuBar10Item6, Me.MenuBar10Item7, Me.ToolStripSeparator11, Me.MenuBar10Item8})
+        Me.MenuBar10.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MenuBar10Item1, Me.MenuBar10Item2, Me.MenuBar10Item3, Me.MenuBar10Item4, Me.ToolStripSeparator10, Me.MenuBar10Item5, Me.MenuBar10Item6, Me.MenuBar10Item7, Me.ToolStripSeparator11, Me.MenuQuickExit})
         Me.MenuBar10.Image = CType(resources.GetObject(StringLookup.LookupString(-1790718349)), System.Drawing.Image)
         Me.MenuBar10.Name = StringLookup.LookupString(-1790718363)
         Me.MenuBar10.Size = New System.Drawing.Size(64, 20)
@@ -619,17 +619,17 @@ Partial Public Class FrmMain
         Me.ToolStripSeparator11.Name = StringLookup.LookupString(-1790718787)
         Me.ToolStripSeparator11.Size = New System.Drawing.Size(208, 6)
         '
-        'MenuBar10Item8
+        'MenuQuickExit
         '
-        Me.MenuBar10Item8.Name = StringLookup.LookupString(-1790718824)
-        Me.MenuBar10Item8.Size = New System.Drawing.Size(211, 22)
-        Me.MenuBar10Item8.Text = StringLookup.LookupString(-1790718853)
+        Me.MenuQuickExit.Name = StringLookup.LookupString(-1790718824)
+        Me.MenuQuickExit.Size = New System.Drawing.Size(211, 22)
+        Me.MenuQuickExit.Text = StringLookup.LookupString(-1790718853)
         '
-        'MenuBar11
+        'AboutValbenexToolStripMenuItem
         '
-        Me.MenuBar11.Image = ImageResources.menu_bar11
-        Me.MenuBar11.Name = StringLookup.LookupString(-1790718873)
-        Me.MenuBar11.Size = New System.Drawing.Size(28, 20)
+        Me.AboutValbenexToolStripMenuItem.Image = ImageResources.menu_bar11
+        Me.AboutValbenexToolStripMenuItem.Name = StringLookup.LookupString(-1790718873)
+        Me.AboutValbenexToolStripMenuItem.Size = New System.Drawing.Size(28, 20)
         '
         'OpenFileDialog1
         '
@@ -1293,10 +1293,8 @@ Partial Public Class FrmMain
     Friend WithEvents MenuBar8 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MenuBar8Item1 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MenuBar8Item2 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuBar8Item3 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MenuBar8Item4 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MenuBar8Item5 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuBar8Item5Sub1 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MenuBar8Item5Sub2 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MenuBar9 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MenuBar9Item1 As System.Windows.Forms.ToolStripMenuItem
@@ -1309,8 +1307,6 @@ Partial Public Class FrmMain
     Friend WithEvents MenuBar10Item5 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MenuBar10Item6 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MenuBar10Item7 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuBar10Item8 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MenuBar11 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents chRecording As System.Windows.Forms.Label

@@ -604,7 +604,7 @@ Partial Public Class FrmMain
         setOverLayPositionBottom()
     End Sub
 
-    Private Sub menuVisual_showEzi_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuBar8Item3.Click
+    Private Sub menuVisual_showEzi_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuTranslationTable.Click
         My.Forms.FormTable.Show()
     End Sub
 
