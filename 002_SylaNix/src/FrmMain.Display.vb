@@ -591,7 +591,7 @@ Partial Public Class FrmMain
         End If
     End Sub
 
-    Private Sub Save_Panel(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuBar5.Click
+    Private Sub TogglePanel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuBar5.Click
         ' Toggles the lower panel, then redoes the graph sheet layout and the overlays for the new
         ' free height.
         SplitContainer1.Panel2Collapsed = Not (SplitContainer1.Panel2Collapsed)

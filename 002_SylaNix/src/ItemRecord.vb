@@ -59,7 +59,7 @@ Public NotInheritable Class ItemRecord
 
             ' This rewrites the file with only the first item, then adds the rest, so earlier
             ' contents are replaced. An empty list throws here and returns False.
-            AppendItem(path, items(0))
+            WriteSingleItem(path, items(0))
 
             db.ReadXml(path)
 
@@ -87,7 +87,7 @@ Public NotInheritable Class ItemRecord
     ''' Writes a new file holding just this item, replacing any existing one. Errors go to the
     ''' caller.
     ''' </summary>
-    Public Shared Sub AppendItem(ByVal path As String, ByRef item As ItemRecord)
+    Public Shared Sub WriteSingleItem(ByVal path As String, ByRef item As ItemRecord)
 
         Dim db As New DataSet(StringLookup.LookupString(-1790713376))
         Dim table As DataTable = CreateTable()
