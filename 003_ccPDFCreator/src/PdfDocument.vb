@@ -56,7 +56,7 @@ Partial Friend NotInheritable Class PdfDocument
 
     Public Sub New()
         MyBase.New()
-        Class_Initialize_Renamed()
+        Initialize()
     End Sub
 
     Private Structure PageEntry
@@ -172,7 +172,7 @@ Partial Friend NotInheritable Class PdfDocument
     Private lngPageObjects As New List(Of Integer)
     Private lngTemplates As New List(Of Integer)
 
-    Private Sub Class_Initialize_Renamed()
+    Private Sub Initialize()
         sngScaleFactor = 72 / 2.54
         SetOrientation(PageSettings.PDF_Portrait)
         sngHScale = 100
